@@ -372,7 +372,7 @@ Partial Public Class Nipou_F_p3
             t_type = 0
             btno = 9
         Else
-            t_type = Val(load_DB_buf(DB_INIT_ITEM.nmtype))                          '-----2009/04/03
+            t_type = Val(load_DB_buf(D_INIT_MIT))                          '-----2009/04/03
             btno = Val(load_DB_buf(DEF_KNO_E))                                      '-----2009/04/03
         End If
 
@@ -545,7 +545,7 @@ Partial Public Class Nipou_F_p3
     End Sub
     Private Sub minite_type_set()
         Dim LINE_MINUTE As String
-        LINE_MINUTE = load_DB_buf(DB_INIT_ITEM.nmtype)
+        LINE_MINUTE = load_DB_buf(D_INIT_MIT)
         ' Types 0, 1 and 2 give pitches in the ratio 3:2:1 less a rounding (20, 10, 6.7). Any
         ' other value leaves line_width as it was.
         Select Case LINE_MINUTE

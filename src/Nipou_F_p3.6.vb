@@ -161,7 +161,7 @@ Partial Public Class Nipou_F_p3
 
     End Sub
 
-    Private Sub slct_stime_chk(ByVal idx As String)
+    Private Function slct_stime_chk(ByVal idx As String) As Integer
 
         Dim time_idex As String     '' 時刻インデックス
         Dim stime As String
@@ -174,7 +174,7 @@ Partial Public Class Nipou_F_p3
             cmbTime.SelectedIndex = CInt(time_idex)
             cli_cnt = 1
 
-            Exit Sub
+            Exit Function
 
         End If
 
@@ -194,9 +194,9 @@ Partial Public Class Nipou_F_p3
             cli_cnt = 1
         End If
 
-        Exit Sub
+        Exit Function
 
-    End Sub
+    End Function
 
     Private Function slct_etime_chk(ByVal idx As String) As Integer
 

@@ -8,9 +8,7 @@ Partial Public Class f_task_set
     ''１データのマック数　３０
     ''中項目作成用のデータの開始部分の設定
     ''大項目のデータの終了部分の設定
-    Const DEF_KNO_E As Integer = 24
     ''大項目のデータの終了部分の設定
-    Const DEF_LNO_E As Integer = 27
     ''カレント位置を待避
     ''新規作成か確認用
     ''追加ボタンをクリックしたか確認用
