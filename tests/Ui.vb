@@ -1,6 +1,9 @@
 Imports System.Runtime.ExceptionServices
 Imports System.Threading
 
+' The program keeps its state in module fields, so tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Test helper: runs a test body on a thread of its own, as the program's UI thread, and answers
 ''' the message boxes and dialogs that the program opens while a call runs.
