@@ -248,8 +248,8 @@ Partial Public Class f_staff_set
                 before_data = N_now_no   'カレントキーの移動
                 N_now_no = N_now_no - 1
                 ' The cursor never goes below 1; at the first record the click leaves it
-                ' unchanged.
-                If N_now_no <> 0 Then
+                ' unchanged, and with no records it stays 0.
+                If N_now_no > 0 Then
                     SetValueComponents()
                 Else
                     N_now_no = before_data
@@ -260,7 +260,7 @@ Partial Public Class f_staff_set
 
                 before_data = G_now_no   'カレントキーの移動
                 G_now_no = G_now_no - 1
-                If G_now_no <> 0 Then
+                If G_now_no > 0 Then
                     G_SetValueComponents()
                 Else
                     G_now_no = before_data
@@ -574,13 +574,13 @@ Retry_1:
         ' Outside new-entry mode the button only saves edits to the shown record through
         ' staff_chg_chk, with no confirmation.
         If new_staff_f = 1 Then
-            ' When nothing has been queued yet, the screen contents become the single buffered
-            ' entry.
+            ' When nothing has been queued yet, a slot is opened; the screen contents are queued
+            ' into the last slot on every click, so edits made after answering No are kept.
             If S_buf_cnt = 0 Then
                 S_buf_cnt = S_buf_cnt + 1   '設定データカウントアップ
-                'スタッフの変更データをセーブ処理
-                staff_add_save()
             End If
+            'スタッフの変更データをセーブ処理
+            staff_add_save()
         Else
             'スタッフの変更データをセーブ処理
             staff_chg_chk()
@@ -638,9 +638,9 @@ Retry_1:
         If new_grup_f = 1 Then
             If G_buf_cnt = 0 Then
                 G_buf_cnt = G_buf_cnt + 1   '設定データカウントアップ
-                'グループの変更データをセーブ処理
-                grup_add_save()
             End If
+            'グループの変更データをセーブ処理
+            grup_add_save()
         Else
             'グループの変更データをセーブ処理
             grup_chg_chk()
