@@ -366,7 +366,7 @@ Partial Public Class f_task_set
                 ' At position 1 the step to 0 is undone below, so Prev stops at the first record.
                 Dt_now_no = Dt_now_no - 1
                 ' 現在データを取得
-                If Dt_now_no = 0 Then
+                If Dt_now_no <= 0 Then
                     Dt_now_no = twk
                 End If
 
@@ -375,7 +375,7 @@ Partial Public Class f_task_set
                 twk = Dm_now_no
                 Dm_now_no = Dm_now_no - 1
                 ' 現在データを取得
-                If Dm_now_no = 0 Then
+                If Dm_now_no <= 0 Then
                     Dm_now_no = twk
                 End If
 
@@ -384,7 +384,7 @@ Partial Public Class f_task_set
                 twk = Dl_now_no
                 Dl_now_no = Dl_now_no - 1
                 ' 現在データを取得
-                If Dl_now_no = 0 Then
+                If Dl_now_no <= 0 Then
                     Dl_now_no = twk
                 End If
         End Select
@@ -993,7 +993,7 @@ label_1:
 
                 Hrgb2 = input_rgb(0)
                 colr_kb = data_t(intIdx, 4)
-                If Ht_Sday <> sday_kb Then
+                If Hrgb2 <> colr_kb Then
                     cnt = cnt + 5
                 End If
 
@@ -1010,9 +1010,9 @@ label_1:
                 End If
 
             End If
-            ' In new mode the record is written one past the shown position; e.g. showing 10 of 10
-            ' writes record 11, which the reload then counts as the last record.
-            Ht_no = Dt_now_no + 1
+            ' In new mode the record is appended after the last one; e.g. with 10 records it is
+            ' written as record 11, which the reload then counts as the last record.
+            Ht_no = Dt_last_no + 1
         End If
 
 
@@ -1140,8 +1140,8 @@ label_1:
             End If
 
 
-            ' A new middle item is written one past the shown position, as in tb1_chg_update.
-            mno = Dm_now_no + 1
+            ' A new middle item is appended after the last one, as in tb1_chg_update.
+            mno = Dm_last_no + 1
         End If
 
 

@@ -65,9 +65,9 @@ Partial Public Class f_task_set
                     chk_name = chk_name + 1
                 End If
             End If
-            ' In new mode the entry goes to the record after the current one. With no current
-            ' record it goes to record 1.
-            sct_idex = Dl_now_no + 1
+            ' In new mode the entry is appended after the last record. With no records it goes
+            ' to record 1.
+            sct_idex = Dl_last_no + 1
         End If
         ''更新データ確認
         If chk_name <> 0 Then
@@ -128,12 +128,12 @@ Partial Public Class f_task_set
         ''tab1 内容更新
         ''新規作成か確認
         If new_task_f = 1 Then
-            ' If nothing is buffered yet, the entry on screen is buffered first, so Update on a
-            ' single new entry still writes it.
+            ' If nothing is buffered yet, a slot is opened; the entry on screen is buffered into
+            ' the last slot on every Update, so edits made after answering No are kept.
             If t_buf_cnt = 0 Then
                 t_buf_cnt = t_buf_cnt + 1
-                task_add_save(tab_control_no)
             End If
+            task_add_save(tab_control_no)
             GoTo tab1_up1
         Else
             tb1_chg_update()
@@ -154,6 +154,7 @@ tab1_up1:
         ' 10, so the first write lands on record 11.
         Dim k As Integer = LOF(fileNo) \ Len(f_task)
         For i = 0 To t_buf_cnt - 1
+            f_task = New tbl_allarex_task   ''最後に読み込んだレコードの内容を残さない
             f_task.task_code = t_add_buf(t_buf_cnt - 1, 1)
             f_task.task_name = t_add_buf(t_buf_cnt - 1, 2)
             f_task.task_Sday = t_add_buf(t_buf_cnt - 1, 3)
@@ -210,8 +211,8 @@ tab1_up1:
         If new_task_m_f = 1 Then
             If tm_buf_cnt = 0 Then
                 tm_buf_cnt = tm_buf_cnt + 1
-                task_add_save(tab_control_no)
             End If
+            task_add_save(tab_control_no)
             GoTo tab2_up1
         Else
             tb2_chg_update()
@@ -228,8 +229,10 @@ tab2_up1:
         FileOpen(fileNo, fileName, OpenMode.Random, , , Len(f_task_M))
         Dim k As Integer = LOF(fileNo) \ Len(f_task_M)
         For i = 0 To tm_buf_cnt - 1
+            f_task_M = New tbl_allarex_task_M   ''最後に読み込んだレコードの内容を残さない
             f_task_M.task_M_code = tm_add_buf(tm_buf_cnt - 1, 2)
             f_task_M.task_M_name = tm_add_buf(tm_buf_cnt - 1, 3)
+            f_task_M.task_M_flag = tm_add_buf(tm_buf_cnt - 1, 4)
             FilePut(fileNo, f_task_M, k + i + 1)
         Next
         ''ファイルクローズ処理
@@ -254,8 +257,8 @@ tab2_up1:
         If new_task_l_f = 1 Then
             If tl_buf_cnt = 0 Then
                 tl_buf_cnt = tl_buf_cnt + 1
-                task_add_save(tab_control_no)
             End If
+            task_add_save(tab_control_no)
             GoTo tab3_up1
         Else
             tb3_chg_update()
@@ -272,6 +275,7 @@ tab3_up1:
         FileOpen(fileNo, fileName, OpenMode.Random, , , Len(f_task_L))
         Dim k As Integer = LOF(fileNo) \ Len(f_task_L)
         For i = 0 To tl_buf_cnt - 1
+            f_task_L = New tbl_allarex_task_L   ''最後に読み込んだレコードの内容を残さない
             f_task_L.task_L_code = tl_add_buf(tl_buf_cnt - 1, 3)
             f_task_L.task_L_name = tl_add_buf(tl_buf_cnt - 1, 4)
             FilePut(fileNo, f_task_L, k + i + 1)
@@ -433,6 +437,7 @@ tab3_up1:
                 Label10.Text = "追加ボタンを押下すると大項目名の選択が行えます"
                 ''更新チェック
                 task_chg_chk(tab_control_bk)
+                btn_Enabled()
                 ''初期設定完了フラグ
                 tab_init = 1
                 btn_ko_chk(0)
@@ -697,6 +702,7 @@ tab3_up1:
         FilePut(fileNo, f_task, save_oya_idex + 1)
         ''ファイルクローズ処理
         FileClose(fileNo)
+        task_file_load()
 
         ''保存しましたメッセージ
         MsgBox("保存しました", MsgBoxStyle.OkOnly, Msg_titl)

@@ -183,9 +183,6 @@ Partial Public Class f_task_set
                 a_cnt = a_cnt + 1
             End If
         Next
-        ' From here on, data_m_cnt holds the match count returned by file_sect_cnt_get, not the
-        ' table size. Every later loop bounded by data_m_cnt sees that value.
-        data_m_cnt = sect
 
         Dim tbl_no As Integer
         Dim add_d As String
@@ -537,6 +534,7 @@ Partial Public Class f_task_set
         ' Writes to the same record number that was read, overwriting that middle item in place.
         FilePut(fileNo, f_task_M, mago_ko_idex + 1)
         FileClose(fileNo)
+        tbl_ko_load()
 
 
         MsgBox("保存しました", MsgBoxStyle.OKOnly, Msg_titl)
@@ -639,8 +637,7 @@ Partial Public Class f_task_set
 
     ''' <summary>
     ''' Builds the major, middle and minor tree. Children appear only when the parent's flag column
-    ''' converts to True. The flag is stored as a number string, so "0" hides the children and
-    ''' nonzero shows them.
+    ''' is 1 (連結); 2 means not linked and hides them.
     ''' </summary>
     Private Sub treeView_disp()
 
@@ -668,7 +665,7 @@ Partial Public Class f_task_set
             w1 = tree_oya(i, 1) & ":" & tree_oya(i, 2)
             oya_node.Text = w1
             Treev_v4.Nodes.Add(oya_node)
-            z1 = CBool(tree_oya(i, 10))
+            z1 = (tree_oya(i, 10) = "1")
             If z1 = True Then
                 For ii = DEF_TNO_S To 30
                     code = def_tbl_t(ii)
@@ -684,7 +681,7 @@ Partial Public Class f_task_set
                                 w1 = w4 & ":" & name
                                 ko_node.Text = w1
                                 oya_node.Nodes.Add(ko_node)
-                                z3 = CBool(tree_ko(j, 4))
+                                z3 = (tree_ko(j, 4) = "1")
                                 If z3 = True Then
                                     For c = 5 To DEF_KNO_E
                                         code = def_tbl_m(c)
