@@ -470,7 +470,7 @@ Partial Public Class Nipou_F_p3
 
         minute_buf(scnt, 1) = stt_hh1.PadLeft(2, " "c) & ":" & stmm.PadLeft(2, "0"c)
 
-        Do While Val(stt_hh_s) <> end_hh_s
+        Do While Val(stt_hh1) <> end_hh_buf + 24
 
             stmm = stmm + mi_buf
 
@@ -478,9 +478,8 @@ Partial Public Class Nipou_F_p3
                 stt_hh_s = stt_hh_s + 1
                 stt_hh1 = stt_hh1 + 1
                 stmm = 0
-                ' Past 23, column 0 wraps to 0 and the end hour becomes the start hour, so the
-                ' loop stops on reaching the start hour again. Column 1 keeps counting, for
-                ' example 24:00.
+                ' Past 23, column 0 wraps to 0. Column 1 keeps counting, for example 24:00, and
+                ' the loop stops when it reaches the start hour plus 24.
                 If Val(stt_hh_s) > 23 Then
                     stt_hh_s = 0
                     end_hh_s = end_hh_buf
@@ -680,8 +679,8 @@ Partial Public Class Nipou_F_p3
                 namer = Trim(fname_s.name)      ''-----2009/04/03
                 grid = Trim(fname_s.grup_id)    ''-----2009/04/03
 
-                ' Setting SelectedItem raises SelectedIndexChanged, and setting Checked raises
-                ' CheckedChanged, which rewrites the record with kind 1.
+                ' Setting SelectedItem raises SelectedIndexChanged, which loads the day, and setting
+                ' Checked raises CheckedChanged, which rewrites the record with kind 1.
                 ComboBox1.SelectedItem = namer
                 Slct_Name(0, 0) = id_w
                 Slct_Name(0, 1) = namer
@@ -689,9 +688,6 @@ Partial Public Class Nipou_F_p3
                 CheckBox1.Checked = 1
 
                 Lbl_year.Select()
-                job_data_read()                       ' 作業履歴読み込み
-                load_data(id_w, Slct_day)
-                load_data_sub()
             End If
         End If
     End Sub
@@ -714,6 +710,7 @@ Partial Public Class Nipou_F_p3
         Dim sect_cnt As Integer
         Dim start_buf As Integer, end_buf As Integer, datum_buf As Integer
 
+        sect_job_cnt = 0
         If ComboBox1.SelectedIndex = 0 Then
             Exit Sub
         ElseIf ComboBox1.SelectedIndex <= 0 Then

@@ -449,7 +449,7 @@ Partial Public Class Nipou_F_p3
                 ' An end time shown only in the previous text box counts as entered. Both must be
                 ' empty for the line to be refused.
                 If b_etime = "" Then
-                    b_etextbox_tx = textboxArray(select_textno - 1).Text
+                    b_etextbox_tx = textboxArray(txtno_tbl_set(1, slct_indx - 1)).Text
 
                     If b_etextbox_tx = "" Then
                         MsgBox("一ライン前の終了時間が選択されていません")
@@ -464,7 +464,7 @@ Partial Public Class Nipou_F_p3
                 If com_item <> "" Then
                     ' time_chk_f is 1 only while se_time_chk runs.
                     time_chk_f = 1
-                    rc_1 = se_time_chk(b_etime, com_item)
+                    rc_1 = se_time_chk(abs_time_srch(b_etime), abs_time_srch(com_item))
                     time_chk_f = 0
                     ' Result 3 means the new start equals or overlaps the previous line's end.
                     If rc_1 = 3 Then
@@ -521,11 +521,11 @@ Partial Public Class Nipou_F_p3
                 If t_id <> "" Then
 
                     wk_item = task_ID_get(t_id, rgb)
-                    task_color_set(slct_e_idx, rgb)
-                    task_bar_hyj(CStr(slct_e_idx), rgb)
+                    task_color_set(slct_s_idx, rgb)
+                    task_bar_hyj(CStr(slct_s_idx), rgb)
 
                     dcolor = System.Drawing.Color.FromArgb(Val(rgb(0)), Val(rgb(1)), Val(rgb(2)))
-                    textboxArray(slct_e_idx + 2).BackColor = dcolor
+                    textboxArray(txtno_tbl_set(2, slct_s_idx)).BackColor = dcolor
                 End If
 
             End If
@@ -552,7 +552,7 @@ Partial Public Class Nipou_F_p3
 
                     b_etime = slct_e_buf(slct_indx - 1, 1)
                     time_chk_f = 1
-                    rc = se_time_chk(b_etime, com_item)
+                    rc = se_time_chk(abs_time_srch(b_etime), abs_time_srch(com_item))
                     time_chk_f = 0
                     If rc = 3 Then
                         MsgBox("同一時刻、または、時刻が重複しています")
@@ -645,7 +645,7 @@ Partial Public Class Nipou_F_p3
 
                 Dim dcolor As System.Drawing.Color
                 dcolor = System.Drawing.Color.FromArgb(Val(rgb(0)), Val(rgb(1)), Val(rgb(2)))
-                textboxArray(slct_s_idx + 2).BackColor = dcolor
+                textboxArray(txtno_tbl_set(2, slct_s_idx)).BackColor = dcolor
                 textboxArray(select_textno + 1).Focus()
 
             End If
@@ -809,9 +809,10 @@ Partial Public Class Nipou_F_p3
 
                         s_time = slct_t_buf(slct_e_idx + 1, 1)
                         If s_time <> "" Then
+                            Call task_ID_get(s_time, rgb)
                             task_bar_hyj(CStr(slct_e_idx + 1), rgb)    '' 表示色決定
                             dcolor = System.Drawing.Color.FromArgb(Val(rgb(0)), Val(rgb(1)), Val(rgb(2)))
-                            textboxArray(slct_e_idx + 1).BackColor = dcolor
+                            textboxArray(txtno_tbl_set(2, slct_e_idx + 1)).BackColor = dcolor
                         End If
 
                     End If
@@ -832,9 +833,10 @@ Partial Public Class Nipou_F_p3
                     s_time = slct_t_buf(slct_e_idx, 1)
 
                     If s_time <> "" Then
+                        Call task_ID_get(s_time, rgb)
                         task_bar_hyj(CStr(slct_e_idx), rgb)
                         dcolor = System.Drawing.Color.FromArgb(Val(rgb(0)), Val(rgb(1)), Val(rgb(2)))
-                        textboxArray(slct_e_idx + 2).BackColor = dcolor
+                        textboxArray(txtno_tbl_set(2, slct_e_idx)).BackColor = dcolor
                     End If
                 End If
                 textboxArray(select_textno + 1).Focus()

@@ -117,7 +117,7 @@ Partial Public Class Nipou_F_p3
             ' Color.FromArgb throws if any of the three components is outside 0 to 255, so mot_ver
             ' must hold valid RGB values.
             tcolor = Color.FromArgb(Val(mot_ver(0)), Val(mot_ver(1)), Val(mot_ver(2)))
-            textboxArray(slct_e_idx + 2).BackColor = tcolor
+            textboxArray(txtno_tbl_set(2, slct_e_idx)).BackColor = tcolor
         End If
 
 
@@ -147,9 +147,10 @@ Partial Public Class Nipou_F_p3
                     Idata_dmybuf((slct_indx + 1), 9) = com_item
                     w = slct_t_buf((slct_e_idx + 1), 1)
                     If w <> "" Then
+                        w = task_ID_get(w, mot_ver)
                         Call task_bar_hyj((slct_e_idx + 1), mot_ver)
                         tcolor = Color.FromArgb(Val(mot_ver(0)), Val(mot_ver(1)), Val(mot_ver(2)))
-                        textboxArray(slct_e_idx + 2).BackColor = tcolor
+                        textboxArray(txtno_tbl_set(2, slct_e_idx + 1)).BackColor = tcolor
 
                     End If
                 End If

@@ -380,7 +380,7 @@ Partial Public Class Nipou_F_p3
         Dim i As Integer
 		'
         i = err_position
-        e_number = i * 5
+        e_number = i * 7
         c1 = slct_s_buf(i, 1)
 		If c1 = "" Then
 			textboxArray(e_number).Select()
