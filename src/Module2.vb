@@ -1,5 +1,6 @@
 Imports System.Text
 Imports System.IO
+Imports VB = Microsoft.VisualBasic
 
 Module Module2
 
@@ -651,5 +652,147 @@ Module Module2
         Return cnt
     End Function
 
+    Function total_time_pr(ByVal h_time As String, ByVal L_time As String) As String
+        Dim cnt As Integer
+        Dim lenth As Integer
+        Dim w1_time As String
+        Dim s_w_min As String
+        Dim w3_time As String
+        Dim s_kei As String
+
+        Dim h_resave As String
+        Dim L_resave As String
+        Dim h_tyc_s As String
+
+        Dim w_hour As String
+        Dim w_min As String
+
+        Dim h_tyc As Double
+
+        ' Minutes must be two digits, because the text is read as hours*100+minutes: "1:5" becomes
+        ' 15, that is fifteen minutes.
+        lenth = Len(h_time)
+        For cnt = 1 To lenth
+            w1_time = Mid(h_time, cnt, 1)
+            If w1_time <> ":" Then
+                h_resave = h_resave & w1_time
+            End If
+        Next cnt
+        lenth = Len(L_time)
+        For cnt = 1 To lenth
+            w1_time = Mid(L_time, cnt, 1)
+            If w1_time <> ":" Then
+                L_resave = L_resave & w1_time
+
+            End If
+        Next cnt
+
+        h_tyc = Val(h_resave) + Val(L_resave)
+        ' Times are H:MM with the colon dropped, so 1:30 plus 0:45 is 130 + 45 = 175. The minutes
+        ' 30 + 45 reach 60, so 40 is added to carry into the hour: 215, shown as 2:15.
+        If (Val(h_resave) Mod 100) + (Val(L_resave) Mod 100) >= 60 Then
+            h_tyc = h_tyc + 40
+        End If
+        h_tyc_s = CStr(h_tyc)
+        lenth = Len(h_tyc_s)
+        ' With three or more digits, all but the last two are hours; otherwise hours are 0, so 35
+        ' gives 0:35.
+        If lenth > 2 Then
+
+            lenth = lenth - 2
+            w_hour = VB.Left(h_tyc_s, lenth)
+        Else
+            w_hour = 0
+        End If
+        s_w_min = VB.Right(h_tyc_s, 2)
+        ' A result whose last two digits still reach 60 is rolled into the hour once more.
+        If CDbl(s_w_min) >= 60 Then
+            w_hour = CStr(CDbl(w_hour) + 1)
+            w3_time = CStr(CDbl(s_w_min) - 60)
+
+            w_min = w3_time.PadLeft(2, "0"c)
+
+        Else
+            w_min = s_w_min.PadLeft(2, "0"c)
+        End If
+        s_kei = w_hour & ":" & w_min
+
+        total_time_pr = s_kei
+
+    End Function
+
+    '******************************************
+    '　集計（個人別・項目別・月間・年間の各集計画面）
+    '　w_day  : 集計する期間 "yyyy/MM"（月）または "yyyy"（年）。日付の先頭と比べる
+    '　w_staff: スタッフコード（"" は全スタッフ）
+    '　w_task : 項目 tree_sect_text の形 "00001:大--->00010:中--->00100:小"（"" は全項目）
+    '　g_col  : まとめる列 D_JOB_TCODE（大項目ごと）または D_JOB_SCODE（スタッフごと）
+    '******************************************
+    Public Sub job_total_list(ByVal lv As ListView, ByVal w_day As String, ByVal w_staff As String, _
+                              ByVal w_task As String, ByVal g_col As Integer)
+        Dim t_col() As Integer = {D_JOB_TCODE, D_JOB_MCO, D_JOB_LCO}
+        Dim t_code() As String
+        Dim g_buf(,) As String
+        Dim g_cnt, i, j As Integer
+        Dim hit As Boolean
+        Dim w_total As String
+
+        Call job_file_load()
+        ReDim g_buf(DB_job_cnt, 2)
+        t_code = Split(w_task, "--->")
+        g_cnt = 0
+
+        For i = 0 To DB_job_cnt - 1
+            ' 削除されたデータは日付が空なので、どの期間とも合わない
+            hit = (Left(job_buf(i, D_JOB_IDAY), Len(w_day)) = w_day)
+            If w_staff <> "" And job_buf(i, D_JOB_SCODE) <> w_staff Then
+                hit = False
+            End If
+            ' 選んだ項目の階層（大・中・小）ごとにコード（先頭5文字）を比べる
+            For j = 0 To UBound(t_code)
+                If t_code(j) <> "" And Left(t_code(j), 5) <> job_buf(i, t_col(j)) Then
+                    hit = False
+                End If
+            Next
+            If hit Then
+                For j = 0 To g_cnt - 1
+                    If g_buf(j, 0) = job_buf(i, g_col) Then Exit For
+                Next
+                If j = g_cnt Then
+                    g_buf(j, 0) = job_buf(i, g_col)
+                    ' 名称の列はコードの列の3つ後ろ（D_JOB_SNAME, D_JOB_TNAME）
+                    g_buf(j, 1) = job_buf(i, g_col + 3)
+                    g_buf(j, 2) = ""
+                    g_cnt = g_cnt + 1
+                End If
+                g_buf(j, 2) = total_time_pr(g_buf(j, 2), job_buf(i, D_JOB_ITEM))
+            End If
+        Next
+
+        lv.Clear()
+        With lv
+            .GridLines = True '項目の間に罫線 
+            .View = View.Details 'Viewの設定
+            If g_col = D_JOB_SCODE Then
+                .Columns.Add("     スタッフ名", 200, HorizontalAlignment.Left)
+            Else
+                .Columns.Add("     大項目名", 200, HorizontalAlignment.Left)
+            End If
+            .Columns.Add("業務時間", 100, HorizontalAlignment.Right)
+        End With
+
+        If g_cnt = 0 Then
+            MsgBox(data_not_msg, MsgBoxStyle.OkOnly, Msg_titl)
+            Exit Sub
+        End If
+
+        w_total = ""
+        For j = 0 To g_cnt - 1
+            lv.Items.Add(g_buf(j, 1)).SubItems.Add(g_buf(j, 2))
+            w_total = total_time_pr(w_total, g_buf(j, 2))
+        Next
+        lv.Items.Add("合計").SubItems.Add(w_total)
+
+    End Sub
 
 End Module
