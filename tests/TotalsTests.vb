@@ -165,7 +165,7 @@ Public Class TotalsTests
                    f.Show()
                    Assert.Equal(titl_ver_inf, f.Text)
                    Assert.Equal(Msg_titl, f.lbl_name.Text)
-                   Assert.Contains(Application.ProductVersion, f.lbl_ver.Text)
+                   Assert.Equal("Version " & GetType(f_ver).Assembly.GetName().Version.ToString(3), f.lbl_ver.Text)
                    Assert.Equal("Copyright (Ｃ) 2008 allarex corp.", f.lbl_copy.Text)
                    CallPrivate(f, "btn_ok_Click", Nothing, EventArgs.Empty)
                    Assert.True(f.IsDisposed)
