@@ -251,8 +251,6 @@ Partial Public Class Nipou_F_p3
 			x2poit = 36
 		Next
 
-		g.Dispose()
-
 	End Sub
 
 	Private Sub mnuttl_prvt_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuttl_prvt.Click
