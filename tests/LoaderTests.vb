@@ -1,15 +1,5 @@
 ''' <summary>Each record file written with FilePut reads back through Module2's loaders.</summary>
 Public Class LoaderTests
-
-    Private Sub Put(table As String, ParamArray records() As ValueType)
-        Dim no = FreeFile()
-        FileOpen(no, exfolder & table, OpenMode.Random, , , Len(CObj(records(0))))
-        For i = 0 To records.Length - 1
-            FilePut(no, records(i), i + 1)
-        Next
-        FileClose(no)
-    End Sub
-
     <Fact>
     Public Sub Staff_and_groups_load_trimmed()
         NewDataFolder()

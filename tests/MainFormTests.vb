@@ -10,15 +10,6 @@ Public Class MainFormTests
     Private ReadOnly Red As Color = Color.FromArgb(255, 128, 128)
     Private ReadOnly Blue As Color = Color.FromArgb(128, 160, 255)
 
-    Private Sub Put(table As String, ParamArray records() As ValueType)
-        Dim no = FreeFile()
-        FileOpen(no, exfolder & table, OpenMode.Random, , , Len(CObj(records(0))))
-        For i = 0 To records.Length - 1
-            FilePut(no, records(i), i + 1)
-        Next
-        FileClose(no)
-    End Sub
-
     ''' <summary>A job record of 山田太郎; 開発 rows carry 設計, 会議 rows none.</summary>
     Private Function Job(no As Integer, s As String, e As String, t As String, Optional task As String = "開発", Optional day As String = Nothing) As tbl_allarex_job
         Dim j As New tbl_allarex_job With {.job_no = CStr(no), .staff_code = "00001", .grup_code = "00001", .staff_name = "山田太郎",

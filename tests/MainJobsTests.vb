@@ -18,15 +18,6 @@ Public Class MainJobsTests
         If Not hadExport AndAlso Directory.Exists(exportDir) Then Directory.Delete(exportDir, True)
     End Sub
 
-    Private Shared Sub Put(table As String, ParamArray records() As ValueType)
-        Dim no = FreeFile()
-        FileOpen(no, exfolder & table, OpenMode.Random, , , Len(CObj(records(0))))
-        For i = 0 To records.Length - 1
-            FilePut(no, records(i), i + 1)
-        Next
-        FileClose(no)
-    End Sub
-
     Private Shared Function Day(d As Integer) As String
         Return Today.AddDays(d).ToString("yyyy/MM/dd")
     End Function

@@ -26,15 +26,6 @@ Friend Module SetScreens
                End Sub)
     End Sub
 
-    Friend Sub Put(table As String, ParamArray records() As ValueType)
-        Dim no = FreeFile()
-        FileOpen(no, exfolder & table, OpenMode.Random, , , Len(CObj(records(0))))
-        For i = 0 To records.Length - 1
-            FilePut(no, records(i), i + 1)
-        Next
-        FileClose(no)
-    End Sub
-
     Friend Function Records(Of T As Structure)(table As String) As List(Of T)
         Dim list As New List(Of T)
         Dim r As ValueType = New T

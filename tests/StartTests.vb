@@ -32,16 +32,9 @@ Public Class StartTests
         Assert.Equal("9", load_DB_buf(D_INIT_B_TIME))
 
         ' 次回の起動: スタッフ・グループ・項目があれば、メイン画面だけが開く
-        Dim no = FreeFile()
-        FileOpen(no, dir & TBL_staff, OpenMode.Random, , , Len(f_staff))
-        FilePut(no, New tbl_allarex_staff With {.rcd_no = "1", .staff_code = "1", .staff_name = "山田太郎", .staff_grup = "1", .staff_flag = "0"}, 1)
-        FileClose(no)
-        FileOpen(no, dir & TBL_grup, OpenMode.Random, , , Len(f_grup))
-        FilePut(no, New tbl_allarex_grup With {.rcd_no = "1", .grup_code = "1", .grup_name = "営業部"}, 1)
-        FileClose(no)
-        FileOpen(no, dir & TBL_task, OpenMode.Random, , , Len(f_task))
-        FilePut(no, New tbl_allarex_task With {.rcd_no = "1", .task_code = "1", .task_name = "開発", .task_flag = "0", .task_M_flag = "2"}, 1)
-        FileClose(no)
+        Put(TBL_staff, New tbl_allarex_staff With {.rcd_no = "1", .staff_code = "1", .staff_name = "山田太郎", .staff_grup = "1", .staff_flag = "0"})
+        Put(TBL_grup, New tbl_allarex_grup With {.rcd_no = "1", .grup_code = "1", .grup_name = "営業部"})
+        Put(TBL_task, New tbl_allarex_task With {.rcd_no = "1", .task_code = "1", .task_name = "開発", .task_flag = "0", .task_M_flag = "2"})
         opened.Clear()
 
         shown = Start(opened)

@@ -29,15 +29,6 @@ Public Class TotalsTests
                                          .inp_day = day, .inp_time = hours, .task_M_code = mcode, .task_M_name = mname, .task_L_code = lcode, .task_L_name = lname}
     End Function
 
-    Private Sub Put(table As String, ParamArray records() As ValueType)
-        Dim no = FreeFile()
-        FileOpen(no, exfolder & table, OpenMode.Random, , , Len(CObj(records(0))))
-        For i = 0 To records.Length - 1
-            FilePut(no, records(i), i + 1)
-        Next
-        FileClose(no)
-    End Sub
-
     ' Presses 集計 and returns the message boxes shown and the list as "name=hours" rows.
     Private Function Total(f As Form, ByRef rows As String) As List(Of String)
         Dim shown = Answer(Sub() CallPrivate(f, "btn_total_Click", Nothing, EventArgs.Empty))

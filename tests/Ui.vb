@@ -88,6 +88,16 @@ Friend Module Ui
         Return obj.GetType().GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(obj)
     End Function
 
+    ''' <summary>Writes records to a table of the data folder with FilePut, from record 1 on.</summary>
+    Friend Sub Put(table As String, ParamArray records() As ValueType)
+        Dim no = FreeFile()
+        FileOpen(no, exfolder & table, OpenMode.Random, , , Len(CObj(records(0))))
+        For i = 0 To records.Length - 1
+            FilePut(no, records(i), i + 1)
+        Next
+        FileClose(no)
+    End Sub
+
     ''' <summary>Points the program's data folder at a new empty folder and creates its tables.</summary>
     Friend Function NewDataFolder() As String
         Dim dir = Path.Combine(Path.GetTempPath(), "miverel-" & Guid.NewGuid().ToString("N"))
