@@ -166,9 +166,8 @@ Partial Public Class Nipou_F_p3
             oya_n_item = tree_oya(cnt_oya, 1) & ":" & tree_oya(cnt_oya, 2)
             root_n.Text = oya_n_item
             Tree_NTask.Nodes.Add(root_n)
-            ' Column 10 of a parent row is its child-present flag. It holds a Val() result, so "0"
-            ' is false and any other number is true.
-            flg_kea_ko = CBool(tree_oya(cnt_oya, 10)) '子タスク有フラグ
+            ' Column 10 of a parent row is its 連結 flag: "1" is linked, "2" is not.
+            flg_kea_ko = (tree_oya(cnt_oya, 10) = "1") '子タスク有フラグ
             If flg_kea_ko = True Then
                 For cnt_ko = DEF_TNO_S To DEF_TNO_E    'LIGHTの更新タスクテーブルを回しながら
                     col_no_ko_kea = def_tbl_t(cnt_ko)
@@ -185,9 +184,9 @@ Partial Public Class Nipou_F_p3
                                 ko_n_item = col_no_ko_txt & ":" & days
                                 ko_n.Text = ko_n_item
                                 root_n.Nodes.Add(ko_n)
-                                ' The grandchild check uses tree_ko column 4 as its flag.
+                                ' The grandchild check uses tree_ko column 4, the 連結 flag ("1" is linked).
                                 ' Grandchildren are matched on tree_mago column 3.
-                                flg_mago_mago = CBool(tree_ko(kaisou, 4))
+                                flg_mago_mago = (tree_ko(kaisou, 4) = "1")
                                 If flg_mago_mago = True Then
                                     For cnt_mago = 5 To DEF_KNO_E    'LIGHTの更新タスクテーブルを回しながら
                                         col_no_mago_kea = def_tbl_m(cnt_mago)

@@ -308,4 +308,22 @@ Public Class MainFormTests
                  Close(f)
              End Sub)
     End Sub
+
+    ''' <summary>The item tree shows the children of items whose 連結 flag is 1 only, as 項目構成確認 does (2 is not linked).</summary>
+    <Fact>
+    Public Sub Item_tree_shows_children_of_linked_items_only()
+        Body(Sub()
+                 NewDataFolder()
+                 Put(TBL_task, New tbl_allarex_task With {.rcd_no = "1", .task_code = "00001", .task_name = "開発", .task_M_flag = "1", .task_M_no1 = "00010", .task_M_no2 = "00020"},
+                               New tbl_allarex_task With {.rcd_no = "2", .task_code = "00002", .task_name = "会議", .task_M_flag = "2", .task_M_no1 = "00010"})
+                 Put(TBL_task_m, New tbl_allarex_task_M With {.rcd_no = "1", .task_code = "00001", .task_M_code = "00010", .task_M_name = "設計", .task_M_flag = "1", .task_l_no1 = "00100"},
+                                 New tbl_allarex_task_M With {.rcd_no = "2", .task_code = "00001", .task_M_code = "00020", .task_M_name = "試験", .task_M_flag = "2", .task_l_no1 = "00100"})
+                 Put(TBL_task_l, New tbl_allarex_task_L With {.rcd_no = "1", .task_code = "00001", .task_M_code = "00010", .task_L_code = "00100", .task_L_name = "画面設計", .task_L_flag = "1"})
+                 Dim f As New Nipou_F_p3
+                 f.Show()
+                 Dim n = f.Tree_NTask.Nodes
+                 Assert.Equal({2, 1, 0, 0}, {n(0).Nodes.Count, n(0).Nodes(0).Nodes.Count, n(0).Nodes(1).Nodes.Count, n(1).Nodes.Count})
+                 Close(f)
+             End Sub)
+    End Sub
 End Class
