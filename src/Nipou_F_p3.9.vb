@@ -514,6 +514,9 @@ Partial Public Class Nipou_F_p3
     End Sub
     '
     Private Sub PrintPreview()
+        ' Under Mono the document keeps the controller of the last print, which the preview would
+        ' send to the printer: start from a plain one so that the preview puts its own in place.
+        PrintDocument1.PrintController = New StandardPrintController
         'ユーザーが明示的に選択できる演習用の各種用紙の設定
         Dim kk As PaperSize
         Dim myPaperKind As Drawing.Printing.PaperKind = PaperKind.A4
@@ -549,6 +552,9 @@ Partial Public Class Nipou_F_p3
     End Sub
     '
     Private Sub PrintPrint()
+        ' Under Mono the document keeps the preview's controller, which would print nothing: print
+        ' through a plain one.
+        PrintDocument1.PrintController = New StandardPrintController
         Try
             Dim ps As New PageSettings()
             Dim myPaperKind As Drawing.Printing.PaperKind = PaperKind.A4

@@ -65,26 +65,43 @@ Public Class MainJobsTests
                End Sub)
     End Sub
 
+    ''' <summary>The jobs the stand-in printer has taken (lpstat lists the completed ones too).</summary>
+    Private Shared Function Printed() As Integer
+        Dim p = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("lpstat", "-W all -o") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim lines = p.StandardOutput.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
+        p.WaitForExit()
+        Return lines
+    End Function
+
     <Fact>
     Public Sub Preview_and_print_draw_the_days_sheet()
         ' The preview needs a printer with A4: stubs/pdf-printer.sh.
         Ui.Run(Sub()
                    Dim f = Opened()
-                   Dim dialogs As New List(Of Form)
-                   Assert.Empty(Answer(Sub() f.mnuPview.PerformClick(), Sub(d)
-                                                                           dialogs.Add(d)
-                                                                           d.Close()
-                                                                       End Sub))
-                   Assert.IsType(Of PrintPreviewDialog)(dialogs.Single())
-                   ' 印刷 with its dialog's OK, drawn to a page in memory rather than to the printer.
-                   Dim pages As New PreviewPrintController
-                   f.PrintDocument1.PrintController = pages
                    Dim after As String = Nothing
                    AddHandler f.PrintDocument1.PrintPage, Sub(s, e) after = e.Graphics.PageUnit.ToString()
-                   Assert.Empty(Answer(Sub() f.mnuPrint.PerformClick(), Sub(d) If d.AcceptButton IsNot Nothing Then d.AcceptButton.PerformClick()))
-                   Assert.Single(pages.GetPreviewPageInfo())
-                   ' The page's Graphics belongs to the print controller and is still open after PrintPage.
-                   Assert.Equal("Millimeter", after)
+                   ' 印刷プレビュー then 印刷 (with its dialog's OK), twice in one session: each print sends
+                   ' one page to the printer, each preview none.
+                   For i = 1 To 2
+                       Dim before = Printed()
+                       Dim dialogs As New List(Of Form)
+                       ' The preview is drawn (its page made) before it is closed; the printing status form is left alone.
+                       Assert.Empty(Answer(Sub() f.mnuPview.PerformClick(), Sub(d)
+                                                                               If TypeOf d IsNot PrintPreviewDialog Then Return
+                                                                               dialogs.Add(d)
+                                                                               d.BeginInvoke(Sub()
+                                                                                                 CType(d, PrintPreviewDialog).PrintPreviewControl.Refresh()
+                                                                                                 d.Close()
+                                                                                             End Sub)
+                                                                           End Sub))
+                       Assert.Single(dialogs)
+                       Assert.Equal(before, Printed())
+                       after = Nothing
+                       Assert.Empty(Answer(Sub() f.mnuPrint.PerformClick(), Sub(d) If d.AcceptButton IsNot Nothing Then d.AcceptButton.PerformClick()))
+                       Assert.Equal(before + 1, Printed())
+                       ' The page's Graphics belongs to the print controller and is still open after PrintPage.
+                       Assert.Equal("Millimeter", after)
+                   Next
                    f.Dispose()
                End Sub)
     End Sub
