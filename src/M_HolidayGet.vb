@@ -73,15 +73,21 @@ Module M_HolidayGet
                     Case 12 '振替休日(判断)
                         If intWeekDay = 1 Then strHdName = "振替休日"
 
+                    Case 23 '天皇誕生日(2020年～)
+                        If intYear >= 2020 Then strHdName = "天皇誕生日"
+
+                    Case 24 '振替休日(判断)
+                        If intYear >= 2020 And intWeekDay = 1 Then strHdName = "振替休日"
+
                 End Select
 
                 '3月
             Case 3
                 'Get 春分の日
-                intEqDay = CInt(Fix(20.8431 + 0.242194 * (intYear - 1980)) - Fix((intYear - 1980) / 4))
+                intEqDay = CInt(Fix(20.8431 + 0.242194 * (intYear - 1980)) - Int((intYear - 1980) / 4))
 
-                ' For 2024: Fix(20.8431 + 0.242194 × 44) = 31, minus Fix(44 / 4) = 11, gives the
-                ' 20th. For years before 1980 Fix truncates toward zero.
+                ' For 2024: Fix(20.8431 + 0.242194 × 44) = 31, minus Int(44 / 4) = 11, gives the
+                ' 20th. For years before 1980 Int rounds the negative quarter down: 1979 gives 21.
                 Select Case CInt(datDate.Day)
                     Case intEqDay '春分の日(判断)
                         strHdName = "春分の日"
@@ -152,11 +158,18 @@ Module M_HolidayGet
 
                 '8月
             Case 8
+                Select Case intDay
+                    Case 11 '山の日(2016年～)
+                        If intYear >= 2016 Then strHdName = "山の日"
+
+                    Case 12 '振替休日(判断)
+                        If intYear >= 2016 And intWeekDay = 1 Then strHdName = "振替休日"
+                End Select
 
                 '9月
             Case 9
                 'Get 秋分の日
-                intEqDay = CInt(Fix(23.2488 + 0.242194 * (intYear - 1980)) - Fix((intYear - 1980) / 4))
+                intEqDay = CInt(Fix(23.2488 + 0.242194 * (intYear - 1980)) - Int((intYear - 1980) / 4))
 
                 ' Cases are tried in order and the first match wins. The Case Else checks
                 ' therefore only run on days other than the equinox, the day after it and the
@@ -236,11 +249,11 @@ Module M_HolidayGet
                 '12月
             Case 12
                 Select Case intDay
-                    Case 23 '天皇誕生日
-                        strHdName = "天皇誕生日"
+                    Case 23 '天皇誕生日(～2018年)
+                        If intYear < 2019 Then strHdName = "天皇誕生日"
 
                     Case 24 '振替休日(判断)
-                        If intWeekDay = 1 Then
+                        If intYear < 2019 And intWeekDay = 1 Then
                             strHdName = "振替休日"
                         End If
 

@@ -251,6 +251,12 @@ Partial Public Class Nipou_F_p3
 			x2poit = 36
 		Next
 
+		' The pens and fonts made for this page are released with it.
+		blackPen.Dispose()
+		blackPen2.Dispose()
+		For Each f As Font In {Gfont, Gfont1, Gfont2, Gfont3, Gfont4, Gfont5, Gfont6}
+			f.Dispose()
+		Next
 	End Sub
 
 	Private Sub mnuttl_prvt_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuttl_prvt.Click
@@ -410,20 +416,20 @@ Partial Public Class Nipou_F_p3
 
 			'入力日
 			w_str = job_buf(juguncnt, 8) & ","
-			w_str = w_str & job_buf(juguncnt, 6) & ","
+			w_str = w_str & csv_field(job_buf(juguncnt, 6)) & ","
 			w_str = w_str & job_buf(juguncnt, 3) & ","
 			w_str = w_str & job_buf(juguncnt, 5) & ","
-			w_str = w_str & job_buf(juguncnt, 7) & ","
+			w_str = w_str & csv_field(job_buf(juguncnt, 7)) & ","
 			w_str = w_str & job_buf(juguncnt, 4) & ","
 			w_str = w_str & job_buf(juguncnt, 9) & ","
 			w_str = w_str & job_buf(juguncnt, 10) & ","
 			w_str = w_str & job_buf(juguncnt, 11) & ","
 			w_str = w_str & job_buf(juguncnt, 17) & ","
-			w_str = w_str & job_buf(juguncnt, 12) & ","
+			w_str = w_str & csv_field(job_buf(juguncnt, 12)) & ","
 			w_str = w_str & job_buf(juguncnt, 13) & ","
-			w_str = w_str & job_buf(juguncnt, 14) & ","
+			w_str = w_str & csv_field(job_buf(juguncnt, 14)) & ","
 			w_str = w_str & job_buf(juguncnt, 15) & ","
-			w_str = w_str & job_buf(juguncnt, 16)
+			w_str = w_str & csv_field(job_buf(juguncnt, 16))
 
 			file.WriteLine(w_str)
 
@@ -433,6 +439,12 @@ Partial Public Class Nipou_F_p3
 		MsgBox("作成が終了しました", MsgBoxStyle.OkOnly, Msg_titl)
 
 	End Sub
+
+	''' <summary>A name or memo as a CSV field: quoted, with quotes doubled, when it holds a comma, a quote or a line break.</summary>
+	Private Function csv_field(ByVal w As String) As String
+		If w.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) < 0 Then Return w
+		Return """" & w.Replace("""", """""") & """"
+	End Function
 
 	Private Sub mnu_kikan_exp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
 

@@ -418,8 +418,8 @@ Partial Public Class Nipou_F_p3
             dis_line(1) = axis_e
 
             Line_hyj_sub(dis_line, CInt(t_idx + 1))
-            ' Later lines in the same load start from this slot; home_clr resets it to 0.
-            bk_t_idx = CInt(t_idx + 1)
+            ' Each wrapped span moves later lines one slot on; home_clr resets it to 0.
+            bk_t_idx = bk_t_idx + 1
         Else
             obj_pen_set(CInt(t_idx), w_rgb)
             Line_hyj_sub(dis_line, CInt(t_idx))

@@ -742,7 +742,8 @@ Partial Public Class Nipou_F_p3
         rc = se_timechk_main(com_item, st_time)
 
 
-        If rc = 1 Then
+        ' Equal times (1) or an end before the start (2) are refused.
+        If rc <> 0 Then
 
             textboxArray(select_textno).Text = ""
 

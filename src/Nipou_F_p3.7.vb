@@ -40,9 +40,9 @@ Partial Public Class Nipou_F_p3
         w = slct_s_buf(slct_e_idx, 1)
         ret = se_timechk_main(com_item, w)
 
-        ' A result of 1 means equal times. The row's hours are cleared and the totals redone
-        ' before returning.
-        If ret = 1 Then
+        ' A result of 1 means equal times, 2 an end before the start. The row's hours are
+        ' cleared and the totals redone before returning.
+        If ret <> 0 Then
 
             slct_e_buf(slct_e_idx, 0) = com_idex
             slct_e_buf(slct_e_idx, 1) = com_item

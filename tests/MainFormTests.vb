@@ -148,7 +148,8 @@ Public Class MainFormTests
                  Assert.Contains("同一時刻、または、時刻が重複しています", Pick(f, "TextBox8", "9:15"))
                  Assert.Equal("", f.TextBox8.Text)
                  Pick(f, "TextBox8", "9:45")
-                 Assert.Contains("開始時刻が終了時刻を越えてます", Pick(f, "TextBox9", "9:30"))
+                 Assert.Equal({"開始時刻が終了時刻を越えてます"}, Pick(f, "TextBox9", "9:30"))
+                 Assert.Equal("", f.TextBox9.Text)
                  Pick(f, "TextBox9", "10:15")
                  Item(f, "TextBox10", f.Tree_NTask.Nodes(1))
                  Assert.Equal("0:30", f.TextBox13.Text)
@@ -247,6 +248,26 @@ Public Class MainFormTests
                  Assert.Equal("1:00", f.TextBox13.Text)
                  Assert.Equal(Color.White, f.TextBox2.BackColor)
                  Assert.Equal(Blue, f.TextBox10.BackColor)
+                 Close(f)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub An_end_before_the_start_of_a_loaded_row_is_refused_once_and_clears_its_hours()
+        Body(Sub()
+                 Dim f = Pick_staff(Open(Job(1, "10:00", "11:30", "1:30")))
+                 Assert.Equal({"開始時刻が終了時刻を越えてます"}, Pick(f, "TextBox2", "9:30"))
+                 Assert.Equal({"", "0:00"}, {f.TextBox6.Text, f.Lab_stotal.Text})
+                 Close(f)
+             End Sub)
+    End Sub
+
+    ''' <summary>A span past the end of the time axis takes two bar slots; the next row takes the slot after them.</summary>
+    <Fact>
+    Public Sub A_wrapped_span_moves_later_rows_one_bar_slot_on()
+        Body(Sub()
+                 Dim f = Pick_staff(Open(Job(1, "10:00", "11:00", "1:00"), Job(2, "8:00", "9:30", "1:30"), Job(3, "12:00", "13:00", "1:00")))
+                 Assert.Equal({True, True, True, True, False}, CType(Field(f, "sngX1"), Integer()).Take(5).Select(Function(x) x <> 0).ToArray())
                  Close(f)
              End Sub)
     End Sub
