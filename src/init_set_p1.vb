@@ -274,8 +274,8 @@ Public Class init_set_p1
         Dim s_mestr1, e_mestr1 As String
 
 
-        s_mestr1 = ""
-        e_mestr1 = ""
+        s_mestr1 = load_DB_buf(6)
+        e_mestr1 = load_DB_buf(7)
 
         init_buf(6) = s_mestr1  '年度処理
         init_buf(7) = e_mestr1
@@ -287,8 +287,8 @@ Public Class init_set_p1
         Dim s_year1, e_month1 As String
 
 
-        s_year1 = ""
-        e_month1 = ""
+        s_year1 = load_DB_buf(0)
+        e_month1 = load_DB_buf(1)
 
         init_buf(0) = s_year1
         init_buf(1) = e_month1
@@ -325,9 +325,9 @@ Public Class init_set_p1
             sl_time_buf(i) = ""
         Next i
         i = 0
-        ' Copying stops at the first entry whose leading number is 0. That is the "0" fillers from
-        ' minute_set, but also any slot at hour 0.
-        Do Until Val(minute_buf(i)) = 0
+        ' Copying stops at the first "0" filler from minute_set; slots at hour 0 (" 0:00") are
+        ' copied like any other.
+        Do Until minute_buf(i) = "0"
             s_buf = minute_buf(i)
             sl_time_buf(i) = s_buf
             i = i + 1
@@ -360,7 +360,7 @@ Public Class init_set_p1
 
     End Sub
     Private Sub task_kind_set()
-
+        init_buf(23) = load_DB_buf(23)
     End Sub
     Private Sub task_kind_hyj(ByVal kind As String)
 
