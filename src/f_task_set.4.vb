@@ -155,38 +155,38 @@ tab1_up1:
         Dim k As Integer = LOF(fileNo) \ Len(f_task)
         For i = 0 To t_buf_cnt - 1
             f_task = New tbl_allarex_task   ''最後に読み込んだレコードの内容を残さない
-            f_task.task_code = t_add_buf(t_buf_cnt - 1, 1)
-            f_task.task_name = t_add_buf(t_buf_cnt - 1, 2)
-            f_task.task_Sday = t_add_buf(t_buf_cnt - 1, 3)
-            f_task.task_red = t_add_buf(t_buf_cnt - 1, 4)
-            f_task.task_green = t_add_buf(t_buf_cnt - 1, 5)
-            f_task.task_bule = t_add_buf(t_buf_cnt - 1, 6)
-            f_task.task_flag = t_add_buf(t_buf_cnt - 1, 7)
-            f_task.task_M_flag = t_add_buf(t_buf_cnt - 1, 10)
+            f_task.task_code = t_add_buf(i, 1)
+            f_task.task_name = t_add_buf(i, 2)
+            f_task.task_Sday = t_add_buf(i, 3)
+            f_task.task_red = t_add_buf(i, 4)
+            f_task.task_green = t_add_buf(i, 5)
+            f_task.task_bule = t_add_buf(i, 6)
+            f_task.task_flag = t_add_buf(i, 7)
+            f_task.task_M_flag = t_add_buf(i, 10)
             ' The three constants cover buffer columns 11 to 30 with no gap: task_M_no1-13 read
             ' columns 11-23, task_M_no14-16 read 24-26, and task_M_no17-20 read 27-30. Changing
             ' any one of the constants shifts that mapping.
-            f_task.task_M_no1 = t_add_buf(t_buf_cnt - 1, DEF_TNO_S)
-            f_task.task_M_no2 = t_add_buf(t_buf_cnt - 1, DEF_TNO_S + 1)
-            f_task.task_M_no3 = t_add_buf(t_buf_cnt - 1, DEF_TNO_S + 2)
-            f_task.task_M_no4 = t_add_buf(t_buf_cnt - 1, DEF_TNO_S + 3)
-            f_task.task_M_no5 = t_add_buf(t_buf_cnt - 1, DEF_TNO_S + 4)
-            f_task.task_M_no6 = t_add_buf(t_buf_cnt - 1, DEF_TNO_S + 5)
-            f_task.task_M_no7 = t_add_buf(t_buf_cnt - 1, DEF_TNO_S + 6)
-            f_task.task_M_no8 = t_add_buf(t_buf_cnt - 1, DEF_TNO_S + 7)
-            f_task.task_M_no9 = t_add_buf(t_buf_cnt - 1, DEF_TNO_S + 8)
-            f_task.task_M_no10 = t_add_buf(t_buf_cnt - 1, DEF_TNO_S + 9)
-            f_task.task_M_no11 = t_add_buf(t_buf_cnt - 1, DEF_TNO_S + 10)
-            f_task.task_M_no12 = t_add_buf(t_buf_cnt - 1, DEF_TNO_S + 11)
-            f_task.task_M_no13 = t_add_buf(t_buf_cnt - 1, DEF_TNO_S + 12)
+            f_task.task_M_no1 = t_add_buf(i, DEF_TNO_S)
+            f_task.task_M_no2 = t_add_buf(i, DEF_TNO_S + 1)
+            f_task.task_M_no3 = t_add_buf(i, DEF_TNO_S + 2)
+            f_task.task_M_no4 = t_add_buf(i, DEF_TNO_S + 3)
+            f_task.task_M_no5 = t_add_buf(i, DEF_TNO_S + 4)
+            f_task.task_M_no6 = t_add_buf(i, DEF_TNO_S + 5)
+            f_task.task_M_no7 = t_add_buf(i, DEF_TNO_S + 6)
+            f_task.task_M_no8 = t_add_buf(i, DEF_TNO_S + 7)
+            f_task.task_M_no9 = t_add_buf(i, DEF_TNO_S + 8)
+            f_task.task_M_no10 = t_add_buf(i, DEF_TNO_S + 9)
+            f_task.task_M_no11 = t_add_buf(i, DEF_TNO_S + 10)
+            f_task.task_M_no12 = t_add_buf(i, DEF_TNO_S + 11)
+            f_task.task_M_no13 = t_add_buf(i, DEF_TNO_S + 12)
             '' d1-d14 d13-d19 d18-d20
-            f_task.task_M_no14 = t_add_buf(t_buf_cnt - 1, DEF_KNO_E)
-            f_task.task_M_no15 = t_add_buf(t_buf_cnt - 1, DEF_KNO_E + 1)
-            f_task.task_M_no16 = t_add_buf(t_buf_cnt - 1, DEF_KNO_E + 2)
-            f_task.task_M_no17 = t_add_buf(t_buf_cnt - 1, DEF_LNO_E)
-            f_task.task_M_no18 = t_add_buf(t_buf_cnt - 1, DEF_LNO_E + 1)
-            f_task.task_M_no19 = t_add_buf(t_buf_cnt - 1, DEF_LNO_E + 2)
-            f_task.task_M_no20 = t_add_buf(t_buf_cnt - 1, DEF_LNO_E + 3)
+            f_task.task_M_no14 = t_add_buf(i, DEF_KNO_E)
+            f_task.task_M_no15 = t_add_buf(i, DEF_KNO_E + 1)
+            f_task.task_M_no16 = t_add_buf(i, DEF_KNO_E + 2)
+            f_task.task_M_no17 = t_add_buf(i, DEF_LNO_E)
+            f_task.task_M_no18 = t_add_buf(i, DEF_LNO_E + 1)
+            f_task.task_M_no19 = t_add_buf(i, DEF_LNO_E + 2)
+            f_task.task_M_no20 = t_add_buf(i, DEF_LNO_E + 3)
             FilePut(fileNo, f_task, k + i + 1)
         Next
         ''ファイルクローズ処理
@@ -230,9 +230,9 @@ tab2_up1:
         Dim k As Integer = LOF(fileNo) \ Len(f_task_M)
         For i = 0 To tm_buf_cnt - 1
             f_task_M = New tbl_allarex_task_M   ''最後に読み込んだレコードの内容を残さない
-            f_task_M.task_M_code = tm_add_buf(tm_buf_cnt - 1, 2)
-            f_task_M.task_M_name = tm_add_buf(tm_buf_cnt - 1, 3)
-            f_task_M.task_M_flag = tm_add_buf(tm_buf_cnt - 1, 4)
+            f_task_M.task_M_code = tm_add_buf(i, 2)
+            f_task_M.task_M_name = tm_add_buf(i, 3)
+            f_task_M.task_M_flag = tm_add_buf(i, 4)
             FilePut(fileNo, f_task_M, k + i + 1)
         Next
         ''ファイルクローズ処理
@@ -276,8 +276,8 @@ tab3_up1:
         Dim k As Integer = LOF(fileNo) \ Len(f_task_L)
         For i = 0 To tl_buf_cnt - 1
             f_task_L = New tbl_allarex_task_L   ''最後に読み込んだレコードの内容を残さない
-            f_task_L.task_L_code = tl_add_buf(tl_buf_cnt - 1, 3)
-            f_task_L.task_L_name = tl_add_buf(tl_buf_cnt - 1, 4)
+            f_task_L.task_L_code = tl_add_buf(i, 3)
+            f_task_L.task_L_name = tl_add_buf(i, 4)
             FilePut(fileNo, f_task_L, k + i + 1)
         Next
         ''ファイルクローズ処理
@@ -718,7 +718,7 @@ tab3_up1:
         task_M_file_load()
         ''テーブル数はあるか
         If Dm_task_cnt = 0 Then
-            Return return_code = 1
+            Return 1
         End If
         ''大項目とデータをあわせる
         data_m_cnt = Dm_task_cnt
