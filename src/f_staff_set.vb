@@ -1120,6 +1120,9 @@ Retry_1:
             Else  '初回データ以降の場合
                 i_no = N_now_no - 1
 
+                ' The new code always differs from the shown record's, so the new entry is written.
+                If Trim(TextBox1.Text) <> f_staff_buf(i_no, 1) Then chg_cnt = chg_cnt + 1
+
                 '氏名変更チェック
                 staff_nm_set = Trim(txtStaffName.Text)
                 staff_name = f_staff_buf(i_no, 2)
@@ -1248,6 +1251,9 @@ Retry_1:
                 If grup_chk = True Then grup_flag_set = 1
             Else  '初回データ以降の場合
                 g_idx = G_now_no - 1   '配列のインデックスへ変換
+
+                ' The new code always differs from the shown group's, so the new group is written.
+                If Trim(TextBox2.Text) <> DB_Grup_buf(g_idx, 1) Then chg_cnt = chg_cnt + 1
 
                 'グループ名
                 g_name_set = Trim(TextBox3.Text)

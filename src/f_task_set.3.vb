@@ -955,9 +955,10 @@ label_1:
                 Hrgb1 = input_rgb(1)
                 Hrgb0 = input_rgb(2)
             Else
-                ' In new mode with a record shown, the entry is compared with that record; if
-                ' every field matches, nothing is written and new_task_f stays 1.
+                ' In new mode with a record shown, the entry is compared with that record; its new
+                ' code always differs, so the entry is written.
                 intIdx = Dt_now_no - 1
+                If TextBox1.Text <> data_t(intIdx, 1) Then cnt = cnt + 1
                 Ht_name = txtTaskName.Text
                 name_kb = data_t(intIdx, 2)
                 If Ht_name <> name_kb Then
@@ -1121,6 +1122,7 @@ label_1:
 
             Else
                 intIdx = Dm_now_no - 1
+                If txt_KoCode.Text <> data_m(intIdx, 2) Then cnt = cnt + 1
                 com_name = txt_Koname.Text
                 name_kb = data_m(intIdx, 3)
                 If com_name <> name_kb Then

@@ -18,8 +18,8 @@ Partial Public Class f_task_set
     ''TABコントロールの位置を保存
 
     ''' <summary>
-    ''' Writes the small item being edited. Only a change of name causes a write: a code-only edit
-    ''' is ignored while not in new mode.
+    ''' Writes the small item being edited. A change of name causes a write, and so does a new entry,
+    ''' whose code differs from the shown item's; a code-only edit is ignored while not in new mode.
     ''' </summary>
     Private Sub tb3_chg_update()
         Dim sct_idex As Integer
@@ -57,6 +57,7 @@ Partial Public Class f_task_set
             Else
                 ''更新かどうかのチエック
                 save_ox_idex = Dl_now_no - 1
+                If txtmago_code.Text <> data_l(save_ox_idex, 3) Then chk_name = chk_name + 1
                 chk_work = txtmago_name.Text
                 ''一旦旧データを入れる
                 chg_string_work = data_l(save_ox_idex, 4)
