@@ -351,7 +351,7 @@ Public Class f_task_sect
         tree_sect_text = Tree_task.SelectedNode.FullPath
         Dim sec_text As String
         sec_text = Labe_task_get(tree_sect_s)
-        m_form1.LabelText = sec_text
+        If m_form1 IsNot Nothing Then m_form1.LabelText = sec_text
         Me.Close()
     End Sub
 
