@@ -79,7 +79,7 @@ Public Class MainFormTests
     End Function
 
     <Fact>
-    Public Sub Job1_staff_combo_loads_the_day_and_the_remembered_name_comes_back()
+    Public Sub Staff_combo_loads_the_day_and_the_remembered_name_comes_back()
         Body(Sub()
                  Dim f = Open(Job(1, "9:00", "10:30", "1:30"))
                  Dim shown = Ui.Answer(Sub() f.CheckBox1.Checked = True)
@@ -102,7 +102,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub Job2_calendar_day_click_saves_on_yes_and_loads_that_day()
+    Public Sub Calendar_day_click_saves_on_yes_and_loads_that_day()
         Body(Sub()
                  Dim other = If(Today.Day = 1, Today.AddDays(1), Today.AddDays(-1))
                  Dim other_s = other.Year & "/" & other.Month.ToString("00") & "/" & other.Day.ToString("00")
@@ -128,7 +128,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub Job3_grid_entry_follows_the_start_hour_and_minute_unit_and_refuses_overlap_and_inversion()
+    Public Sub Grid_entry_follows_the_start_hour_and_minute_unit_and_refuses_overlap_and_inversion()
         Body(Sub()
                  Dim f = Pick_staff(Open("1", "8"))
                  Assert.Equal(New Object() {"", "8:00", "8:15"}, f.cmbTime.Items.Cast(Of Object).Take(3).ToArray())
@@ -159,7 +159,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub Job4_save_writes_the_rows_and_reads_them_back()
+    Public Sub Save_writes_the_rows_and_reads_them_back()
         Body(Sub()
                  Dim f = Pick_staff(Open())
                  Assert.Contains("データベースへ登録する項目がありません", Ui.Answer(Sub() f.btnsave.PerformClick()))
@@ -191,7 +191,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub Job5_delete_clears_the_row_and_its_record_leaves_the_day()
+    Public Sub Delete_clears_the_row_and_its_record_leaves_the_day()
         Body(Sub()
                  Dim f = Pick_staff(Open(Job(1, "9:00", "10:30", "1:30"), Job(2, "10:30", "12:00", "1:30", "会議")))
                  CallPrivate(f, "TextBox3_Enter", Nothing, EventArgs.Empty)
@@ -209,7 +209,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub M1_remembered_name_loads_the_day_once()
+    Public Sub Remembered_name_loads_the_day_once()
         Body(Sub()
                  Dim f = Pick_staff(Open(Job(1, "9:00", "10:30", "1:30"), Job(2, "10:30", "12:00", "1:30", "会議")))
                  f.CheckBox1.Checked = True
@@ -224,7 +224,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub M2_a_row_time_change_colours_that_row_task_box()
+    Public Sub A_row_time_change_colours_that_row_task_box()
         Body(Sub()
                  Dim f = Pick_staff(Open(Job(1, "9:00", "10:30", "1:30"), Job(2, "10:30", "12:00", "1:30", "会議")))
                  Pick(f, "TextBox2", "11:00")
@@ -238,7 +238,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub M3_a_new_end_before_a_filled_row_keeps_that_row_colour()
+    Public Sub A_new_end_before_a_filled_row_keeps_that_row_colour()
         Body(Sub()
                  Dim f = Pick_staff(Open(Job(1, "9:00", "10:30", "1:30"), Job(2, "10:30", "12:00", "1:30", "会議")))
                  CallPrivate(f, "TextBox3_Enter", Nothing, EventArgs.Empty)
@@ -273,7 +273,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub M4_a_start_after_a_row_without_end_is_refused()
+    Public Sub A_start_after_a_row_without_end_is_refused()
         Body(Sub()
                  Dim f = Pick_staff(Open(Job(1, "9:00", "10:30", "1:30")))
                  Pick(f, "TextBox2", "")
@@ -283,7 +283,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub M5_start_hour_0_offers_every_slot_to_23_30()
+    Public Sub Start_hour_0_offers_every_slot_to_23_30()
         Body(Sub()
                  Dim f = Open("0", "0")
                  Assert.Equal(49, f.cmbTime.Items.Count)
@@ -293,7 +293,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub M6_incomplete_row_error_focuses_its_task_box()
+    Public Sub Incomplete_row_error_focuses_its_task_box()
         Body(Sub()
                  Dim f = Pick_staff(Open())
                  Pick(f, "TextBox1", "9:00")
@@ -307,7 +307,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub M7_week_list_of_no_person_repeats_no_rows()
+    Public Sub Week_list_of_no_person_repeats_no_rows()
         Body(Sub()
                  Dim f = Pick_staff(Open(Job(1, "9:00", "10:30", "1:30"), Job(2, "10:30", "12:00", "1:30", "会議")))
                  f.ComboBox1.SelectedIndex = 0
@@ -318,7 +318,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub M8_a_start_after_midnight_follows_a_late_end()
+    Public Sub A_start_after_midnight_follows_a_late_end()
         Body(Sub()
                  Dim f = Pick_staff(Open())
                  Pick(f, "TextBox1", "22:30")

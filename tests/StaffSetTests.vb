@@ -133,9 +133,9 @@ Public Class StaffSetTests
         Assert.Equal(1, Records(Of tbl_allarex_grup)(TBL_grup).Count)
     End Sub
 
-    ''' <summary>S1: "&lt;" with no records left the cursor at -1 and threw, then again on close.</summary>
+    ''' <summary>"&lt;" with no records left the cursor at -1 and threw, then again on close.</summary>
     <Fact>
-    Public Sub S1_prev_with_no_records_stays_at_0()
+    Public Sub Prev_with_no_records_stays_at_0()
         NewDataFolder()
         Showing(Of f_staff_set)(Sub(f)
             For i = 0 To 1
@@ -147,9 +147,9 @@ Public Class StaffSetTests
         End Sub)
     End Sub
 
-    ''' <summary>S2: after 登録 → No, a later 登録 → Yes saved the entry as it was before the edit.</summary>
+    ''' <summary>After 登録 → No, a later 登録 → Yes saved the entry as it was before the edit.</summary>
     <Fact>
-    Public Sub S2_edit_after_declining_is_saved()
+    Public Sub Edit_after_declining_is_saved()
         NewDataFolder()
         Showing(Of f_staff_set)(Sub(f)
             For Each t In {(0, f.txtStaffName), (1, f.TextBox3)}

@@ -125,7 +125,7 @@ Public Class TaskSetTests
         Assert.Equal(2, Names()(0).Length)
     End Sub
 
-    ''' <summary>"&lt;" with no items left the position at -1 and threw, as S1 on the staff screen.</summary>
+    ''' <summary>"&lt;" with no items left the position at -1 and threw, as on the staff screen.</summary>
     <Fact>
     Public Sub Prev_with_no_items_stays_at_0()
         NewDataFolder()
@@ -138,9 +138,9 @@ Public Class TaskSetTests
         End Sub)
     End Sub
 
-    ''' <summary>T1: a new item written on paging went to the shown position + 1, over the next item.</summary>
+    ''' <summary>A new item written on paging went to the shown position + 1, over the next item.</summary>
     <Fact>
-    Public Sub T1_new_item_is_appended()
+    Public Sub New_item_is_appended()
         TwoEach()
         Showing(Of f_task_set)(Sub(f)
             For i = 0 To 2
@@ -153,9 +153,9 @@ Public Class TaskSetTests
         Assert.Equal({({"大00001", "大00002", "新"}), ({"中00010", "中00020", "新"}), ({"小00100", "小00200", "新"})}, Names())
     End Sub
 
-    ''' <summary>T2: 登録 appended the new item over what the last loaded record left in f_task / f_task_M / f_task_L.</summary>
+    ''' <summary>登録 appended the new item over what the last loaded record left in f_task / f_task_M / f_task_L.</summary>
     <Fact>
-    Public Sub T2_new_item_takes_nothing_from_the_last_record()
+    Public Sub New_item_takes_nothing_from_the_last_record()
         TwoEach()
         Showing(Of f_task_set)(Sub(f)
             For i = 0 To 2
@@ -171,9 +171,9 @@ Public Class TaskSetTests
         Assert.Equal("", Txt(Records(Of tbl_allarex_task_L)(TBL_task_l)(2).task_M_code))
     End Sub
 
-    ''' <summary>T3: after 登録 → No, a later 登録 → Yes saved the name as it was before the edit.</summary>
+    ''' <summary>After 登録 → No, a later 登録 → Yes saved the name as it was before the edit.</summary>
     <Fact>
-    Public Sub T3_edit_after_declining_is_saved()
+    Public Sub Edit_after_declining_is_saved()
         NewDataFolder()
         Showing(Of f_task_set)(Sub(f)
             For i = 0 To 2
@@ -187,9 +187,9 @@ Public Class TaskSetTests
         Assert.Equal({({"新"}), ({"新"}), ({"新"})}, Names())
     End Sub
 
-    ''' <summary>T4: after 追加 and a change of tab, 登録 saved the hidden check list instead of the shown item.</summary>
+    ''' <summary>After 追加 and a change of tab, 登録 saved the hidden check list instead of the shown item.</summary>
     <Fact>
-    Public Sub T4_tab_change_ends_the_link_choice()
+    Public Sub Tab_change_ends_the_link_choice()
         NewDataFolder()
         Put(TBL_task, Major("00001", "1", "00010"))
         Put(TBL_task_m, Middle("00010", "1", "00100"))
@@ -218,9 +218,9 @@ Public Class TaskSetTests
         Assert.Equal({({"大00001"}), ({"改名"}), ({"改名"})}, Names())
     End Sub
 
-    ''' <summary>T5: after a link save, choosing the same item again showed the old ticks.</summary>
+    ''' <summary>After a link save, choosing the same item again showed the old ticks.</summary>
     <Fact>
-    Public Sub T5_saved_links_show_when_chosen_again()
+    Public Sub Saved_links_show_when_chosen_again()
         NewDataFolder()
         Put(TBL_task, Major("00001", "1"), Major("00002", "1", "00020"))
         Put(TBL_task_m, Middle("00010", "1"), Middle("00020", "1"))
@@ -248,9 +248,9 @@ Public Class TaskSetTests
         End Sub)
     End Sub
 
-    ''' <summary>T6: after a middle item was chosen on tab 小項目設定, other majors reported no middle items.</summary>
+    ''' <summary>After a middle item was chosen on tab 小項目設定, other majors reported no middle items.</summary>
     <Fact>
-    Public Sub T6_other_majors_still_list_their_middle_items()
+    Public Sub Other_majors_still_list_their_middle_items()
         NewDataFolder()
         Put(TBL_task, Major("00001", "1", "00010"), Major("00002", "1", "00020"))
         Put(TBL_task_m, Middle("00010", "1"), Middle("00020", "1"))
@@ -264,9 +264,9 @@ Public Class TaskSetTests
         End Sub)
     End Sub
 
-    ''' <summary>T7: the structure tree showed the children of items whose 連結 flag is 2 (not linked).</summary>
+    ''' <summary>The structure tree showed the children of items whose 連結 flag is 2 (not linked).</summary>
     <Fact>
-    Public Sub T7_tree_shows_children_of_linked_items_only()
+    Public Sub Tree_shows_children_of_linked_items_only()
         NewDataFolder()
         Put(TBL_task, Major("00001", "1", "00010"), Major("00002", "2", "00010"))
         Put(TBL_task_m, Middle("00010", "2", "00100"))
@@ -278,9 +278,9 @@ Public Class TaskSetTests
         End Sub)
     End Sub
 
-    ''' <summary>T8: a new major item that differs from the shown one only in red was not written.</summary>
+    ''' <summary>A new major item that differs from the shown one only in red was not written.</summary>
     <Fact>
-    Public Sub T8_new_item_differing_in_red_is_written()
+    Public Sub New_item_differing_in_red_is_written()
         NewDataFolder()
         Dim shown = Major("00001", "2")
         shown.task_Sday = "2026/04/01" : shown.task_red = "200" : shown.task_green = "20" : shown.task_bule = "30"
