@@ -1,7 +1,6 @@
 Option Strict On
 Option Explicit On 
 
-Imports f_comon.cls_comon 
 Imports System.data.OleDb
 
 Partial Public Class f_task_set
