@@ -859,7 +859,7 @@ label_1:
         Dim M_flg_kb As String
         Dim intIdx As Integer
         Dim t_bln As Boolean
-        Dim Ht_code, Ht_name, Ht_Sday As String
+        Dim Ht_name, Ht_Sday As String
         Dim Hs_flg, Hs_M_flg As String
         Dim Hrgb2 As String
         Dim Hrgb1 As String

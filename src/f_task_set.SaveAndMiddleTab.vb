@@ -409,8 +409,7 @@ tab3_up1:
     ''Handles TabControl1.SelectedIndexChanged
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         ''TAB位置情報（0～）
-        Dim c, k As Integer
-        k = 0
+        Dim c As Integer
 
         ''タブコントロールによる処理分岐
         c = TabControl1.SelectedIndex
@@ -566,13 +565,11 @@ tab3_up1:
     ''Listビュー用
     ''Handles cmb_Ko_oya.SelectedIndexChanged
     Private Sub cmb_Ko_oya_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmb_Ko_oya.SelectedIndexChanged
-        Dim save_oya_idex_s As String
         Dim wkl As Integer
         Dim save_oya As String
         Dim w_p_work_code As String
         Dim w_p_work_name As String
         save_oya = Trim(CStr(cmb_Ko_oya.SelectedItem))
-        save_oya_idex_s = CStr(cmb_Ko_oya.SelectedIndex)
         ''大項目内容を分解する
         wkl = Len(save_oya)
         ' Combo items have the form code + "：" + name, built in cmb_task_ko. The code is taken as
@@ -652,7 +649,6 @@ tab3_up1:
             v_pl = v_pl + 1
         Next
         ''保存するデータの確認
-        Dim code_str As String = add_data_t(0, 0)
         ''中項目を更新しますか？
         If MsgBox("内容を保存しますか？", MsgBoxStyle.YesNo, Msg_titl) = vbNo Then
             Return v_cnt
