@@ -600,11 +600,9 @@ tab3_up1:
         add_data_t = New String(sect_cnt, 30) {}
         ''データをバッファへコピー
         Dim item_no As Integer
-        Dim Dm_work As String
         For i = 0 To sect_cnt - 1
             For item_no = DEF_TNO_S To 30
-                Dm_work = f_task_buf(Dt_task_sect_rcdno, CInt(def_tbl_t(item_no)))
-                add_data_t(i, CInt(def_tbl_t(item_no))) = Dm_work
+                add_data_t(i, CInt(def_tbl_t(item_no))) = f_task_buf(Dt_task_sect_rcdno, CInt(def_tbl_t(item_no)))
             Next
         Next
     End Sub
@@ -709,7 +707,6 @@ tab3_up1:
 
     ''中項目テーブル読込
     Private Function tbl_ko_load() As Integer
-        Dim return_code As Integer
 
         ''テーブル全項目読み込み
         task_M_file_load()
@@ -719,7 +716,7 @@ tab3_up1:
         End If
         ''大項目とデータをあわせる
         data_m_cnt = Dm_task_cnt
-        Return return_code
+        Return 0
     End Function
 
     Private Sub Listv_ko_hyj()
