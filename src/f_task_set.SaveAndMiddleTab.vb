@@ -356,7 +356,7 @@ tab3_up1:
                 Listv_oya.Items(j).BackColor = Color.White
             Else
                 ' Each channel must be 0-255, as FromArgb requires.
-                face_col = Color.FromArgb(Val(setu_red), Val(setu_green), Val(setu_bule))
+                face_col = Color.FromArgb(setu_red, setu_green, setu_bule)
                 Listv_oya.Items(j).BackColor = face_col
                 ''フォントの文字色を設定する
                 If setu_red < 150 Then
