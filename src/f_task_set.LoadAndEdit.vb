@@ -4,14 +4,14 @@ Partial Public Class f_task_set
     Inherits System.Windows.Forms.Form
 
     '----------------------------------------------------------------------------
-    'Name       :frm_set_p3_Load
+    'Name       :f_task_set_Load
     'Parameter  :
     'Returns    :
     'Summary    :フォーム起動処理
     '           :
     'Date       :2006.10.09
     '----------------------------------------------------------------------------
-    Private Sub frm_set_p3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub f_task_set_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         '画面タイトル(フォーム)
         Me.Text = titl_set_task
