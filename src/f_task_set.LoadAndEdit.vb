@@ -500,7 +500,7 @@ Partial Public Class f_task_set
     '----------------------------------------------------------------------------
     Private Sub get_crent_data()
         Dim intIdx As Integer
-        Dim rgb2, rgb1, rgb0, rgb_tb As String
+        Dim rgb2, rgb1, rgb0, sday_tb As String
         Dim kou_flg As Integer
 
         '行数が0の場合　・・・ 抜ける
@@ -516,9 +516,9 @@ Partial Public Class f_task_set
                 TextBox1.Text = data_t(intIdx, 1)       'コード
                 txtTaskName.Text = data_t(intIdx, 2)    '名前
                 txtsday.Text = ""
-                rgb_tb = data_t(intIdx, 3)
-                If rgb_tb <> "" Then
-                    txtsday.Text = rgb_tb
+                sday_tb = data_t(intIdx, 3)
+                If sday_tb <> "" Then
+                    txtsday.Text = sday_tb
                 End If
                 ' Only a stored 1 checks the box; 2, blank or non-numeric text (Val gives 0)
                 ' leaves it unchecked.
