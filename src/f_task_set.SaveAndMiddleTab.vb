@@ -23,11 +23,11 @@ Partial Public Class f_task_set
     ''' </summary>
     Private Sub tb3_chg_update()
         Dim sct_idex As Integer
-        Dim save_ox_idex As Integer
+        Dim intIdx As Integer
         Dim chk_work As String
         Dim chg_string_work As String
-        Dim chk_name As Integer
-        chk_name = 0
+        Dim cnt As Integer
+        cnt = 0
         ''小項目チェック 新規作成のチエック 
         If new_task_l_f = 0 Then
             ''新規でない場合
@@ -37,33 +37,33 @@ Partial Public Class f_task_set
                 Exit Sub
             End If
             ' Dl_now_no is a 1-based record position and data_l rows are 0-based.
-            save_ox_idex = Dl_now_no - 1
+            intIdx = Dl_now_no - 1
             chk_work = txtmago_name.Text
             ''一旦旧データを入れる
-            chg_string_work = data_l(save_ox_idex, 4)
+            chg_string_work = data_l(intIdx, 4)
             '''更新かどうかのチエック
             If chk_work <> chg_string_work Then
-                chk_name = chk_name + 1
+                cnt = cnt + 1
             End If
             ' For an existing entry the current record is rewritten in place.
             sct_idex = Dl_now_no
         Else
             ''新規作成のチエック
             If Dl_now_no = 0 Then
-                chk_name = chk_name + 1
+                cnt = cnt + 1
                 ' For a new entry the name is trimmed. An edit of an existing entry is compared
                 ' and saved untrimmed.
                 chk_work = Trim(txtmago_name.Text)
             Else
                 ''更新かどうかのチエック
-                save_ox_idex = Dl_now_no - 1
-                If txtmago_code.Text <> data_l(save_ox_idex, 3) Then chk_name = chk_name + 1
+                intIdx = Dl_now_no - 1
+                If txtmago_code.Text <> data_l(intIdx, 3) Then cnt = cnt + 1
                 chk_work = txtmago_name.Text
                 ''一旦旧データを入れる
-                chg_string_work = data_l(save_ox_idex, 4)
+                chg_string_work = data_l(intIdx, 4)
                 '''更新かどうかのチエック
                 If chk_work <> chg_string_work Then
-                    chk_name = chk_name + 1
+                    cnt = cnt + 1
                 End If
             End If
             ' In new mode the entry is appended after the last record. With no records it goes
@@ -71,7 +71,7 @@ Partial Public Class f_task_set
             sct_idex = Dl_last_no + 1
         End If
         ''更新データ確認
-        If chk_name <> 0 Then
+        If cnt <> 0 Then
             fileName = exfolder & TBL_task_l
             FileOpen(fileNo, fileName, OpenMode.Random, , , Len(f_task_L))
             ' The record is read first, so fields other than code and name keep their stored
