@@ -345,7 +345,7 @@ Partial Public Class f_task_set
         'Listv_oya
         '
         Me.Listv_oya.GridLines = True
-        Me.Listv_oya.Location = New System.Drawing.Point(LT_VW_X, 30)
+        Me.Listv_oya.Location = New System.Drawing.Point(LT_VW_X, LT_VW_Y)
         Me.Listv_oya.Name = "Listv_oya"
         Me.Listv_oya.Size = New System.Drawing.Size(LT_VW_W, LT_VW_H)
         Me.Listv_oya.TabIndex = 143

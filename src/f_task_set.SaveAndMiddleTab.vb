@@ -733,7 +733,7 @@ tab3_up1:
         ChkLB_ko.Enabled = False
         Label4.Text = "中項目名設定確認リスト"
         ox = LT_VW_X
-        oy = 30
+        oy = LT_VW_Y
         Listv_ko.View = View.SmallIcon
         ''サイズ設定
 
