@@ -601,7 +601,7 @@ tab3_up1:
         ''データをバッファへコピー
         Dim item_no As Integer
         For i = 0 To sect_cnt - 1
-            For item_no = DEF_TNO_S To 30
+            For item_no = DEF_TNO_S To DEF_TNO_E
                 add_data_t(i, CInt(def_tbl_t(item_no))) = f_task_buf(Dt_task_sect_rcdno, CInt(def_tbl_t(item_no)))
             Next
         Next
@@ -633,7 +633,7 @@ tab3_up1:
         ' Slots are filled in order with the codes of the ticked items, and the remaining slots
         ' are blanked. For example, 3 ticks fill slots 1-3 and clear 4-20. With no ticks, all 20
         ' are cleared. Only 20 slots exist, so ticks beyond the twentieth are not stored.
-        For chkdata = DEF_TNO_S To 30
+        For chkdata = DEF_TNO_S To DEF_TNO_E
             chk_work_tbl = def_tbl_t(chkdata)
             If v_cnt = 0 Then
                 add_data_t(0, CInt(chk_work_tbl)) = ""
