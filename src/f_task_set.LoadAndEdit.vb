@@ -622,7 +622,7 @@ label_1:
         End If
 
         '6文字超えたらループ
-        If Len(input_code) > 5 Then
+        If Len(input_code) > TASK_CODE_MAX Then
             GoTo label_1
         End If
 
@@ -656,7 +656,7 @@ label_1:
         Han_check = 1
 
         lent = Len(str_check)
-        If lent > 5 Then
+        If lent > TASK_CODE_MAX Then
             '文字数ｴﾗｰ
             Han_check = 2
             Exit Function
@@ -695,7 +695,7 @@ label_1:
         Dim kind As Integer
 
         '入力されたコードに前ゼロを付加
-        input_code = input_code.PadLeft(5, "0")
+        input_code = input_code.PadLeft(TASK_CODE_MAX, "0")
 
         ' kind matches tab_control_no: 0 major, 1 middle, 2 minor.
         kind = 0
@@ -746,7 +746,7 @@ label_1:
         Dim kind As Integer
 
         '入力されたコードに前ゼロを付加
-        input_code = input_code.PadLeft(5, "0")
+        input_code = input_code.PadLeft(TASK_CODE_MAX, "0")
 
         kind = 1
         '同じコードがないかチェック
@@ -790,7 +790,7 @@ label_1:
         Dim kind As Integer
 
         '入力されたコードに前ゼロを付加
-        input_code = input_code.PadLeft(5, "0")
+        input_code = input_code.PadLeft(TASK_CODE_MAX, "0")
 
         kind = 2
         '同じコードがないかチェック
