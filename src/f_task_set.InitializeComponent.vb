@@ -450,7 +450,7 @@ Partial Public Class f_task_set
         'ChkLB_ko
         '
         Me.ChkLB_ko.Enabled = False
-        Me.ChkLB_ko.Location = New System.Drawing.Point(LT_VW_W, 165)
+        Me.ChkLB_ko.Location = New System.Drawing.Point(420, 165)
         Me.ChkLB_ko.Name = "ChkLB_ko"
         Me.ChkLB_ko.Size = New System.Drawing.Size(365, 46)
         Me.ChkLB_ko.TabIndex = 152
@@ -460,7 +460,7 @@ Partial Public Class f_task_set
         '
         Me.Treev_ko.Enabled = False
         Me.Treev_ko.ImageIndex = -1
-        Me.Treev_ko.Location = New System.Drawing.Point(LT_VW_W, 95)
+        Me.Treev_ko.Location = New System.Drawing.Point(420, 95)
         Me.Treev_ko.Name = "Treev_ko"
         Me.Treev_ko.SelectedImageIndex = -1
         Me.Treev_ko.Size = New System.Drawing.Size(360, 50)
@@ -470,7 +470,7 @@ Partial Public Class f_task_set
         'Listv_ko
         '
         Me.Listv_ko.Enabled = False
-        Me.Listv_ko.Location = New System.Drawing.Point(LT_VW_W, 40)
+        Me.Listv_ko.Location = New System.Drawing.Point(420, 40)
         Me.Listv_ko.Name = "Listv_ko"
         Me.Listv_ko.Size = New System.Drawing.Size(360, 45)
         Me.Listv_ko.TabIndex = 151
