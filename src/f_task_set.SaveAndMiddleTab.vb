@@ -311,7 +311,7 @@ tab3_up1:
         ''表示設定用 状態表示
         Dim setu_chk_disp As String
         '' list_view用
-        Dim ko_cd, ko_name, kou_sday As String
+        Dim oya_cd, oya_name, kou_sday As String
         '' List Viewを設定します。初期設定です
         Lv = Me.Listv_oya
         Lv.View = View.Details                              '標準にする
@@ -328,8 +328,8 @@ tab3_up1:
         End If
         ''ListViewにレコードを追加
         For j = 0 To Dt_last_no - 1
-            ko_cd = data_t(j, 1) '大項目ｺｰﾄﾞ
-            ko_name = data_t(j, 2)    '大項目名
+            oya_cd = data_t(j, 1) '大項目ｺｰﾄﾞ
+            oya_name = data_t(j, 2)    '大項目名
             setu_red = Val(data_t(j, 4)) '色設定(RED)
             setu_green = Val(data_t(j, 5)) '色設定(green)
             setu_bule = Val(data_t(j, 6)) '色設定(bule)
@@ -339,8 +339,8 @@ tab3_up1:
             kou_sday = data_t(j, 3)
             ' The list was just cleared, so each new item's index equals j, and Items(j) refers to
             ' it. The second argument is an image index.
-            Listv_oya.Items.Add(ko_cd, j)
-            Listv_oya.Items(j).SubItems.Add(ko_name)
+            Listv_oya.Items.Add(oya_cd, j)
+            Listv_oya.Items(j).SubItems.Add(oya_name)
             Listv_oya.Items(j).SubItems.Add(kou_sday)
             If setu_chk_flg = 1 Then
                 Listv_oya.Items(j).SubItems.Add("あり")
