@@ -4,14 +4,14 @@ Partial Public Class f_task_set
     Inherits System.Windows.Forms.Form
 
     '----------------------------------------------------------------------------
-    'Name       :frm_set_p3_Load
+    'Name       :f_task_set_Load
     'Parameter  :
     'Returns    :
     'Summary    :フォーム起動処理
     '           :
     'Date       :2006.10.09
     '----------------------------------------------------------------------------
-    Private Sub frm_set_p3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub f_task_set_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         '画面タイトル(フォーム)
         Me.Text = titl_set_task
@@ -500,7 +500,7 @@ Partial Public Class f_task_set
     '----------------------------------------------------------------------------
     Private Sub get_crent_data()
         Dim intIdx As Integer
-        Dim rgb2, rgb1, rgb0, rgb_tb As String
+        Dim rgb2, rgb1, rgb0, sday_tb As String
         Dim kou_flg As Integer
 
         '行数が0の場合　・・・ 抜ける
@@ -516,9 +516,9 @@ Partial Public Class f_task_set
                 TextBox1.Text = data_t(intIdx, 1)       'コード
                 txtTaskName.Text = data_t(intIdx, 2)    '名前
                 txtsday.Text = ""
-                rgb_tb = data_t(intIdx, 3)
-                If rgb_tb <> "" Then
-                    txtsday.Text = rgb_tb
+                sday_tb = data_t(intIdx, 3)
+                If sday_tb <> "" Then
+                    txtsday.Text = sday_tb
                 End If
                 ' Only a stored 1 checks the box; 2, blank or non-numeric text (Val gives 0)
                 ' leaves it unchecked.
@@ -622,7 +622,7 @@ label_1:
         End If
 
         '6文字超えたらループ
-        If Len(input_code) > 5 Then
+        If Len(input_code) > TASK_CODE_MAX Then
             GoTo label_1
         End If
 
@@ -656,7 +656,7 @@ label_1:
         Han_check = 1
 
         lent = Len(str_check)
-        If lent > 5 Then
+        If lent > TASK_CODE_MAX Then
             '文字数ｴﾗｰ
             Han_check = 2
             Exit Function
@@ -695,7 +695,7 @@ label_1:
         Dim kind As Integer
 
         '入力されたコードに前ゼロを付加
-        input_code = input_code.PadLeft(5, "0")
+        input_code = input_code.PadLeft(TASK_CODE_MAX, "0")
 
         ' kind matches tab_control_no: 0 major, 1 middle, 2 minor.
         kind = 0
@@ -746,7 +746,7 @@ label_1:
         Dim kind As Integer
 
         '入力されたコードに前ゼロを付加
-        input_code = input_code.PadLeft(5, "0")
+        input_code = input_code.PadLeft(TASK_CODE_MAX, "0")
 
         kind = 1
         '同じコードがないかチェック
@@ -790,7 +790,7 @@ label_1:
         Dim kind As Integer
 
         '入力されたコードに前ゼロを付加
-        input_code = input_code.PadLeft(5, "0")
+        input_code = input_code.PadLeft(TASK_CODE_MAX, "0")
 
         kind = 2
         '同じコードがないかチェック
@@ -859,7 +859,7 @@ label_1:
         Dim M_flg_kb As String
         Dim intIdx As Integer
         Dim t_bln As Boolean
-        Dim Ht_code, Ht_name, Ht_Sday As String
+        Dim Ht_name, Ht_Sday As String
         Dim Hs_flg, Hs_M_flg As String
         Dim Hrgb2 As String
         Dim Hrgb1 As String

@@ -23,11 +23,11 @@ Partial Public Class f_task_set
     ''' </summary>
     Private Sub tb3_chg_update()
         Dim sct_idex As Integer
-        Dim save_ox_idex As Integer
+        Dim intIdx As Integer
         Dim chk_work As String
         Dim chg_string_work As String
-        Dim chk_name As Integer
-        chk_name = 0
+        Dim cnt As Integer
+        cnt = 0
         ''小項目チェック 新規作成のチエック 
         If new_task_l_f = 0 Then
             ''新規でない場合
@@ -37,33 +37,33 @@ Partial Public Class f_task_set
                 Exit Sub
             End If
             ' Dl_now_no is a 1-based record position and data_l rows are 0-based.
-            save_ox_idex = Dl_now_no - 1
+            intIdx = Dl_now_no - 1
             chk_work = txtmago_name.Text
             ''一旦旧データを入れる
-            chg_string_work = data_l(save_ox_idex, 4)
+            chg_string_work = data_l(intIdx, 4)
             '''更新かどうかのチエック
             If chk_work <> chg_string_work Then
-                chk_name = chk_name + 1
+                cnt = cnt + 1
             End If
             ' For an existing entry the current record is rewritten in place.
             sct_idex = Dl_now_no
         Else
             ''新規作成のチエック
             If Dl_now_no = 0 Then
-                chk_name = chk_name + 1
+                cnt = cnt + 1
                 ' For a new entry the name is trimmed. An edit of an existing entry is compared
                 ' and saved untrimmed.
                 chk_work = Trim(txtmago_name.Text)
             Else
                 ''更新かどうかのチエック
-                save_ox_idex = Dl_now_no - 1
-                If txtmago_code.Text <> data_l(save_ox_idex, 3) Then chk_name = chk_name + 1
+                intIdx = Dl_now_no - 1
+                If txtmago_code.Text <> data_l(intIdx, 3) Then cnt = cnt + 1
                 chk_work = txtmago_name.Text
                 ''一旦旧データを入れる
-                chg_string_work = data_l(save_ox_idex, 4)
+                chg_string_work = data_l(intIdx, 4)
                 '''更新かどうかのチエック
                 If chk_work <> chg_string_work Then
-                    chk_name = chk_name + 1
+                    cnt = cnt + 1
                 End If
             End If
             ' In new mode the entry is appended after the last record. With no records it goes
@@ -71,7 +71,7 @@ Partial Public Class f_task_set
             sct_idex = Dl_last_no + 1
         End If
         ''更新データ確認
-        If chk_name <> 0 Then
+        If cnt <> 0 Then
             fileName = exfolder & TBL_task_l
             FileOpen(fileNo, fileName, OpenMode.Random, , , Len(f_task_L))
             ' The record is read first, so fields other than code and name keep their stored
@@ -311,7 +311,7 @@ tab3_up1:
         ''表示設定用 状態表示
         Dim setu_chk_disp As String
         '' list_view用
-        Dim ko_cd, ko_name, kou_sday As String
+        Dim oya_cd, oya_name, kou_sday As String
         '' List Viewを設定します。初期設定です
         Lv = Me.Listv_oya
         Lv.View = View.Details                              '標準にする
@@ -328,8 +328,8 @@ tab3_up1:
         End If
         ''ListViewにレコードを追加
         For j = 0 To Dt_last_no - 1
-            ko_cd = data_t(j, 1) '大項目ｺｰﾄﾞ
-            ko_name = data_t(j, 2)    '大項目名
+            oya_cd = data_t(j, 1) '大項目ｺｰﾄﾞ
+            oya_name = data_t(j, 2)    '大項目名
             setu_red = Val(data_t(j, 4)) '色設定(RED)
             setu_green = Val(data_t(j, 5)) '色設定(green)
             setu_bule = Val(data_t(j, 6)) '色設定(bule)
@@ -339,8 +339,8 @@ tab3_up1:
             kou_sday = data_t(j, 3)
             ' The list was just cleared, so each new item's index equals j, and Items(j) refers to
             ' it. The second argument is an image index.
-            Listv_oya.Items.Add(ko_cd, j)
-            Listv_oya.Items(j).SubItems.Add(ko_name)
+            Listv_oya.Items.Add(oya_cd, j)
+            Listv_oya.Items(j).SubItems.Add(oya_name)
             Listv_oya.Items(j).SubItems.Add(kou_sday)
             If setu_chk_flg = 1 Then
                 Listv_oya.Items(j).SubItems.Add("あり")
@@ -356,7 +356,7 @@ tab3_up1:
                 Listv_oya.Items(j).BackColor = Color.White
             Else
                 ' Each channel must be 0-255, as FromArgb requires.
-                face_col = Color.FromArgb(Val(setu_red), Val(setu_green), Val(setu_bule))
+                face_col = Color.FromArgb(setu_red, setu_green, setu_bule)
                 Listv_oya.Items(j).BackColor = face_col
                 ''フォントの文字色を設定する
                 If setu_red < 150 Then
@@ -409,8 +409,7 @@ tab3_up1:
     ''Handles TabControl1.SelectedIndexChanged
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         ''TAB位置情報（0～）
-        Dim c, k As Integer
-        k = 0
+        Dim c As Integer
 
         ''タブコントロールによる処理分岐
         c = TabControl1.SelectedIndex
@@ -566,13 +565,11 @@ tab3_up1:
     ''Listビュー用
     ''Handles cmb_Ko_oya.SelectedIndexChanged
     Private Sub cmb_Ko_oya_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmb_Ko_oya.SelectedIndexChanged
-        Dim save_oya_idex_s As String
         Dim wkl As Integer
         Dim save_oya As String
         Dim w_p_work_code As String
         Dim w_p_work_name As String
         save_oya = Trim(CStr(cmb_Ko_oya.SelectedItem))
-        save_oya_idex_s = CStr(cmb_Ko_oya.SelectedIndex)
         ''大項目内容を分解する
         wkl = Len(save_oya)
         ' Combo items have the form code + "：" + name, built in cmb_task_ko. The code is taken as
@@ -603,11 +600,9 @@ tab3_up1:
         add_data_t = New String(sect_cnt, 30) {}
         ''データをバッファへコピー
         Dim item_no As Integer
-        Dim Dm_work As String
         For i = 0 To sect_cnt - 1
-            For item_no = DEF_TNO_S To 30
-                Dm_work = f_task_buf(Dt_task_sect_rcdno, CInt(def_tbl_t(item_no)))
-                add_data_t(i, CInt(def_tbl_t(item_no))) = Dm_work
+            For item_no = DEF_TNO_S To DEF_TNO_E
+                add_data_t(i, CInt(def_tbl_t(item_no))) = f_task_buf(Dt_task_sect_rcdno, CInt(def_tbl_t(item_no)))
             Next
         Next
     End Sub
@@ -638,7 +633,7 @@ tab3_up1:
         ' Slots are filled in order with the codes of the ticked items, and the remaining slots
         ' are blanked. For example, 3 ticks fill slots 1-3 and clear 4-20. With no ticks, all 20
         ' are cleared. Only 20 slots exist, so ticks beyond the twentieth are not stored.
-        For chkdata = DEF_TNO_S To 30
+        For chkdata = DEF_TNO_S To DEF_TNO_E
             chk_work_tbl = def_tbl_t(chkdata)
             If v_cnt = 0 Then
                 add_data_t(0, CInt(chk_work_tbl)) = ""
@@ -652,7 +647,6 @@ tab3_up1:
             v_pl = v_pl + 1
         Next
         ''保存するデータの確認
-        Dim code_str As String = add_data_t(0, 0)
         ''中項目を更新しますか？
         If MsgBox("内容を保存しますか？", MsgBoxStyle.YesNo, Msg_titl) = vbNo Then
             Return v_cnt
@@ -713,7 +707,6 @@ tab3_up1:
 
     ''中項目テーブル読込
     Private Function tbl_ko_load() As Integer
-        Dim return_code As Integer
 
         ''テーブル全項目読み込み
         task_M_file_load()
@@ -723,7 +716,7 @@ tab3_up1:
         End If
         ''大項目とデータをあわせる
         data_m_cnt = Dm_task_cnt
-        Return return_code
+        Return 0
     End Function
 
     Private Sub Listv_ko_hyj()
@@ -740,7 +733,7 @@ tab3_up1:
         ChkLB_ko.Enabled = False
         Label4.Text = "中項目名設定確認リスト"
         ox = LT_VW_X
-        oy = 30
+        oy = LT_VW_Y
         Listv_ko.View = View.SmallIcon
         ''サイズ設定
 
