@@ -483,7 +483,7 @@ Partial Public Class Nipou_F_p3
 	''' Cancel is never set, so the form always closes. Changes are saved first only when
 	''' ChgData_chk returns 1.
 	''' </summary>
-	Private Sub frmNipou_B_p4_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+	Private Sub Nipou_F_p3_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 		Dim iii As Integer
 		iii = ChgData_chk()
 
