@@ -4,7 +4,6 @@ Partial Public Class Nipou_F_p3
     Private Const DEF_TNO_S As Integer = 11
     Private Const DEF_TNO_E As Integer = 30
 
-    Private Const C_NAME As Integer = 50
     Private Const CMB_1_XPOINT_E As Integer = 65
 
     '保存処理　追加時にもインデックスとして使用
@@ -14,8 +13,8 @@ Partial Public Class Nipou_F_p3
         cmbTime.Visible = False
         slct_t_idx = 4
         ' Each row spans seven box numbers: start at 7 × row, end at 7 × row + 1 and task at 7 ×
-        ' row + 2. DEF_TNO_E is 30 = 7 × 4 + 2, the task box of row 4.
-        sect_txt_task = DEF_TNO_E
+        ' row + 2.
+        sect_txt_task = 30
 
         Call task_slct_color(sect_txt_task)
     End Sub
@@ -169,8 +168,7 @@ Partial Public Class Nipou_F_p3
 
     Private Sub TextBox51_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox51.Click
         Dim rtn As Integer
-        ' C_NAME is 50, which equals 7 × 7 + 1, the end box number of row 7.
-        select_textno = C_NAME
+        select_textno = 50
         Call slct_index_set(1, 7)
 
         rtn = slct_etime_chk(slct_indx)
@@ -181,7 +179,7 @@ Partial Public Class Nipou_F_p3
 
     Private Sub TextBox51_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox51.Enter
         Dim rtn As Integer
-        select_textno = C_NAME
+        select_textno = 50
         Call slct_index_set(1, 7)
 
         rtn = slct_etime_chk(slct_indx)
@@ -297,8 +295,7 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox66_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox66.Enter
         cmbTime.Visible = False
         slct_t_idx = 9
-        ' CMB_1_XPOINT_E is 65 here, which equals 7 × 9 + 2, the task box number of row 9.
-        SECT_TXT_TASK = CMB_1_XPOINT_E
+        SECT_TXT_TASK = 65
         Call task_slct_color(SECT_TXT_TASK)
     End Sub
 
@@ -362,8 +359,7 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox78_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox78.Click
         Dim rtn As Integer
         select_textno = 77
-        ' DEF_TNO_S is 11, the row of this start box.
-        Call slct_index_set(0, DEF_TNO_S)
+        Call slct_index_set(0, 11)
 
         rtn = slct_stime_chk(slct_indx)
         Call cmb_time_hyj(10, 340)
@@ -372,7 +368,7 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox78_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox78.Enter
         Dim rtn As Integer
         select_textno = 77
-        Call slct_index_set(0, DEF_TNO_S)
+        Call slct_index_set(0, 11)
 
         rtn = slct_stime_chk(slct_indx)
         Call cmb_time_hyj(10, 340)
@@ -381,7 +377,7 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox79_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox79.Click
         Dim rtn As Integer
         select_textno = 78
-        Call slct_index_set(1, DEF_TNO_S)
+        Call slct_index_set(1, 11)
 
         rtn = slct_etime_chk(slct_indx)
         If rtn <> 1 Then
@@ -392,7 +388,7 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox79_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox79.Enter
         Dim rtn As Integer
         select_textno = 78
-        Call slct_index_set(1, DEF_TNO_S)
+        Call slct_index_set(1, 11)
 
         rtn = slct_etime_chk(slct_indx)
         If rtn <> 1 Then
@@ -402,8 +398,7 @@ Partial Public Class Nipou_F_p3
 
     Private Sub TextBox80_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox80.Enter
         cmbTime.Visible = False
-        ' DEF_TNO_S is 11, the row number of this task box.
-        slct_t_idx = DEF_TNO_S
+        slct_t_idx = 11
         SECT_TXT_TASK = 79
         Call task_slct_color(SECT_TXT_TASK)
     End Sub
