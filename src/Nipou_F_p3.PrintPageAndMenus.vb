@@ -543,9 +543,7 @@ Partial Public Class Nipou_F_p3
 					sect_job_buf(o, 8) = job_buf(p_cnt, 8)
 					sect_job_buf(o, 9) = job_buf(p_cnt, 9)
 					sect_job_buf(o, 10) = job_buf(p_cnt, 10)
-					' With DEF_TNO_S at 11, fields 0 to 17 are copied and fields 18 and above are
-					' not.
-					sect_job_buf(o, DEF_TNO_S) = job_buf(p_cnt, DEF_TNO_S)
+					sect_job_buf(o, 11) = job_buf(p_cnt, 11)
 					sect_job_buf(o, 17) = job_buf(p_cnt, 17)
 
 					sect_job_buf(o, 12) = job_buf(p_cnt, 12)
@@ -677,7 +675,7 @@ Partial Public Class Nipou_F_p3
 						w_SCname = sect_job_buf(i, 7)
 						w_Sjikan = sect_job_buf(i, 9)
 						w_BCname = sect_job_buf(i, 10)
-						w_Bctime = sect_job_buf(i, DEF_TNO_S)
+						w_Bctime = sect_job_buf(i, 11)
 						w_Ectime = sect_job_buf(i, 12)
 						w_item13 = sect_job_buf(i, 13)
 						w_MCname = sect_job_buf(i, 14)

@@ -265,15 +265,13 @@ Partial Public Class Nipou_F_p3
         update_buf(idx, 7) = slct_t_buf(idx, 1)
         update_buf(idx, 9) = slct_s_buf(idx, 1)
         update_buf(idx, 10) = slct_e_buf(idx, 1)
-        ' DEF_TNO_S and MAX_LINE are also used as column numbers 11 and 16. Changing MAX_LINE
-        ' would move the column that is copied here and in the Data_set_* routines.
-        update_buf(idx, DEF_TNO_S) = Idata_dmybuf(idx, DEF_TNO_S)
+        update_buf(idx, 11) = Idata_dmybuf(idx, 11)
         update_buf(idx, 17) = Idata_dmybuf(idx, 17)
         update_buf(idx, 12) = Idata_dmybuf(idx, 12)
         update_buf(idx, 13) = Idata_dmybuf(idx, 13)
         update_buf(idx, 14) = Idata_dmybuf(idx, 14)
         update_buf(idx, 15) = Idata_dmybuf(idx, 15)
-        update_buf(idx, MAX_LINE) = Idata_dmybuf(idx, MAX_LINE)
+        update_buf(idx, 16) = Idata_dmybuf(idx, 16)
     End Sub
 	'
 	Private Sub Database_set()
@@ -417,13 +415,13 @@ Partial Public Class Nipou_F_p3
 		f_job.inp_day = update_buf(i, 8)
         f_job.inp_stime = update_buf(i, 9)
         f_job.inp_etime = update_buf(i, 10)
-        f_job.inp_time = update_buf(i, DEF_TNO_S)
+        f_job.inp_time = update_buf(i, 11)
         f_job.inp_memo_f = update_buf(i, 17)
 		f_job.inp_memo = update_buf(i, 12)
         f_job.task_M_code = update_buf(i, 13)
         f_job.task_M_name = update_buf(i, 14)
         f_job.task_L_code = update_buf(i, 15)
-        f_job.task_L_name = update_buf(i, MAX_LINE)
+        f_job.task_L_name = update_buf(i, 16)
         '
 		FilePut(fileNo, f_job, DB_job_cnt + 1)
 		'
@@ -451,12 +449,12 @@ Partial Public Class Nipou_F_p3
 		f_job.inp_day = update_buf(i, 8)
 		f_job.inp_stime = update_buf(i, 9)
 		f_job.inp_etime = update_buf(i, 10)
-        f_job.inp_time = update_buf(i, DEF_TNO_S)
+        f_job.inp_time = update_buf(i, 11)
         '
         f_job.task_M_code = update_buf(i, 13)
         f_job.task_M_name = update_buf(i, 14)
         f_job.task_L_code = update_buf(i, 15)
-        f_job.task_L_name = update_buf(i, MAX_LINE)
+        f_job.task_L_name = update_buf(i, 16)
         '
         f_job.inp_memo_f = update_buf(i, 17)
         f_job.inp_memo = update_buf(i, 12)
@@ -486,12 +484,12 @@ Partial Public Class Nipou_F_p3
 		f_job.inp_day = ""
 		f_job.inp_stime = update_buf(idx, 9)
 		f_job.inp_etime = update_buf(idx, 10)
-        f_job.inp_time = update_buf(idx, DEF_TNO_S)
+        f_job.inp_time = update_buf(idx, 11)
         '
         f_job.task_M_code = update_buf(idx, 13)
         f_job.task_M_name = update_buf(idx, 14)
         f_job.task_L_code = update_buf(idx, 15)
-        f_job.task_L_name = update_buf(idx, MAX_LINE)
+        f_job.task_L_name = update_buf(idx, 16)
         '
         f_job.inp_memo_f = update_buf(idx, 17)
         f_job.inp_memo = update_buf(idx, 12)
