@@ -17,9 +17,6 @@ Partial Public Class Nipou_F_p3
 
 		Dim blackBrush As Brush
 
-		'フォントの作成
-		Dim Gfont As New Font("ＭＳ ゴシック", 9)
-
 		'ブラシの作成
 		blackBrush = Brushes.Black '黒
 
@@ -29,7 +26,7 @@ Partial Public Class Nipou_F_p3
 		Dim lineX() As Integer
 		Dim bufX() As Integer
 
-		Dim Gfont1, Gfont2, Gfont3, Gfont4, Gfont5, Gfont6 As Font
+		Dim Gfont2, Gfont3, Gfont5 As Font
 
 		'Graphicsオブジェクトを取得する
 		g = e.Graphics
@@ -37,17 +34,9 @@ Partial Public Class Nipou_F_p3
 		'単位をmmに設定する
 		g.PageUnit = GraphicsUnit.Millimeter
 
-		'フォントの作成
-		Gfont1 = New Font("ＭＳ ゴシック", 20) '大きなフォント
-
 		Dim wYear, w_month, w_day As String
 
 		Dim tmp As String
-
-		Dim PrintWidth As Integer = PictureBox8.Width
-		Dim PrinrHeight As Integer = PictureBox8.Height
-		PrintWidth = PrintWidth * 0.5
-		PrinrHeight = PrinrHeight * 0.5
 
 		'フォントの作成
 		Gfont2 = New Font("ＭＳ ゴシック", 12)
@@ -125,8 +114,6 @@ Partial Public Class Nipou_F_p3
 		bufX(6) = 185
 		bufX(7) = 230
 
-		Gfont6 = New Font("ＭＳ ゴシック", 6)
-
 		tmp = "日付"
 		g.DrawString(tmp, Gfont3, blackBrush, bufX(0), 31)
 		g.DrawString(Label7.Text, Gfont3, blackBrush, bufX(1), 31)
@@ -160,8 +147,6 @@ Partial Public Class Nipou_F_p3
 		g.DrawString(w_toS, Gfont3, blackBrush, iX, iY)
 
 		Gfont5 = New Font("ＭＳ ゴシック", 6)
-
-		Gfont4 = New Font("ＭＳ ゴシック", 5)
 
 		textboxArray = GetControlArrayByName(Me, "TextBox")
 
@@ -254,7 +239,7 @@ Partial Public Class Nipou_F_p3
 		' The pens and fonts made for this page are released with it.
 		blackPen.Dispose()
 		blackPen2.Dispose()
-		For Each f As Font In {Gfont, Gfont1, Gfont2, Gfont3, Gfont4, Gfont5, Gfont6}
+		For Each f As Font In {Gfont2, Gfont3, Gfont5}
 			f.Dispose()
 		Next
 	End Sub
@@ -371,7 +356,6 @@ Partial Public Class Nipou_F_p3
 
 	Sub export_make()
 		Dim filename, dir_path, file_path, w_nempi, w_tukei, w_hizuke, w_year, w_month As String
-		Dim di As System.IO.DirectoryInfo
 
 		'作成日時
 		w_year = Today.Year
@@ -402,7 +386,7 @@ Partial Public Class Nipou_F_p3
 		'フォルダ有無チェック
 		If System.IO.Directory.Exists(dir_path) = False Then
 			'無ければフォルダ作成
-			di = System.IO.Directory.CreateDirectory(dir_path)
+			System.IO.Directory.CreateDirectory(dir_path)
 		End If
 
 		Dim w_str As String
@@ -410,9 +394,8 @@ Partial Public Class Nipou_F_p3
 		' False overwrites the file. The text is written in Shift-JIS rather than the UTF-8
 		' default of StreamWriter.
 		Dim file As New System.IO.StreamWriter(file_path, False, System.Text.Encoding.GetEncoding("Shift-JIS"))
-		Dim juguncnt, w_msgcnt As Integer
-		' w_msgcnt is never assigned, so the loop starts at 0 and writes every record.
-		For juguncnt = w_msgcnt To DB_job_cnt - 1
+		Dim juguncnt As Integer
+		For juguncnt = 0 To DB_job_cnt - 1
 
 			'入力日
 			w_str = job_buf(juguncnt, 8) & ","
@@ -565,8 +548,6 @@ Partial Public Class Nipou_F_p3
 		Dim tab_no As Integer
 
 
-		tab_no = 0
-
 		tab_no = TabControl1.SelectedIndex
 		tab_control_no = tab_no
 
@@ -614,15 +595,14 @@ Partial Public Class Nipou_F_p3
 
 	End Sub
 	Private Sub tab1_list_View_hyj()
-		Dim w_staff, w_taskname As String
+		Dim w_staff As String
 		Dim wkdate As String
 		Dim d1 As String
 		Dim i, j, k As Integer
-		Dim w_Bctime, w_Ectime, w_BCname, w_SCname, w_Sjikan, w_pj_cmt As String
-		Dim w_item13, w_MCname, kyo_rs As String
+		Dim w_Bctime, w_Ectime, w_BCname, w_SCname, w_Sjikan As String
+		Dim w_MCname, kyo_rs As String
 
 		w_staff = Slct_Name(0, 0)
-		w_taskname = Slct_Name(0, 1)
 
 		'1.表示するデータを読み込む
 		Call job_data_read()
@@ -677,9 +657,7 @@ Partial Public Class Nipou_F_p3
 						w_BCname = sect_job_buf(i, 10)
 						w_Bctime = sect_job_buf(i, 11)
 						w_Ectime = sect_job_buf(i, 12)
-						w_item13 = sect_job_buf(i, 13)
 						w_MCname = sect_job_buf(i, 14)
-						w_pj_cmt = sect_job_buf(i, 15)
 						kyo_rs = sect_job_buf(i, 16)
 						' Only a day's first row shows the date; later rows of that day leave it
 						' blank.

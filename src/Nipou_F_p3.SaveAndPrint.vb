@@ -19,7 +19,7 @@ Partial Public Class Nipou_F_p3
         Dim mx_s As String
         Dim ims, imt, ime As String
         Dim c1, C2, c3 As String
-        Dim imst, imet As Integer
+        Dim imst As Integer
         '
         idx = 0
         Do  '念の為一応
@@ -92,7 +92,6 @@ Partial Public Class Nipou_F_p3
             ' it refreshes them from the memo text box.
             Call memo_set(idx)
             dmyt_name = Idata_dmybuf(idx, 12)
-            imet = Val(Idata_dmybuf(idx, 17))
             '
             If imst <> 0 Then
                 If dmyt_name = "" Then
@@ -400,10 +399,8 @@ Partial Public Class Nipou_F_p3
 	End Sub
 	'
 	Public Sub Data_set_new(ByVal i As Integer)
-        Dim cnt As Integer
 		fileName = exfolder & TBL_job
 		FileOpen(fileNo, fileName, OpenMode.Random, OpenAccess.Default, OpenShare.Default, Len(f_job))
-        cnt = LOF(fileNo) \ Len(f_job)
 		' The job number is job_rcd_cnt + 1, but the record is put at position DB_job_cnt + 1,
 		' just past the current record count.
 		f_job.job_no = job_rcd_cnt + 1
@@ -436,8 +433,6 @@ Partial Public Class Nipou_F_p3
 	End Sub
 	'
 	Public Sub Data_set_chg(ByVal i As Integer)
-        Dim job_no As Integer
-        job_no = Val(update_buf(i, 2))
 		fileName = exfolder & TBL_job
 		FileOpen(fileNo, fileName, OpenMode.Random, OpenAccess.Default, OpenShare.Default, Len(f_job))
         f_job.job_no = update_buf(i, 2)
@@ -469,8 +464,7 @@ Partial Public Class Nipou_F_p3
 	'
 	Public Sub Data_set_del(ByVal idx As Integer)
         Dim j As Integer
-        Dim job_no As Integer
-        job_no = Val(update_buf(idx, 2))      'ファイルポインタはjobno.
+        'ファイルポインタはjobno.
 		fileName = exfolder & TBL_job
 		FileOpen(fileNo, fileName, OpenMode.Random, OpenAccess.Default, OpenShare.Default, Len(f_job))
 		f_job.job_no = update_buf(idx, 2)
@@ -554,15 +548,12 @@ Partial Public Class Nipou_F_p3
         ' through a plain one.
         PrintDocument1.PrintController = New StandardPrintController
         Try
-            Dim ps As New PageSettings()
             Dim myPaperKind As Drawing.Printing.PaperKind = PaperKind.A4
-            Dim myPaperSizeSpecified As Boolean = False
             ' Unlike the preview, printing goes ahead even when no A4 size is found. The page then
             ' keeps whatever paper size it already had.
             For Each kk As PaperSize In PrintDocument1.PrinterSettings.PaperSizes
                 If kk.Kind = myPaperKind Then
                     PrintDocument1.DefaultPageSettings.PaperSize = kk
-                    myPaperSizeSpecified = True
                 End If
             Next
             '
