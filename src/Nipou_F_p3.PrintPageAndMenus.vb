@@ -599,8 +599,8 @@ Partial Public Class Nipou_F_p3
 		Dim wkdate As String
 		Dim d1 As String
 		Dim i, j, k As Integer
-		Dim w_Bctime, w_Ectime, w_BCname, w_SCname, w_Sjikan As String
-		Dim w_MCname, kyo_rs As String
+		Dim w_Bctime, w_memo, w_Ejikan, w_SCname, w_Sjikan As String
+		Dim w_MCname, w_LCname As String
 
 		w_staff = Slct_Name(0, 0)
 
@@ -654,11 +654,11 @@ Partial Public Class Nipou_F_p3
 					For i = 0 To sect_job_cnt - 1
 						w_SCname = sect_job_buf(i, 7)
 						w_Sjikan = sect_job_buf(i, 9)
-						w_BCname = sect_job_buf(i, 10)
+						w_Ejikan = sect_job_buf(i, 10)
 						w_Bctime = sect_job_buf(i, 11)
-						w_Ectime = sect_job_buf(i, 12)
+						w_memo = sect_job_buf(i, 12)
 						w_MCname = sect_job_buf(i, 14)
-						kyo_rs = sect_job_buf(i, 16)
+						w_LCname = sect_job_buf(i, 16)
 						' Only a day's first row shows the date; later rows of that day leave it
 						' blank.
 						If wkdate = "" Then
@@ -672,13 +672,13 @@ Partial Public Class Nipou_F_p3
 
 						' Subitems take fields 9, 10, 7, 14, 16, 11 and 12, in that order.
 						ListView1.Items(j).SubItems.Add(w_Sjikan)
-						ListView1.Items(j).SubItems.Add(w_BCname)
+						ListView1.Items(j).SubItems.Add(w_Ejikan)
 						ListView1.Items(j).SubItems.Add(w_SCname)
 						ListView1.Items(j).SubItems.Add(w_MCname)
-						ListView1.Items(j).SubItems.Add(kyo_rs)
+						ListView1.Items(j).SubItems.Add(w_LCname)
 
 						ListView1.Items(j).SubItems.Add(w_Bctime)
-						ListView1.Items(j).SubItems.Add(w_Ectime)
+						ListView1.Items(j).SubItems.Add(w_memo)
 
 						' j is the index of the next item. The list was cleared first, so Items(j)
 						' is always the row just added.
