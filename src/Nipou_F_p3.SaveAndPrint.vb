@@ -14,7 +14,7 @@ Partial Public Class Nipou_F_p3
 	'
     Public Sub update_data_chk()
         Dim idx As Integer
-        Dim dmy_s2, dmy_s4, dmyt_name As String
+        Dim dmy_s2, dmy_s4, dmy_memo As String
         Dim inp_mode, end_chg, s_chg, memo_chg As Integer
         Dim mx_s As String
         Dim ims, imt, ime As String
@@ -91,20 +91,20 @@ Partial Public Class Nipou_F_p3
             ' memo_set must run before columns 12 and 17 of Idata_dmybuf are read below, because
             ' it refreshes them from the memo text box.
             Call memo_set(idx)
-            dmyt_name = Idata_dmybuf(idx, 12)
+            dmy_memo = Idata_dmybuf(idx, 12)
             '
             If imst <> 0 Then
-                If dmyt_name = "" Then
+                If dmy_memo = "" Then
                     memo_chg = 3
                 Else
-                    If imt = dmyt_name Then
+                    If imt = dmy_memo Then
                         memo_chg = 4
                     Else
                         memo_chg = 2
                     End If
                 End If
             Else
-                If dmyt_name = "" Then
+                If dmy_memo = "" Then
                     memo_chg = 0
                 Else
                     memo_chg = 1
