@@ -87,7 +87,7 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox38_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox38.Enter
         cmbTime.Visible = False
         slct_t_idx = 5
-        SECT_TXT_TASK = 37
+        sect_txt_task = 37
         Call task_slct_color(sect_txt_task)
     End Sub
 
@@ -139,8 +139,8 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox45_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox45.Enter
         cmbTime.Visible = False
         slct_t_idx = 6
-        SECT_TXT_TASK = 44
-        Call task_slct_color(SECT_TXT_TASK)
+        sect_txt_task = 44
+        Call task_slct_color(sect_txt_task)
     End Sub
 
     Private Sub TextBox49_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox49.Enter
@@ -191,8 +191,8 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox52_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox52.Enter
         cmbTime.Visible = False
         slct_t_idx = 7
-        SECT_TXT_TASK = 51
-        Call task_slct_color(SECT_TXT_TASK)
+        sect_txt_task = 51
+        Call task_slct_color(sect_txt_task)
     End Sub
 
     Private Sub TextBox56_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox56.Enter
@@ -243,8 +243,8 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox59_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox59.Enter
         cmbTime.Visible = False
         slct_t_idx = 8
-        SECT_TXT_TASK = 58
-        Call task_slct_color(SECT_TXT_TASK)
+        sect_txt_task = 58
+        Call task_slct_color(sect_txt_task)
     End Sub
 
     Private Sub TextBox63_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox63.Enter
@@ -295,8 +295,8 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox66_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox66.Enter
         cmbTime.Visible = False
         slct_t_idx = 9
-        SECT_TXT_TASK = 65
-        Call task_slct_color(SECT_TXT_TASK)
+        sect_txt_task = 65
+        Call task_slct_color(sect_txt_task)
     End Sub
 
     Private Sub TextBox70_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox70.Enter
@@ -347,8 +347,8 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox73_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox73.Enter
         cmbTime.Visible = False
         slct_t_idx = 10
-        SECT_TXT_TASK = 72
-        Call task_slct_color(SECT_TXT_TASK)
+        sect_txt_task = 72
+        Call task_slct_color(sect_txt_task)
     End Sub
 
     Private Sub TextBox77_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox77.Enter
@@ -399,8 +399,8 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox80_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox80.Enter
         cmbTime.Visible = False
         slct_t_idx = 11
-        SECT_TXT_TASK = 79
-        Call task_slct_color(SECT_TXT_TASK)
+        sect_txt_task = 79
+        Call task_slct_color(sect_txt_task)
     End Sub
 
     Private Sub TextBox84_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox84.Enter
@@ -451,8 +451,8 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox87_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox87.Enter
         cmbTime.Visible = False
         slct_t_idx = 12
-        SECT_TXT_TASK = 86
-        Call task_slct_color(SECT_TXT_TASK)
+        sect_txt_task = 86
+        Call task_slct_color(sect_txt_task)
     End Sub
 
     Private Sub TextBox91_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox91.Enter
@@ -503,8 +503,8 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox94_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox94.Enter
         cmbTime.Visible = False
         slct_t_idx = 13
-        SECT_TXT_TASK = 93
-        Call task_slct_color(SECT_TXT_TASK)
+        sect_txt_task = 93
+        Call task_slct_color(sect_txt_task)
     End Sub
 
     Private Sub TextBox98_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox98.Enter
@@ -555,8 +555,8 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox101_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox101.Enter
         cmbTime.Visible = False
         slct_t_idx = 14
-        SECT_TXT_TASK = 100
-        Call task_slct_color(SECT_TXT_TASK)
+        sect_txt_task = 100
+        Call task_slct_color(sect_txt_task)
     End Sub
 
     Private Sub TextBox105_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox105.Enter
@@ -607,8 +607,8 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox108_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox108.Enter
         cmbTime.Visible = False
         slct_t_idx = 15
-        SECT_TXT_TASK = 107
-        Call task_slct_color(SECT_TXT_TASK)
+        sect_txt_task = 107
+        Call task_slct_color(sect_txt_task)
     End Sub
 
     Private Sub TextBox112_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox112.Enter
@@ -696,9 +696,8 @@ Partial Public Class Nipou_F_p3
         Next i
 
         ' Moving focus back to the row's task box runs that box's Enter handler again, so
-        ' slct_t_idx and the highlight stay on the same row after the clear. SECT_TXT_TASK and
-        ' sect_txt_task are one field, since Visual Basic names ignore case.
-        textboxArray(SECT_TXT_TASK).Select()
+        ' slct_t_idx and the highlight stay on the same row after the clear.
+        textboxArray(sect_txt_task).Select()
 
     End Sub
     Private Sub btnsave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnsave.Click
