@@ -17,9 +17,6 @@ Partial Public Class Nipou_F_p3
 
 		Dim blackBrush As Brush
 
-		'フォントの作成
-		Dim Gfont As New Font("ＭＳ ゴシック", 9)
-
 		'ブラシの作成
 		blackBrush = Brushes.Black '黒
 
@@ -29,7 +26,7 @@ Partial Public Class Nipou_F_p3
 		Dim lineX() As Integer
 		Dim bufX() As Integer
 
-		Dim Gfont1, Gfont2, Gfont3, Gfont4, Gfont5, Gfont6 As Font
+		Dim Gfont2, Gfont3, Gfont5 As Font
 
 		'Graphicsオブジェクトを取得する
 		g = e.Graphics
@@ -37,17 +34,9 @@ Partial Public Class Nipou_F_p3
 		'単位をmmに設定する
 		g.PageUnit = GraphicsUnit.Millimeter
 
-		'フォントの作成
-		Gfont1 = New Font("ＭＳ ゴシック", 20) '大きなフォント
-
 		Dim wYear, w_month, w_day As String
 
 		Dim tmp As String
-
-		Dim PrintWidth As Integer = PictureBox8.Width
-		Dim PrinrHeight As Integer = PictureBox8.Height
-		PrintWidth = PrintWidth * 0.5
-		PrinrHeight = PrinrHeight * 0.5
 
 		'フォントの作成
 		Gfont2 = New Font("ＭＳ ゴシック", 12)
@@ -125,8 +114,6 @@ Partial Public Class Nipou_F_p3
 		bufX(6) = 185
 		bufX(7) = 230
 
-		Gfont6 = New Font("ＭＳ ゴシック", 6)
-
 		tmp = "日付"
 		g.DrawString(tmp, Gfont3, blackBrush, bufX(0), 31)
 		g.DrawString(Label7.Text, Gfont3, blackBrush, bufX(1), 31)
@@ -160,8 +147,6 @@ Partial Public Class Nipou_F_p3
 		g.DrawString(w_toS, Gfont3, blackBrush, iX, iY)
 
 		Gfont5 = New Font("ＭＳ ゴシック", 6)
-
-		Gfont4 = New Font("ＭＳ ゴシック", 5)
 
 		textboxArray = GetControlArrayByName(Me, "TextBox")
 
@@ -254,7 +239,7 @@ Partial Public Class Nipou_F_p3
 		' The pens and fonts made for this page are released with it.
 		blackPen.Dispose()
 		blackPen2.Dispose()
-		For Each f As Font In {Gfont, Gfont1, Gfont2, Gfont3, Gfont4, Gfont5, Gfont6}
+		For Each f As Font In {Gfont2, Gfont3, Gfont5}
 			f.Dispose()
 		Next
 	End Sub
@@ -371,7 +356,6 @@ Partial Public Class Nipou_F_p3
 
 	Sub export_make()
 		Dim filename, dir_path, file_path, w_nempi, w_tukei, w_hizuke, w_year, w_month As String
-		Dim di As System.IO.DirectoryInfo
 
 		'作成日時
 		w_year = Today.Year
@@ -402,7 +386,7 @@ Partial Public Class Nipou_F_p3
 		'フォルダ有無チェック
 		If System.IO.Directory.Exists(dir_path) = False Then
 			'無ければフォルダ作成
-			di = System.IO.Directory.CreateDirectory(dir_path)
+			System.IO.Directory.CreateDirectory(dir_path)
 		End If
 
 		Dim w_str As String
@@ -410,9 +394,8 @@ Partial Public Class Nipou_F_p3
 		' False overwrites the file. The text is written in Shift-JIS rather than the UTF-8
 		' default of StreamWriter.
 		Dim file As New System.IO.StreamWriter(file_path, False, System.Text.Encoding.GetEncoding("Shift-JIS"))
-		Dim juguncnt, w_msgcnt As Integer
-		' w_msgcnt is never assigned, so the loop starts at 0 and writes every record.
-		For juguncnt = w_msgcnt To DB_job_cnt - 1
+		Dim juguncnt As Integer
+		For juguncnt = 0 To DB_job_cnt - 1
 
 			'入力日
 			w_str = job_buf(juguncnt, 8) & ","
@@ -483,7 +466,7 @@ Partial Public Class Nipou_F_p3
 	''' Cancel is never set, so the form always closes. Changes are saved first only when
 	''' ChgData_chk returns 1.
 	''' </summary>
-	Private Sub frmNipou_B_p4_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+	Private Sub Nipou_F_p3_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 		Dim iii As Integer
 		iii = ChgData_chk()
 
@@ -543,9 +526,7 @@ Partial Public Class Nipou_F_p3
 					sect_job_buf(o, 8) = job_buf(p_cnt, 8)
 					sect_job_buf(o, 9) = job_buf(p_cnt, 9)
 					sect_job_buf(o, 10) = job_buf(p_cnt, 10)
-					' With DEF_TNO_S at 11, fields 0 to 17 are copied and fields 18 and above are
-					' not.
-					sect_job_buf(o, DEF_TNO_S) = job_buf(p_cnt, DEF_TNO_S)
+					sect_job_buf(o, 11) = job_buf(p_cnt, 11)
 					sect_job_buf(o, 17) = job_buf(p_cnt, 17)
 
 					sect_job_buf(o, 12) = job_buf(p_cnt, 12)
@@ -566,8 +547,6 @@ Partial Public Class Nipou_F_p3
 	Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
 		Dim tab_no As Integer
 
-
-		tab_no = 0
 
 		tab_no = TabControl1.SelectedIndex
 		tab_control_no = tab_no
@@ -616,15 +595,14 @@ Partial Public Class Nipou_F_p3
 
 	End Sub
 	Private Sub tab1_list_View_hyj()
-		Dim w_staff, w_taskname As String
+		Dim w_staff As String
 		Dim wkdate As String
 		Dim d1 As String
 		Dim i, j, k As Integer
-		Dim w_Bctime, w_Ectime, w_BCname, w_SCname, w_Sjikan, w_pj_cmt As String
-		Dim w_item13, w_MCname, kyo_rs As String
+		Dim w_Bctime, w_memo, w_Ejikan, w_SCname, w_Sjikan As String
+		Dim w_MCname, w_LCname As String
 
 		w_staff = Slct_Name(0, 0)
-		w_taskname = Slct_Name(0, 1)
 
 		'1.表示するデータを読み込む
 		Call job_data_read()
@@ -676,13 +654,11 @@ Partial Public Class Nipou_F_p3
 					For i = 0 To sect_job_cnt - 1
 						w_SCname = sect_job_buf(i, 7)
 						w_Sjikan = sect_job_buf(i, 9)
-						w_BCname = sect_job_buf(i, 10)
-						w_Bctime = sect_job_buf(i, DEF_TNO_S)
-						w_Ectime = sect_job_buf(i, 12)
-						w_item13 = sect_job_buf(i, 13)
+						w_Ejikan = sect_job_buf(i, 10)
+						w_Bctime = sect_job_buf(i, 11)
+						w_memo = sect_job_buf(i, 12)
 						w_MCname = sect_job_buf(i, 14)
-						w_pj_cmt = sect_job_buf(i, 15)
-						kyo_rs = sect_job_buf(i, 16)
+						w_LCname = sect_job_buf(i, 16)
 						' Only a day's first row shows the date; later rows of that day leave it
 						' blank.
 						If wkdate = "" Then
@@ -696,13 +672,13 @@ Partial Public Class Nipou_F_p3
 
 						' Subitems take fields 9, 10, 7, 14, 16, 11 and 12, in that order.
 						ListView1.Items(j).SubItems.Add(w_Sjikan)
-						ListView1.Items(j).SubItems.Add(w_BCname)
+						ListView1.Items(j).SubItems.Add(w_Ejikan)
 						ListView1.Items(j).SubItems.Add(w_SCname)
 						ListView1.Items(j).SubItems.Add(w_MCname)
-						ListView1.Items(j).SubItems.Add(kyo_rs)
+						ListView1.Items(j).SubItems.Add(w_LCname)
 
 						ListView1.Items(j).SubItems.Add(w_Bctime)
-						ListView1.Items(j).SubItems.Add(w_Ectime)
+						ListView1.Items(j).SubItems.Add(w_memo)
 
 						' j is the index of the next item. The list was cleared first, so Items(j)
 						' is always the row just added.

@@ -4,7 +4,6 @@ Partial Public Class Nipou_F_p3
     Private Const DEF_TNO_S As Integer = 11
     Private Const DEF_TNO_E As Integer = 30
 
-    Private Const C_NAME As Integer = 50
     Private Const CMB_1_XPOINT_E As Integer = 65
 
     '保存処理　追加時にもインデックスとして使用
@@ -14,8 +13,8 @@ Partial Public Class Nipou_F_p3
         cmbTime.Visible = False
         slct_t_idx = 4
         ' Each row spans seven box numbers: start at 7 × row, end at 7 × row + 1 and task at 7 ×
-        ' row + 2. DEF_TNO_E is 30 = 7 × 4 + 2, the task box of row 4.
-        sect_txt_task = DEF_TNO_E
+        ' row + 2.
+        sect_txt_task = 30
 
         Call task_slct_color(sect_txt_task)
     End Sub
@@ -88,7 +87,7 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox38_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox38.Enter
         cmbTime.Visible = False
         slct_t_idx = 5
-        SECT_TXT_TASK = 37
+        sect_txt_task = 37
         Call task_slct_color(sect_txt_task)
     End Sub
 
@@ -140,8 +139,8 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox45_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox45.Enter
         cmbTime.Visible = False
         slct_t_idx = 6
-        SECT_TXT_TASK = 44
-        Call task_slct_color(SECT_TXT_TASK)
+        sect_txt_task = 44
+        Call task_slct_color(sect_txt_task)
     End Sub
 
     Private Sub TextBox49_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox49.Enter
@@ -169,8 +168,7 @@ Partial Public Class Nipou_F_p3
 
     Private Sub TextBox51_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox51.Click
         Dim rtn As Integer
-        ' C_NAME is 50, which equals 7 × 7 + 1, the end box number of row 7.
-        select_textno = C_NAME
+        select_textno = 50
         Call slct_index_set(1, 7)
 
         rtn = slct_etime_chk(slct_indx)
@@ -181,7 +179,7 @@ Partial Public Class Nipou_F_p3
 
     Private Sub TextBox51_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox51.Enter
         Dim rtn As Integer
-        select_textno = C_NAME
+        select_textno = 50
         Call slct_index_set(1, 7)
 
         rtn = slct_etime_chk(slct_indx)
@@ -193,8 +191,8 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox52_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox52.Enter
         cmbTime.Visible = False
         slct_t_idx = 7
-        SECT_TXT_TASK = 51
-        Call task_slct_color(SECT_TXT_TASK)
+        sect_txt_task = 51
+        Call task_slct_color(sect_txt_task)
     End Sub
 
     Private Sub TextBox56_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox56.Enter
@@ -245,8 +243,8 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox59_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox59.Enter
         cmbTime.Visible = False
         slct_t_idx = 8
-        SECT_TXT_TASK = 58
-        Call task_slct_color(SECT_TXT_TASK)
+        sect_txt_task = 58
+        Call task_slct_color(sect_txt_task)
     End Sub
 
     Private Sub TextBox63_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox63.Enter
@@ -297,9 +295,8 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox66_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox66.Enter
         cmbTime.Visible = False
         slct_t_idx = 9
-        ' CMB_1_XPOINT_E is 65 here, which equals 7 × 9 + 2, the task box number of row 9.
-        SECT_TXT_TASK = CMB_1_XPOINT_E
-        Call task_slct_color(SECT_TXT_TASK)
+        sect_txt_task = 65
+        Call task_slct_color(sect_txt_task)
     End Sub
 
     Private Sub TextBox70_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox70.Enter
@@ -350,8 +347,8 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox73_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox73.Enter
         cmbTime.Visible = False
         slct_t_idx = 10
-        SECT_TXT_TASK = 72
-        Call task_slct_color(SECT_TXT_TASK)
+        sect_txt_task = 72
+        Call task_slct_color(sect_txt_task)
     End Sub
 
     Private Sub TextBox77_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox77.Enter
@@ -362,8 +359,7 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox78_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox78.Click
         Dim rtn As Integer
         select_textno = 77
-        ' DEF_TNO_S is 11, the row of this start box.
-        Call slct_index_set(0, DEF_TNO_S)
+        Call slct_index_set(0, 11)
 
         rtn = slct_stime_chk(slct_indx)
         Call cmb_time_hyj(10, 340)
@@ -372,7 +368,7 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox78_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox78.Enter
         Dim rtn As Integer
         select_textno = 77
-        Call slct_index_set(0, DEF_TNO_S)
+        Call slct_index_set(0, 11)
 
         rtn = slct_stime_chk(slct_indx)
         Call cmb_time_hyj(10, 340)
@@ -381,7 +377,7 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox79_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox79.Click
         Dim rtn As Integer
         select_textno = 78
-        Call slct_index_set(1, DEF_TNO_S)
+        Call slct_index_set(1, 11)
 
         rtn = slct_etime_chk(slct_indx)
         If rtn <> 1 Then
@@ -392,7 +388,7 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox79_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox79.Enter
         Dim rtn As Integer
         select_textno = 78
-        Call slct_index_set(1, DEF_TNO_S)
+        Call slct_index_set(1, 11)
 
         rtn = slct_etime_chk(slct_indx)
         If rtn <> 1 Then
@@ -402,10 +398,9 @@ Partial Public Class Nipou_F_p3
 
     Private Sub TextBox80_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox80.Enter
         cmbTime.Visible = False
-        ' DEF_TNO_S is 11, the row number of this task box.
-        slct_t_idx = DEF_TNO_S
-        SECT_TXT_TASK = 79
-        Call task_slct_color(SECT_TXT_TASK)
+        slct_t_idx = 11
+        sect_txt_task = 79
+        Call task_slct_color(sect_txt_task)
     End Sub
 
     Private Sub TextBox84_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox84.Enter
@@ -456,8 +451,8 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox87_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox87.Enter
         cmbTime.Visible = False
         slct_t_idx = 12
-        SECT_TXT_TASK = 86
-        Call task_slct_color(SECT_TXT_TASK)
+        sect_txt_task = 86
+        Call task_slct_color(sect_txt_task)
     End Sub
 
     Private Sub TextBox91_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox91.Enter
@@ -508,8 +503,8 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox94_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox94.Enter
         cmbTime.Visible = False
         slct_t_idx = 13
-        SECT_TXT_TASK = 93
-        Call task_slct_color(SECT_TXT_TASK)
+        sect_txt_task = 93
+        Call task_slct_color(sect_txt_task)
     End Sub
 
     Private Sub TextBox98_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox98.Enter
@@ -560,8 +555,8 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox101_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox101.Enter
         cmbTime.Visible = False
         slct_t_idx = 14
-        SECT_TXT_TASK = 100
-        Call task_slct_color(SECT_TXT_TASK)
+        sect_txt_task = 100
+        Call task_slct_color(sect_txt_task)
     End Sub
 
     Private Sub TextBox105_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox105.Enter
@@ -612,8 +607,8 @@ Partial Public Class Nipou_F_p3
     Private Sub TextBox108_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox108.Enter
         cmbTime.Visible = False
         slct_t_idx = 15
-        SECT_TXT_TASK = 107
-        Call task_slct_color(SECT_TXT_TASK)
+        sect_txt_task = 107
+        Call task_slct_color(sect_txt_task)
     End Sub
 
     Private Sub TextBox112_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox112.Enter
@@ -701,9 +696,8 @@ Partial Public Class Nipou_F_p3
         Next i
 
         ' Moving focus back to the row's task box runs that box's Enter handler again, so
-        ' slct_t_idx and the highlight stay on the same row after the clear. SECT_TXT_TASK and
-        ' sect_txt_task are one field, since Visual Basic names ignore case.
-        textboxArray(SECT_TXT_TASK).Select()
+        ' slct_t_idx and the highlight stay on the same row after the clear.
+        textboxArray(sect_txt_task).Select()
 
     End Sub
     Private Sub btnsave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnsave.Click

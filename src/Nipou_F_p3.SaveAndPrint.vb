@@ -14,12 +14,12 @@ Partial Public Class Nipou_F_p3
 	'
     Public Sub update_data_chk()
         Dim idx As Integer
-        Dim dmy_s2, dmy_s4, dmyt_name As String
+        Dim dmy_s2, dmy_s4, dmy_memo As String
         Dim inp_mode, end_chg, s_chg, memo_chg As Integer
         Dim mx_s As String
         Dim ims, imt, ime As String
         Dim c1, C2, c3 As String
-        Dim imst, imet As Integer
+        Dim imst As Integer
         '
         idx = 0
         Do  '念の為一応
@@ -91,21 +91,20 @@ Partial Public Class Nipou_F_p3
             ' memo_set must run before columns 12 and 17 of Idata_dmybuf are read below, because
             ' it refreshes them from the memo text box.
             Call memo_set(idx)
-            dmyt_name = Idata_dmybuf(idx, 12)
-            imet = Val(Idata_dmybuf(idx, 17))
+            dmy_memo = Idata_dmybuf(idx, 12)
             '
             If imst <> 0 Then
-                If dmyt_name = "" Then
+                If dmy_memo = "" Then
                     memo_chg = 3
                 Else
-                    If imt = dmyt_name Then
+                    If imt = dmy_memo Then
                         memo_chg = 4
                     Else
                         memo_chg = 2
                     End If
                 End If
             Else
-                If dmyt_name = "" Then
+                If dmy_memo = "" Then
                     memo_chg = 0
                 Else
                     memo_chg = 1
@@ -265,15 +264,13 @@ Partial Public Class Nipou_F_p3
         update_buf(idx, 7) = slct_t_buf(idx, 1)
         update_buf(idx, 9) = slct_s_buf(idx, 1)
         update_buf(idx, 10) = slct_e_buf(idx, 1)
-        ' DEF_TNO_S and MAX_LINE are also used as column numbers 11 and 16. Changing MAX_LINE
-        ' would move the column that is copied here and in the Data_set_* routines.
-        update_buf(idx, DEF_TNO_S) = Idata_dmybuf(idx, DEF_TNO_S)
+        update_buf(idx, 11) = Idata_dmybuf(idx, 11)
         update_buf(idx, 17) = Idata_dmybuf(idx, 17)
         update_buf(idx, 12) = Idata_dmybuf(idx, 12)
         update_buf(idx, 13) = Idata_dmybuf(idx, 13)
         update_buf(idx, 14) = Idata_dmybuf(idx, 14)
         update_buf(idx, 15) = Idata_dmybuf(idx, 15)
-        update_buf(idx, MAX_LINE) = Idata_dmybuf(idx, MAX_LINE)
+        update_buf(idx, 16) = Idata_dmybuf(idx, 16)
     End Sub
 	'
 	Private Sub Database_set()
@@ -402,10 +399,8 @@ Partial Public Class Nipou_F_p3
 	End Sub
 	'
 	Public Sub Data_set_new(ByVal i As Integer)
-        Dim cnt As Integer
 		fileName = exfolder & TBL_job
 		FileOpen(fileNo, fileName, OpenMode.Random, OpenAccess.Default, OpenShare.Default, Len(f_job))
-        cnt = LOF(fileNo) \ Len(f_job)
 		' The job number is job_rcd_cnt + 1, but the record is put at position DB_job_cnt + 1,
 		' just past the current record count.
 		f_job.job_no = job_rcd_cnt + 1
@@ -417,13 +412,13 @@ Partial Public Class Nipou_F_p3
 		f_job.inp_day = update_buf(i, 8)
         f_job.inp_stime = update_buf(i, 9)
         f_job.inp_etime = update_buf(i, 10)
-        f_job.inp_time = update_buf(i, DEF_TNO_S)
+        f_job.inp_time = update_buf(i, 11)
         f_job.inp_memo_f = update_buf(i, 17)
 		f_job.inp_memo = update_buf(i, 12)
         f_job.task_M_code = update_buf(i, 13)
         f_job.task_M_name = update_buf(i, 14)
         f_job.task_L_code = update_buf(i, 15)
-        f_job.task_L_name = update_buf(i, MAX_LINE)
+        f_job.task_L_name = update_buf(i, 16)
         '
 		FilePut(fileNo, f_job, DB_job_cnt + 1)
 		'
@@ -438,8 +433,6 @@ Partial Public Class Nipou_F_p3
 	End Sub
 	'
 	Public Sub Data_set_chg(ByVal i As Integer)
-        Dim job_no As Integer
-        job_no = Val(update_buf(i, 2))
 		fileName = exfolder & TBL_job
 		FileOpen(fileNo, fileName, OpenMode.Random, OpenAccess.Default, OpenShare.Default, Len(f_job))
         f_job.job_no = update_buf(i, 2)
@@ -451,12 +444,12 @@ Partial Public Class Nipou_F_p3
 		f_job.inp_day = update_buf(i, 8)
 		f_job.inp_stime = update_buf(i, 9)
 		f_job.inp_etime = update_buf(i, 10)
-        f_job.inp_time = update_buf(i, DEF_TNO_S)
+        f_job.inp_time = update_buf(i, 11)
         '
         f_job.task_M_code = update_buf(i, 13)
         f_job.task_M_name = update_buf(i, 14)
         f_job.task_L_code = update_buf(i, 15)
-        f_job.task_L_name = update_buf(i, MAX_LINE)
+        f_job.task_L_name = update_buf(i, 16)
         '
         f_job.inp_memo_f = update_buf(i, 17)
         f_job.inp_memo = update_buf(i, 12)
@@ -471,8 +464,7 @@ Partial Public Class Nipou_F_p3
 	'
 	Public Sub Data_set_del(ByVal idx As Integer)
         Dim j As Integer
-        Dim job_no As Integer
-        job_no = Val(update_buf(idx, 2))      'ファイルポインタはjobno.
+        'ファイルポインタはjobno.
 		fileName = exfolder & TBL_job
 		FileOpen(fileNo, fileName, OpenMode.Random, OpenAccess.Default, OpenShare.Default, Len(f_job))
 		f_job.job_no = update_buf(idx, 2)
@@ -486,12 +478,12 @@ Partial Public Class Nipou_F_p3
 		f_job.inp_day = ""
 		f_job.inp_stime = update_buf(idx, 9)
 		f_job.inp_etime = update_buf(idx, 10)
-        f_job.inp_time = update_buf(idx, DEF_TNO_S)
+        f_job.inp_time = update_buf(idx, 11)
         '
         f_job.task_M_code = update_buf(idx, 13)
         f_job.task_M_name = update_buf(idx, 14)
         f_job.task_L_code = update_buf(idx, 15)
-        f_job.task_L_name = update_buf(idx, MAX_LINE)
+        f_job.task_L_name = update_buf(idx, 16)
         '
         f_job.inp_memo_f = update_buf(idx, 17)
         f_job.inp_memo = update_buf(idx, 12)
@@ -556,15 +548,12 @@ Partial Public Class Nipou_F_p3
         ' through a plain one.
         PrintDocument1.PrintController = New StandardPrintController
         Try
-            Dim ps As New PageSettings()
             Dim myPaperKind As Drawing.Printing.PaperKind = PaperKind.A4
-            Dim myPaperSizeSpecified As Boolean = False
             ' Unlike the preview, printing goes ahead even when no A4 size is found. The page then
             ' keeps whatever paper size it already had.
             For Each kk As PaperSize In PrintDocument1.PrinterSettings.PaperSizes
                 If kk.Kind = myPaperKind Then
                     PrintDocument1.DefaultPageSettings.PaperSize = kk
-                    myPaperSizeSpecified = True
                 End If
             Next
             '
