@@ -503,14 +503,14 @@ Partial Public Class Nipou_F_p3
     ''' it twice.
     ''' </summary>
     Private Sub Tree_Ntask_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles Tree_NTask.AfterSelect
-        Tree_Evet_Proc()
+        Tree_Event_Proc()
     End Sub
 
     Private Sub Tree_Ntask_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Tree_NTask.Click
-        Tree_Evet_Proc()
+        Tree_Event_Proc()
     End Sub
 
-    Private Sub Tree_Evet_Proc()
+    Private Sub Tree_Event_Proc()
         Dim sect_ki, sect_ka As Integer
         ' All five path rows are cleared first, so a shallower selection cannot leave segments
         ' from an earlier, deeper one.
