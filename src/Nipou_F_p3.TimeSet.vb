@@ -630,7 +630,7 @@ Partial Public Class Nipou_F_p3
         Else
 
             ' The buffers are updated and coloured only when start, end and task are all present.
-            rc = inupt_data_chk(CStr(slct_s_idx))
+            rc = input_data_chk(CStr(slct_s_idx))
 
             If rc = 0 Then
 
@@ -659,7 +659,7 @@ Partial Public Class Nipou_F_p3
     ''' <summary>
     ''' Returns 1 if any of start, end or task name is empty, and 0 only when all three are set.
     ''' </summary>
-    Function inupt_data_chk(ByVal idex As String) As Integer
+    Function input_data_chk(ByVal idex As String) As Integer
         Dim s_time As String
         Dim e_time As String
         Dim t_task As String
@@ -668,18 +668,18 @@ Partial Public Class Nipou_F_p3
         e_time = slct_e_buf(CInt(idex), 1)
         t_task = slct_t_buf(CInt(idex), 1)
 
-        inupt_data_chk = 0
+        input_data_chk = 0
 
         If s_time = "" Then
-            inupt_data_chk = 1
+            input_data_chk = 1
         End If
 
         If e_time = "" Then
-            inupt_data_chk = 1
+            input_data_chk = 1
         End If
 
         If t_task = "" Then
-            inupt_data_chk = 1
+            input_data_chk = 1
         End If
 
         Exit Function
