@@ -119,21 +119,17 @@ Partial Public Class Nipou_F_p3
 
     Public Sub Update_date_time_set(ByVal idex As String)
 
-        Dim rc As Integer
-
         Idata_dmybuf(CInt(idex), 9) = slct_s_buf(CInt(idex), 1)
         Idata_dmybuf(CInt(idex), 10) = slct_e_buf(CInt(idex), 1)
 
 
-        rc = jit_time_set(idex)
+        Call jit_time_set(idex)
 
         Exit Sub
 
     End Sub
 
     Private Sub line_hyj_main(ByVal t_idx As String, ByVal p_rgb() As String)
-
-        Dim rgb(2) As String
 
         task_color_set(CInt(t_idx), p_rgb)        ' 色設定
 
@@ -382,14 +378,10 @@ Partial Public Class Nipou_F_p3
 
         Dim dbfetime As String
         Dim rc As Integer
-        Dim etime As String
 
         dbfetime = Idata_dmybuf(slct_indx, 10)
 
         rc = etime_set_case1(com_idex, com_item)
-
-
-        etime = slct_e_buf(slct_e_idx, 1)
 
 
         ' A changed end is recorded only when etime_set_case1 returns 0.
@@ -407,8 +399,6 @@ Partial Public Class Nipou_F_p3
     End Sub
 
     Private Sub new_stime_set(ByVal com_idex As String, ByVal com_item As String)
-
-        Dim rgb(2) As String
 
         ' States other than 0 and 1 are ignored here.
         Select Case CInt(Val(Idata_dmybuf(slct_indx, 1)))
@@ -428,7 +418,6 @@ Partial Public Class Nipou_F_p3
 
 
         Dim rc, rc_1 As Integer
-        Dim wk_item As String
         Dim rgb(2) As String
         Dim b_etime As String
         Dim b_etextbox_tx As String
@@ -520,7 +509,7 @@ Partial Public Class Nipou_F_p3
 
                 If t_id <> "" Then
 
-                    wk_item = task_ID_get(t_id, rgb)
+                    Call task_ID_get(t_id, rgb)
                     task_color_set(slct_s_idx, rgb)
                     task_bar_hyj(CStr(slct_s_idx), rgb)
 
@@ -540,7 +529,6 @@ Partial Public Class Nipou_F_p3
         Dim rc As Integer
         Dim rgb(2) As String
         Dim t_id As String
-        Dim wk_item As String
 
         Select Case slct_indx
             Case 0
@@ -638,7 +626,7 @@ Partial Public Class Nipou_F_p3
 
 
                 t_id = Idata_dmybuf(slct_s_idx, 7)
-                wk_item = task_ID_get(t_id, rgb)
+                Call task_ID_get(t_id, rgb)
 
                 task_color_set(slct_s_idx, rgb)             ' 色設定
                 task_bar_hyj(CStr(slct_s_idx), rgb)         ' 色設定
@@ -688,8 +676,6 @@ Partial Public Class Nipou_F_p3
 
 
     Private Sub new_etime_set(ByVal com_idex As String, ByVal com_item As String)
-
-        Dim rgb(2) As String
 
         Select Case CInt(Val(Idata_dmybuf(slct_indx, 1)))
             Case 0

@@ -154,15 +154,11 @@ Partial Public Class Nipou_F_p3
         Dim col_no_ko_txt, col_no_ko_kea, col_no_mago_txt, col_no_mago_kea, mago_txt As String
         Dim days As String
         Dim flg_kea_ko, flg_mago_mago As Boolean
-        Dim year_slct As String
-        Dim f_day As Boolean
         Dim col_no_txt As String
 
         Tree_NTask.Nodes.Clear()
         For cnt_oya = 0 To tree_oya_cnt - 1
             root_n = New TreeNode()
-            year_slct = tree_oya(cnt_oya, 1)
-            f_day = tree_oya(cnt_oya, 7)
             oya_n_item = tree_oya(cnt_oya, 1) & ":" & tree_oya(cnt_oya, 2)
             root_n.Text = oya_n_item
             Tree_NTask.Nodes.Add(root_n)
@@ -366,8 +362,6 @@ Partial Public Class Nipou_F_p3
         Dim redagf3 As Color
         redagf3 = Color.Tomato
 
-        Dim redagf2 As Color
-        redagf2 = Color.MistyRose
         ' DayOfWeek counts Sunday as 0, so day d sits in cell d + dayCell - 1. For a month
         ' starting on Wednesday, day 15 is cell 17.
         dayCell = firstDay.DayOfWeek
@@ -465,21 +459,7 @@ Partial Public Class Nipou_F_p3
         redagf2 = Color.MistyRose
         Dim redagf3 As Color
         redagf3 = Color.Lavender
-        Dim DaysinMonth As Integer
-        Dim dayCounter As Integer
-        Dim dayCell As Integer
         Dim i As Integer
-        Dim today As Date
-        today = Date.Today
-        Dim firstDay As Date
-        firstDay = New Date(currentYear, currentMonth, 1)
-        Dim bgcolor2 As Color
-        bgcolor2 = Color.SteelBlue
-        Dim redagf4 As Color
-        redagf4 = Color.Tomato
-        dayCell = firstDay.DayOfWeek
-        DaysinMonth = Date.DaysInMonth(currentYear, currentMonth)
-        dayCounter = 0
 
         ' Every cell is recolored, not just the one the pointer left. This undoes the white from
         ' MouseEnter wherever it remains.
@@ -720,7 +700,7 @@ Partial Public Class Nipou_F_p3
     End Sub
 
     Public Sub task_set_case0(ByVal com_idex As String, ByVal com_item As String)
-        Dim upd_buf(2), upd_jitdt As String
+        Dim upd_buf(2) As String
         Dim idx As Integer
         Dim UPDidx As Integer
         If slct_s_buf(slct_t_idx, 1) = "" Then
@@ -741,7 +721,7 @@ Partial Public Class Nipou_F_p3
         End If
 
         textboxArray = GetControlArrayByName(Me, "TextBox")
-        upd_jitdt = task_ID_get(com_item, upd_buf)
+        Call task_ID_get(com_item, upd_buf)
         Call sect_task_Bufset()
         ' The chosen times are copied into columns 9 and 10 before jit_time_set runs. If that call
         ' returns nonzero, these copies and sect_task_Bufset's work remain, but the record and
