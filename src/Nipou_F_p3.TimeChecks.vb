@@ -12,7 +12,7 @@ Partial Public Class Nipou_F_p3
 
         Dim w As String
         Dim txtidx As Integer
-        Dim mot_ver(2) As String
+        Dim rgb(2) As String
         Dim ret As Integer
         Dim tcolor As Color
         Dim next_etime As String
@@ -111,12 +111,12 @@ Partial Public Class Nipou_F_p3
 
         w = Idata_dmybuf(slct_e_idx, 7)
         If w <> "" Then
-            w = task_ID_get(w, mot_ver)
-            Call task_color_set(slct_e_idx, mot_ver)
-            Call task_bar_hyj(slct_e_idx, mot_ver)
-            ' Color.FromArgb throws if any of the three components is outside 0 to 255, so mot_ver
+            w = task_ID_get(w, rgb)
+            Call task_color_set(slct_e_idx, rgb)
+            Call task_bar_hyj(slct_e_idx, rgb)
+            ' Color.FromArgb throws if any of the three components is outside 0 to 255, so rgb
             ' must hold valid RGB values.
-            tcolor = Color.FromArgb(Val(mot_ver(0)), Val(mot_ver(1)), Val(mot_ver(2)))
+            tcolor = Color.FromArgb(Val(rgb(0)), Val(rgb(1)), Val(rgb(2)))
             textboxArray(txtno_tbl_set(2, slct_e_idx)).BackColor = tcolor
         End If
 
@@ -147,9 +147,9 @@ Partial Public Class Nipou_F_p3
                     Idata_dmybuf((slct_indx + 1), 9) = com_item
                     w = slct_t_buf((slct_e_idx + 1), 1)
                     If w <> "" Then
-                        w = task_ID_get(w, mot_ver)
-                        Call task_bar_hyj((slct_e_idx + 1), mot_ver)
-                        tcolor = Color.FromArgb(Val(mot_ver(0)), Val(mot_ver(1)), Val(mot_ver(2)))
+                        w = task_ID_get(w, rgb)
+                        Call task_bar_hyj((slct_e_idx + 1), rgb)
+                        tcolor = Color.FromArgb(Val(rgb(0)), Val(rgb(1)), Val(rgb(2)))
                         textboxArray(txtno_tbl_set(2, slct_e_idx + 1)).BackColor = tcolor
 
                     End If
@@ -534,11 +534,11 @@ Partial Public Class Nipou_F_p3
     ''' </summary>
     Private Sub task_slct_color(ByVal idx As Integer)
 
-        Dim ngComponent As Color
+        Dim dcolor As Color
         Dim w As String
-        Dim m_time As Integer
-        Dim a_time As Integer
-        Dim k_time As Integer
+        Dim c_blue As Integer
+        Dim c_green As Integer
+        Dim c_red As Integer
 
 
         If idx = 0 Then
@@ -554,11 +554,11 @@ Partial Public Class Nipou_F_p3
                     befor_sect_txt = 0
                 Else
                     '変更されていないならＲＧＢ色に戻す
-                    k_time = slct_t_buf(befor_sect_idx, 3)
-                    a_time = slct_t_buf(befor_sect_idx, 4)
-                    m_time = slct_t_buf(befor_sect_idx, 5)
-                    ngComponent = Color.FromArgb(k_time, a_time, m_time)
-                    textboxArray(befor_sect_txt).BackColor = ngComponent
+                    c_red = slct_t_buf(befor_sect_idx, 3)
+                    c_green = slct_t_buf(befor_sect_idx, 4)
+                    c_blue = slct_t_buf(befor_sect_idx, 5)
+                    dcolor = Color.FromArgb(c_red, c_green, c_blue)
+                    textboxArray(befor_sect_txt).BackColor = dcolor
                     befor_sect_txt = 0
                 End If
             End If
@@ -574,11 +574,11 @@ Partial Public Class Nipou_F_p3
                         textboxArray(befor_sect_txt).BackColor = Color.White
                     Else
                         '変更されていないならＲＧＢ色に戻す
-                        k_time = slct_t_buf(befor_sect_idx, 3)
-                        a_time = slct_t_buf(befor_sect_idx, 4)
-                        m_time = slct_t_buf(befor_sect_idx, 5)
-                        ngComponent = Color.FromArgb(k_time, a_time, m_time)
-                        textboxArray(befor_sect_txt).BackColor = ngComponent
+                        c_red = slct_t_buf(befor_sect_idx, 3)
+                        c_green = slct_t_buf(befor_sect_idx, 4)
+                        c_blue = slct_t_buf(befor_sect_idx, 5)
+                        dcolor = Color.FromArgb(c_red, c_green, c_blue)
+                        textboxArray(befor_sect_txt).BackColor = dcolor
                         befor_sect_txt = 0
                     End If
                 End If
