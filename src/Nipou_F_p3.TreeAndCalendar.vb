@@ -247,18 +247,18 @@ Partial Public Class Nipou_F_p3
         Dim fntweek As Font = New Font("Arial", 8)
         Dim fntday As Font = New Font("Arial", 12)
 
-        Dim redagf As Color
-        redagf = Color.SteelBlue
-        Dim redagf2 As Color
-        redagf2 = Color.MistyRose
-        Dim redagf3 As Color
-        redagf3 = Color.Lavender
+        Dim textColor As Color
+        textColor = Color.SteelBlue
+        Dim sundayColor As Color
+        sundayColor = Color.MistyRose
+        Dim saturdayColor As Color
+        saturdayColor = Color.Lavender
 
         '年月ラベルの追加
         lblYearMonth = New Label
         With lblYearMonth
             .Font = fntYearMonth
-            .ForeColor = redagf
+            .ForeColor = textColor
             .Width = w
             .Height = lineH
             .TextAlign = ContentAlignment.MiddleCenter
@@ -271,7 +271,7 @@ Partial Public Class Nipou_F_p3
         With labelPrevMonth
             .Text = "<<"
             .Font = fntName
-            .ForeColor = redagf
+            .ForeColor = textColor
             .Width = H
             .Height = lineH
             .TextAlign = ContentAlignment.MiddleCenter
@@ -286,7 +286,7 @@ Partial Public Class Nipou_F_p3
         With labelNextMonth
             .Text = ">>"
             .Font = fntName
-            .ForeColor = redagf
+            .ForeColor = textColor
             .Width = H
             .Height = lineH
             .TextAlign = ContentAlignment.MiddleCenter
@@ -304,7 +304,7 @@ Partial Public Class Nipou_F_p3
             With labelweek(i)
                 .Text = weekday(i)
                 .Font = fntweek
-                .ForeColor = redagf
+                .ForeColor = textColor
                 .Width = H
                 .Height = lineH
                 .TextAlign = ContentAlignment.MiddleCenter
@@ -318,7 +318,7 @@ Partial Public Class Nipou_F_p3
             lblDays(i) = New Label
             With lblDays(i)
                 .Font = fntday
-                .ForeColor = redagf
+                .ForeColor = textColor
                 .Width = H
                 .Height = lineH
                 Dim row As Integer
@@ -329,10 +329,10 @@ Partial Public Class Nipou_F_p3
                 ' Column 0 is Sunday and column 6 is Saturday, matching the weekday headers and
                 ' DayOfWeek numbering.
                 If i Mod 7 = 0 Then
-                    .BackColor = redagf2
+                    .BackColor = sundayColor
                 End If
                 If i Mod 7 = 6 Then
-                    .BackColor = redagf3
+                    .BackColor = saturdayColor
                 End If
                 ' The Tag keeps the cell index. It is used for the selected-cell position and for
                 ' recoloring by column.
@@ -357,10 +357,10 @@ Partial Public Class Nipou_F_p3
         today = Date.Today
         Dim firstDay As Date
         firstDay = New Date(currentYear, currentMonth, 1)
-        Dim bgcolor2 As Color
-        bgcolor2 = Color.SteelBlue
-        Dim redagf3 As Color
-        redagf3 = Color.Tomato
+        Dim textColor As Color
+        textColor = Color.SteelBlue
+        Dim todayColor As Color
+        todayColor = Color.Tomato
 
         ' DayOfWeek counts Sunday as 0, so day d sits in cell d + dayCell - 1. For a month
         ' starting on Wednesday, day 15 is cell 17.
@@ -376,10 +376,10 @@ Partial Public Class Nipou_F_p3
                 dayCounter = i - dayCell + 1
                 lbl.Text = dayCounter.ToString
                 lbl.TextAlign = ContentAlignment.MiddleCenter
-                lbl.ForeColor = bgcolor2
+                lbl.ForeColor = textColor
                 If dayCounter = today.Day And currentYear = today.Year And _
                      currentMonth = today.Month Then
-                    lbl.ForeColor = redagf3
+                    lbl.ForeColor = todayColor
                 End If
                 lbl.BorderStyle = BorderStyle.None 'Bolder境界線をBorderNone境界線なしにする
                 lbl.Visible = True 'ラベルを見えるように設定
@@ -435,18 +435,18 @@ Partial Public Class Nipou_F_p3
 
     Private Sub backColor_clr()
         '初期色設定
-        Dim redagf2 As Color
-        redagf2 = Color.MistyRose
-        Dim redagf3 As Color
-        redagf3 = Color.Lavender
+        Dim sundayColor As Color
+        sundayColor = Color.MistyRose
+        Dim saturdayColor As Color
+        saturdayColor = Color.Lavender
         Dim i As Integer
         For i = 0 To 41
             Dim lbl As Label = lblDays(i)
             Select Case CInt(lbl.Tag) Mod 7
                 Case 0
-                    lbl.BackColor = redagf2
+                    lbl.BackColor = sundayColor
                 Case 6
-                    lbl.BackColor = redagf3
+                    lbl.BackColor = saturdayColor
                 Case Else
                     lbl.BackColor = Color.FromKnownColor(KnownColor.Info)
             End Select
@@ -455,10 +455,10 @@ Partial Public Class Nipou_F_p3
 
     Private Sub lblDays_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
         '日付ラベルポインター移動後_色変え
-        Dim redagf2 As Color
-        redagf2 = Color.MistyRose
-        Dim redagf3 As Color
-        redagf3 = Color.Lavender
+        Dim sundayColor As Color
+        sundayColor = Color.MistyRose
+        Dim saturdayColor As Color
+        saturdayColor = Color.Lavender
         Dim i As Integer
 
         ' Every cell is recolored, not just the one the pointer left. This undoes the white from
@@ -467,9 +467,9 @@ Partial Public Class Nipou_F_p3
             Dim lbl As Label = lblDays(i)
             Select Case CInt(lbl.Tag) Mod 7
                 Case 0
-                    lbl.BackColor = redagf2
+                    lbl.BackColor = sundayColor
                 Case 6
-                    lbl.BackColor = redagf3
+                    lbl.BackColor = saturdayColor
                 Case Else
                     lbl.BackColor = Color.FromKnownColor(KnownColor.Info)
             End Select
