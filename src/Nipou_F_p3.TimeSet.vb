@@ -228,7 +228,7 @@ Partial Public Class Nipou_F_p3
                 cmbTime.SelectedIndex = 0
                 cli_cnt = 1
             Else
-                cmbTime.SelectedIndex = CInt(time_idexA + 1)
+                cmbTime.SelectedIndex = time_idexA + 1
                 cli_cnt = 1
             End If
         Else
@@ -253,8 +253,8 @@ Partial Public Class Nipou_F_p3
 
         ' AutoScrollPosition is negative once the tab page is scrolled, so this adds the scroll
         ' offset. For example, x_p "100" scrolled by 40 gives apos.X -40 and x 60.
-        x_ps1 = x_ps - ((-1) * (CInt(apos.X)))
-        y_ps1 = y_ps - ((-1) * (CInt(apos.Y)))
+        x_ps1 = x_ps - ((-1) * apos.X)
+        y_ps1 = y_ps - ((-1) * apos.Y)
 
         With cmbTime
             .Visible = True
@@ -703,14 +703,14 @@ Partial Public Class Nipou_F_p3
         Dim c_stime As String
 
 
-        c_stime = slct_s_buf(CInt(slct_e_idx), 0)
+        c_stime = slct_s_buf(slct_e_idx, 0)
 
         ' A start index of 0, or an empty one, counts as no start. The chosen end is still stored
         ' before focus moves back to the start box.
         If Val(c_stime) = 0 Then
             MsgBox("開始時間が選択されていません", 0, Msg_titl)
-            slct_e_buf(CInt(slct_e_idx), 0) = com_idex
-            slct_e_buf(CInt(slct_e_idx), 1) = com_item
+            slct_e_buf(slct_e_idx, 0) = com_idex
+            slct_e_buf(slct_e_idx, 1) = com_item
             textboxArray(select_textno).Text = ""
             stime_clr_chk()
 
@@ -722,7 +722,7 @@ Partial Public Class Nipou_F_p3
         Dim st_time As String
         rc = 0
 
-        st_time = slct_s_buf(CInt(slct_indx), 1)
+        st_time = slct_s_buf(slct_indx, 1)
 
         ' The end goes first and the start second, the same order used in stime_set_case1.
         rc = se_timechk_main(com_item, st_time)
@@ -739,8 +739,8 @@ Partial Public Class Nipou_F_p3
                 txtno = txtno_tbl_set(3, slct_e_idx)
                 textboxArray(txtno).Text = ""
                 Idata_dmybuf(slct_indx, DEF_TNO_S) = CStr(0)
-                slct_e_buf(CInt(slct_e_idx), 0) = com_idex
-                slct_e_buf(CInt(slct_e_idx), 1) = com_item
+                slct_e_buf(slct_e_idx, 0) = com_idex
+                slct_e_buf(slct_e_idx, 1) = com_item
                 task_obi_clr(slct_e_idx)
                 add_job_time()
                 stime_clr_chk()
@@ -751,14 +751,14 @@ Partial Public Class Nipou_F_p3
         End If
 
 
-        slct_e_buf(CInt(slct_e_idx), 0) = com_idex
-        slct_e_buf(CInt(slct_e_idx), 1) = com_item
+        slct_e_buf(slct_e_idx, 0) = com_idex
+        slct_e_buf(slct_e_idx, 1) = com_item
         If com_idex = 0 Then
 
             txtno = txtno_tbl_set(3, slct_e_idx)
             textboxArray(txtno).Text = ""
             Idata_dmybuf(slct_indx, DEF_TNO_S) = CStr(0)
-            task_obi_clr(CInt(slct_e_idx))
+            task_obi_clr(slct_e_idx)
             add_job_time()
             stime_clr_chk()
 
