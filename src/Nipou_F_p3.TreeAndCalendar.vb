@@ -103,7 +103,7 @@ Partial Public Class Nipou_F_p3
                 tree_ko(ko_cnt, 4) = f_day
                 ' Entries 5 to 24 of def_tbl_m give the columns holding grandchild references for
                 ' each child.
-                For row = 5 To DEF_KNO_E
+                For row = DEF_KNO_S To DEF_KNO_E
                     col_no = def_tbl_m(row)
                     Dim val_st As String
                     val_st = data_m(ko_cnt, col_no)
@@ -184,7 +184,7 @@ Partial Public Class Nipou_F_p3
                                 ' Grandchildren are matched on tree_mago column 3.
                                 flg_mago_mago = (tree_ko(kaisou, 4) = "1")
                                 If flg_mago_mago = True Then
-                                    For cnt_mago = 5 To DEF_KNO_E    'LIGHTの更新タスクテーブルを回しながら
+                                    For cnt_mago = DEF_KNO_S To DEF_KNO_E    'LIGHTの更新タスクテーブルを回しながら
                                         col_no_mago_kea = def_tbl_m(cnt_mago)
                                         col_no_mago_txt = tree_ko(kaisou, col_no_mago_kea)
                                         If col_no_mago_txt <> "" Then
