@@ -207,15 +207,11 @@ Partial Public Class Nipou_F_p3
 
         Dim a_ret As Integer
         Dim ss, ee As String
-        Dim tim_item1, tim_item2 As String
         Dim Ret As Integer
 
 
-        tim_item1 = com_item
-        tim_item2 = w_s_itm
-
         Ret = 0
-        a_ret = se_time_chk(tim_item1, tim_item2)
+        a_ret = se_time_chk(com_item, w_s_itm)
 
         ' Codes 2 and 3 are checked again after both times are translated through minute_buf, so
         ' the result depends on the translated pair, not the raw picks.
@@ -248,13 +244,10 @@ Partial Public Class Nipou_F_p3
     ''' end in slot 1.
     ''' </summary>
     Private Sub abs_time_chg(ByVal p_e_time As String, ByVal p_s_time As String)
-        Dim ss, ee As String
         befor_time(0) = p_s_time
         befor_time(1) = p_e_time
-        ss = abs_time_srch(p_s_time)
-        ee = abs_time_srch(p_e_time)
-        abs_chg_time(0) = ss
-        abs_chg_time(1) = ee
+        abs_chg_time(0) = abs_time_srch(p_s_time)
+        abs_chg_time(1) = abs_time_srch(p_e_time)
     End Sub
 
     ''' <summary>
