@@ -119,21 +119,17 @@ Partial Public Class Nipou_F_p3
 
     Public Sub Update_date_time_set(ByVal idex As String)
 
-        Dim rc As Integer
-
         Idata_dmybuf(CInt(idex), 9) = slct_s_buf(CInt(idex), 1)
         Idata_dmybuf(CInt(idex), 10) = slct_e_buf(CInt(idex), 1)
 
 
-        rc = jit_time_set(idex)
+        Call jit_time_set(idex)
 
         Exit Sub
 
     End Sub
 
     Private Sub line_hyj_main(ByVal t_idx As String, ByVal p_rgb() As String)
-
-        Dim rgb(2) As String
 
         task_color_set(CInt(t_idx), p_rgb)        ' 色設定
 
@@ -232,7 +228,7 @@ Partial Public Class Nipou_F_p3
                 cmbTime.SelectedIndex = 0
                 cli_cnt = 1
             Else
-                cmbTime.SelectedIndex = CInt(time_idexA + 1)
+                cmbTime.SelectedIndex = time_idexA + 1
                 cli_cnt = 1
             End If
         Else
@@ -257,8 +253,8 @@ Partial Public Class Nipou_F_p3
 
         ' AutoScrollPosition is negative once the tab page is scrolled, so this adds the scroll
         ' offset. For example, x_p "100" scrolled by 40 gives apos.X -40 and x 60.
-        x_ps1 = x_ps - ((-1) * (CInt(apos.X)))
-        y_ps1 = y_ps - ((-1) * (CInt(apos.Y)))
+        x_ps1 = x_ps - ((-1) * apos.X)
+        y_ps1 = y_ps - ((-1) * apos.Y)
 
         With cmbTime
             .Visible = True
@@ -382,14 +378,10 @@ Partial Public Class Nipou_F_p3
 
         Dim dbfetime As String
         Dim rc As Integer
-        Dim etime As String
 
         dbfetime = Idata_dmybuf(slct_indx, 10)
 
         rc = etime_set_case1(com_idex, com_item)
-
-
-        etime = slct_e_buf(slct_e_idx, 1)
 
 
         ' A changed end is recorded only when etime_set_case1 returns 0.
@@ -407,8 +399,6 @@ Partial Public Class Nipou_F_p3
     End Sub
 
     Private Sub new_stime_set(ByVal com_idex As String, ByVal com_item As String)
-
-        Dim rgb(2) As String
 
         ' States other than 0 and 1 are ignored here.
         Select Case CInt(Val(Idata_dmybuf(slct_indx, 1)))
@@ -428,7 +418,6 @@ Partial Public Class Nipou_F_p3
 
 
         Dim rc, rc_1 As Integer
-        Dim wk_item As String
         Dim rgb(2) As String
         Dim b_etime As String
         Dim b_etextbox_tx As String
@@ -520,7 +509,7 @@ Partial Public Class Nipou_F_p3
 
                 If t_id <> "" Then
 
-                    wk_item = task_ID_get(t_id, rgb)
+                    Call task_ID_get(t_id, rgb)
                     task_color_set(slct_s_idx, rgb)
                     task_bar_hyj(CStr(slct_s_idx), rgb)
 
@@ -540,7 +529,6 @@ Partial Public Class Nipou_F_p3
         Dim rc As Integer
         Dim rgb(2) As String
         Dim t_id As String
-        Dim wk_item As String
 
         Select Case slct_indx
             Case 0
@@ -630,7 +618,7 @@ Partial Public Class Nipou_F_p3
         Else
 
             ' The buffers are updated and coloured only when start, end and task are all present.
-            rc = inupt_data_chk(CStr(slct_s_idx))
+            rc = input_data_chk(CStr(slct_s_idx))
 
             If rc = 0 Then
 
@@ -638,7 +626,7 @@ Partial Public Class Nipou_F_p3
 
 
                 t_id = Idata_dmybuf(slct_s_idx, 7)
-                wk_item = task_ID_get(t_id, rgb)
+                Call task_ID_get(t_id, rgb)
 
                 task_color_set(slct_s_idx, rgb)             ' 色設定
                 task_bar_hyj(CStr(slct_s_idx), rgb)         ' 色設定
@@ -659,7 +647,7 @@ Partial Public Class Nipou_F_p3
     ''' <summary>
     ''' Returns 1 if any of start, end or task name is empty, and 0 only when all three are set.
     ''' </summary>
-    Function inupt_data_chk(ByVal idex As String) As Integer
+    Function input_data_chk(ByVal idex As String) As Integer
         Dim s_time As String
         Dim e_time As String
         Dim t_task As String
@@ -668,18 +656,18 @@ Partial Public Class Nipou_F_p3
         e_time = slct_e_buf(CInt(idex), 1)
         t_task = slct_t_buf(CInt(idex), 1)
 
-        inupt_data_chk = 0
+        input_data_chk = 0
 
         If s_time = "" Then
-            inupt_data_chk = 1
+            input_data_chk = 1
         End If
 
         If e_time = "" Then
-            inupt_data_chk = 1
+            input_data_chk = 1
         End If
 
         If t_task = "" Then
-            inupt_data_chk = 1
+            input_data_chk = 1
         End If
 
         Exit Function
@@ -688,8 +676,6 @@ Partial Public Class Nipou_F_p3
 
 
     Private Sub new_etime_set(ByVal com_idex As String, ByVal com_item As String)
-
-        Dim rgb(2) As String
 
         Select Case CInt(Val(Idata_dmybuf(slct_indx, 1)))
             Case 0
@@ -717,14 +703,14 @@ Partial Public Class Nipou_F_p3
         Dim c_stime As String
 
 
-        c_stime = slct_s_buf(CInt(slct_e_idx), 0)
+        c_stime = slct_s_buf(slct_e_idx, 0)
 
         ' A start index of 0, or an empty one, counts as no start. The chosen end is still stored
         ' before focus moves back to the start box.
         If Val(c_stime) = 0 Then
             MsgBox("開始時間が選択されていません", 0, Msg_titl)
-            slct_e_buf(CInt(slct_e_idx), 0) = com_idex
-            slct_e_buf(CInt(slct_e_idx), 1) = com_item
+            slct_e_buf(slct_e_idx, 0) = com_idex
+            slct_e_buf(slct_e_idx, 1) = com_item
             textboxArray(select_textno).Text = ""
             stime_clr_chk()
 
@@ -736,7 +722,7 @@ Partial Public Class Nipou_F_p3
         Dim st_time As String
         rc = 0
 
-        st_time = slct_s_buf(CInt(slct_indx), 1)
+        st_time = slct_s_buf(slct_indx, 1)
 
         ' The end goes first and the start second, the same order used in stime_set_case1.
         rc = se_timechk_main(com_item, st_time)
@@ -753,8 +739,8 @@ Partial Public Class Nipou_F_p3
                 txtno = txtno_tbl_set(3, slct_e_idx)
                 textboxArray(txtno).Text = ""
                 Idata_dmybuf(slct_indx, DEF_TNO_S) = CStr(0)
-                slct_e_buf(CInt(slct_e_idx), 0) = com_idex
-                slct_e_buf(CInt(slct_e_idx), 1) = com_item
+                slct_e_buf(slct_e_idx, 0) = com_idex
+                slct_e_buf(slct_e_idx, 1) = com_item
                 task_obi_clr(slct_e_idx)
                 add_job_time()
                 stime_clr_chk()
@@ -765,14 +751,14 @@ Partial Public Class Nipou_F_p3
         End If
 
 
-        slct_e_buf(CInt(slct_e_idx), 0) = com_idex
-        slct_e_buf(CInt(slct_e_idx), 1) = com_item
+        slct_e_buf(slct_e_idx, 0) = com_idex
+        slct_e_buf(slct_e_idx, 1) = com_item
         If com_idex = 0 Then
 
             txtno = txtno_tbl_set(3, slct_e_idx)
             textboxArray(txtno).Text = ""
             Idata_dmybuf(slct_indx, DEF_TNO_S) = CStr(0)
-            task_obi_clr(CInt(slct_e_idx))
+            task_obi_clr(slct_e_idx)
             add_job_time()
             stime_clr_chk()
 

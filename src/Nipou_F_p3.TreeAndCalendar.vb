@@ -103,7 +103,7 @@ Partial Public Class Nipou_F_p3
                 tree_ko(ko_cnt, 4) = f_day
                 ' Entries 5 to 24 of def_tbl_m give the columns holding grandchild references for
                 ' each child.
-                For row = 5 To DEF_KNO_E
+                For row = DEF_KNO_S To DEF_KNO_E
                     col_no = def_tbl_m(row)
                     Dim val_st As String
                     val_st = data_m(ko_cnt, col_no)
@@ -154,15 +154,11 @@ Partial Public Class Nipou_F_p3
         Dim col_no_ko_txt, col_no_ko_kea, col_no_mago_txt, col_no_mago_kea, mago_txt As String
         Dim days As String
         Dim flg_kea_ko, flg_mago_mago As Boolean
-        Dim year_slct As String
-        Dim f_day As Boolean
         Dim col_no_txt As String
 
         Tree_NTask.Nodes.Clear()
         For cnt_oya = 0 To tree_oya_cnt - 1
             root_n = New TreeNode()
-            year_slct = tree_oya(cnt_oya, 1)
-            f_day = tree_oya(cnt_oya, 7)
             oya_n_item = tree_oya(cnt_oya, 1) & ":" & tree_oya(cnt_oya, 2)
             root_n.Text = oya_n_item
             Tree_NTask.Nodes.Add(root_n)
@@ -188,7 +184,7 @@ Partial Public Class Nipou_F_p3
                                 ' Grandchildren are matched on tree_mago column 3.
                                 flg_mago_mago = (tree_ko(kaisou, 4) = "1")
                                 If flg_mago_mago = True Then
-                                    For cnt_mago = 5 To DEF_KNO_E    'LIGHTの更新タスクテーブルを回しながら
+                                    For cnt_mago = DEF_KNO_S To DEF_KNO_E    'LIGHTの更新タスクテーブルを回しながら
                                         col_no_mago_kea = def_tbl_m(cnt_mago)
                                         col_no_mago_txt = tree_ko(kaisou, col_no_mago_kea)
                                         If col_no_mago_txt <> "" Then
@@ -251,18 +247,18 @@ Partial Public Class Nipou_F_p3
         Dim fntweek As Font = New Font("Arial", 8)
         Dim fntday As Font = New Font("Arial", 12)
 
-        Dim redagf As Color
-        redagf = Color.SteelBlue
-        Dim redagf2 As Color
-        redagf2 = Color.MistyRose
-        Dim redagf3 As Color
-        redagf3 = Color.Lavender
+        Dim textColor As Color
+        textColor = Color.SteelBlue
+        Dim sundayColor As Color
+        sundayColor = Color.MistyRose
+        Dim saturdayColor As Color
+        saturdayColor = Color.Lavender
 
         '年月ラベルの追加
         lblYearMonth = New Label
         With lblYearMonth
             .Font = fntYearMonth
-            .ForeColor = redagf
+            .ForeColor = textColor
             .Width = w
             .Height = lineH
             .TextAlign = ContentAlignment.MiddleCenter
@@ -275,7 +271,7 @@ Partial Public Class Nipou_F_p3
         With labelPrevMonth
             .Text = "<<"
             .Font = fntName
-            .ForeColor = redagf
+            .ForeColor = textColor
             .Width = H
             .Height = lineH
             .TextAlign = ContentAlignment.MiddleCenter
@@ -290,7 +286,7 @@ Partial Public Class Nipou_F_p3
         With labelNextMonth
             .Text = ">>"
             .Font = fntName
-            .ForeColor = redagf
+            .ForeColor = textColor
             .Width = H
             .Height = lineH
             .TextAlign = ContentAlignment.MiddleCenter
@@ -308,7 +304,7 @@ Partial Public Class Nipou_F_p3
             With labelweek(i)
                 .Text = weekday(i)
                 .Font = fntweek
-                .ForeColor = redagf
+                .ForeColor = textColor
                 .Width = H
                 .Height = lineH
                 .TextAlign = ContentAlignment.MiddleCenter
@@ -322,7 +318,7 @@ Partial Public Class Nipou_F_p3
             lblDays(i) = New Label
             With lblDays(i)
                 .Font = fntday
-                .ForeColor = redagf
+                .ForeColor = textColor
                 .Width = H
                 .Height = lineH
                 Dim row As Integer
@@ -333,10 +329,10 @@ Partial Public Class Nipou_F_p3
                 ' Column 0 is Sunday and column 6 is Saturday, matching the weekday headers and
                 ' DayOfWeek numbering.
                 If i Mod 7 = 0 Then
-                    .BackColor = redagf2
+                    .BackColor = sundayColor
                 End If
                 If i Mod 7 = 6 Then
-                    .BackColor = redagf3
+                    .BackColor = saturdayColor
                 End If
                 ' The Tag keeps the cell index. It is used for the selected-cell position and for
                 ' recoloring by column.
@@ -361,13 +357,11 @@ Partial Public Class Nipou_F_p3
         today = Date.Today
         Dim firstDay As Date
         firstDay = New Date(currentYear, currentMonth, 1)
-        Dim bgcolor2 As Color
-        bgcolor2 = Color.SteelBlue
-        Dim redagf3 As Color
-        redagf3 = Color.Tomato
+        Dim textColor As Color
+        textColor = Color.SteelBlue
+        Dim todayColor As Color
+        todayColor = Color.Tomato
 
-        Dim redagf2 As Color
-        redagf2 = Color.MistyRose
         ' DayOfWeek counts Sunday as 0, so day d sits in cell d + dayCell - 1. For a month
         ' starting on Wednesday, day 15 is cell 17.
         dayCell = firstDay.DayOfWeek
@@ -382,10 +376,10 @@ Partial Public Class Nipou_F_p3
                 dayCounter = i - dayCell + 1
                 lbl.Text = dayCounter.ToString
                 lbl.TextAlign = ContentAlignment.MiddleCenter
-                lbl.ForeColor = bgcolor2
+                lbl.ForeColor = textColor
                 If dayCounter = today.Day And currentYear = today.Year And _
                      currentMonth = today.Month Then
-                    lbl.ForeColor = redagf3
+                    lbl.ForeColor = todayColor
                 End If
                 lbl.BorderStyle = BorderStyle.None 'Bolder境界線をBorderNone境界線なしにする
                 lbl.Visible = True 'ラベルを見えるように設定
@@ -441,18 +435,18 @@ Partial Public Class Nipou_F_p3
 
     Private Sub backColor_clr()
         '初期色設定
-        Dim redagf2 As Color
-        redagf2 = Color.MistyRose
-        Dim redagf3 As Color
-        redagf3 = Color.Lavender
+        Dim sundayColor As Color
+        sundayColor = Color.MistyRose
+        Dim saturdayColor As Color
+        saturdayColor = Color.Lavender
         Dim i As Integer
         For i = 0 To 41
             Dim lbl As Label = lblDays(i)
             Select Case CInt(lbl.Tag) Mod 7
                 Case 0
-                    lbl.BackColor = redagf2
+                    lbl.BackColor = sundayColor
                 Case 6
-                    lbl.BackColor = redagf3
+                    lbl.BackColor = saturdayColor
                 Case Else
                     lbl.BackColor = Color.FromKnownColor(KnownColor.Info)
             End Select
@@ -461,25 +455,11 @@ Partial Public Class Nipou_F_p3
 
     Private Sub lblDays_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
         '日付ラベルポインター移動後_色変え
-        Dim redagf2 As Color
-        redagf2 = Color.MistyRose
-        Dim redagf3 As Color
-        redagf3 = Color.Lavender
-        Dim DaysinMonth As Integer
-        Dim dayCounter As Integer
-        Dim dayCell As Integer
+        Dim sundayColor As Color
+        sundayColor = Color.MistyRose
+        Dim saturdayColor As Color
+        saturdayColor = Color.Lavender
         Dim i As Integer
-        Dim today As Date
-        today = Date.Today
-        Dim firstDay As Date
-        firstDay = New Date(currentYear, currentMonth, 1)
-        Dim bgcolor2 As Color
-        bgcolor2 = Color.SteelBlue
-        Dim redagf4 As Color
-        redagf4 = Color.Tomato
-        dayCell = firstDay.DayOfWeek
-        DaysinMonth = Date.DaysInMonth(currentYear, currentMonth)
-        dayCounter = 0
 
         ' Every cell is recolored, not just the one the pointer left. This undoes the white from
         ' MouseEnter wherever it remains.
@@ -487,9 +467,9 @@ Partial Public Class Nipou_F_p3
             Dim lbl As Label = lblDays(i)
             Select Case CInt(lbl.Tag) Mod 7
                 Case 0
-                    lbl.BackColor = redagf2
+                    lbl.BackColor = sundayColor
                 Case 6
-                    lbl.BackColor = redagf3
+                    lbl.BackColor = saturdayColor
                 Case Else
                     lbl.BackColor = Color.FromKnownColor(KnownColor.Info)
             End Select
@@ -503,14 +483,14 @@ Partial Public Class Nipou_F_p3
     ''' it twice.
     ''' </summary>
     Private Sub Tree_Ntask_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles Tree_NTask.AfterSelect
-        Tree_Evet_Proc()
+        Tree_Event_Proc()
     End Sub
 
     Private Sub Tree_Ntask_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Tree_NTask.Click
-        Tree_Evet_Proc()
+        Tree_Event_Proc()
     End Sub
 
-    Private Sub Tree_Evet_Proc()
+    Private Sub Tree_Event_Proc()
         Dim sect_ki, sect_ka As Integer
         ' All five path rows are cleared first, so a shallower selection cannot leave segments
         ' from an earlier, deeper one.
@@ -720,7 +700,7 @@ Partial Public Class Nipou_F_p3
     End Sub
 
     Public Sub task_set_case0(ByVal com_idex As String, ByVal com_item As String)
-        Dim upd_buf(2), upd_jitdt As String
+        Dim upd_buf(2) As String
         Dim idx As Integer
         Dim UPDidx As Integer
         If slct_s_buf(slct_t_idx, 1) = "" Then
@@ -741,7 +721,7 @@ Partial Public Class Nipou_F_p3
         End If
 
         textboxArray = GetControlArrayByName(Me, "TextBox")
-        upd_jitdt = task_ID_get(com_item, upd_buf)
+        Call task_ID_get(com_item, upd_buf)
         Call sect_task_Bufset()
         ' The chosen times are copied into columns 9 and 10 before jit_time_set runs. If that call
         ' returns nonzero, these copies and sect_task_Bufset's work remain, but the record and
