@@ -24,7 +24,7 @@ Partial Public Class f_staff_set
     '------------------------------------------------------
     '　フォームのロード
     '------------------------------------------------------
-    Private Sub frmstaff_update_p3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub f_staff_set_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = titl_set_staff 'タイトル設定
 
         ToolTip_proc()      'ツールチップ設定
