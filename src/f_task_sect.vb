@@ -250,7 +250,7 @@ Public Class f_task_sect
                             If tno_na = w_mcode Then
                                 w_ctgnm = tree_ko(j, 3)
                                 Dim nod11 As New TreeNode
-                                ' The "code:name" form of the node text is what Labe_task_get
+                                ' The "code:name" form of the node text is what Label_task_get
                                 ' relies on when it parses the path.
                                 w_lcode = w_mcode & ":" & w_ctgnm
                                 nod11.Text = w_lcode
@@ -342,7 +342,7 @@ Public Class f_task_sect
         If Tree_task.SelectedNode Is Nothing Then
             Exit Sub
         End If
-        ' Must be set before FullPath is read, because Labe_task_get splits on this same
+        ' Must be set before FullPath is read, because Label_task_get splits on this same
         ' separator.
         Tree_task.PathSeparator = "--->"
         tree_sect_text = ""
@@ -350,7 +350,7 @@ Public Class f_task_sect
         ' Receives the full path with codes kept; the label passed to m_form1 has the names only.
         tree_sect_text = Tree_task.SelectedNode.FullPath
         Dim sec_text As String
-        sec_text = Labe_task_get(tree_sect_s)
+        sec_text = Label_task_get(tree_sect_s)
         If m_form1 IsNot Nothing Then m_form1.LabelText = sec_text
         Me.Close()
     End Sub
@@ -383,7 +383,7 @@ Public Class f_task_sect
     ''' character, then the name, because the code is taken as the left 5 characters and the name as
     ''' the rest after 6.
     ''' </summary>
-    Private Function Labe_task_get(ByVal str_text As String) As String
+    Private Function Label_task_get(ByVal str_text As String) As String
         Dim w_code, w_name, w_str_pos As String
         Dim pos As Integer
         Dim i, j, k As Integer
@@ -442,6 +442,6 @@ Public Class f_task_sect
                 lab_text = lab_text & "--->" & w_str_pos
             End If
         Next
-        Labe_task_get = lab_text
+        Label_task_get = lab_text
     End Function
 End Class
