@@ -184,7 +184,6 @@ Partial Public Class f_staff_set
         ' A blank first entry lets a staff member have no group; its first five characters are an
         ' empty string.
         ComboBox1.Items.Add("")
-        Dim i_no As Integer
         Dim cbo_add_cnt As Integer
         Dim idx As Integer
         cbo_add_cnt = 0
@@ -597,7 +596,6 @@ Retry_1:
                             OpenAccess.Default, OpenShare.Default, Len(f_staff))
 
             Dim chg_cnt As Integer
-            Dim rec_no As Integer
             Dim REC_MAX As Integer
             ' This is the number of whole records already in the file. Example: 1200 bytes with a
             ' 60-byte record gives 20, so buffered entries go to records 21, 22 and on.
@@ -655,7 +653,6 @@ Retry_1:
                OpenAccess.Default, OpenShare.Default, Len(f_grup))
 
             Dim chg_cnt As Integer
-            Dim rec_no As Integer
             Dim REC_MAX As Integer
             ' Same append rule as the staff file: entries go after the last whole record.
             REC_MAX = LOF(fileNo) \ Len(f_grup)      'レコード数取得
@@ -769,9 +766,7 @@ Retry_1:
                   ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
 
         '選択されているインデックスを取得する
-        Dim new_pnt As Integer
         Dim control_no As Integer
-        Dim i As Integer = 0
 
         control_no = TabControl1.SelectedIndex
         ' tab_control_no is updated first, so the save calls below refresh the position label for
