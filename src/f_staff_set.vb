@@ -184,9 +184,7 @@ Partial Public Class f_staff_set
         ' A blank first entry lets a staff member have no group; its first five characters are an
         ' empty string.
         ComboBox1.Items.Add("")
-        Dim cbo_add_cnt As Integer
         Dim idx As Integer
-        cbo_add_cnt = 0
         For idx = 0 To DB_grup_cnt - 1
             Dim grup_code As String   '所属グループコード
             Dim grup_name As String   '所属グループ名
@@ -199,7 +197,6 @@ Partial Public Class f_staff_set
             If grup_flag = 2 Then
 
                 ComboBox1.Items.Add(grup_code & "：" & grup_name)
-                cbo_add_cnt = cbo_add_cnt + 1
             End If
         Next
 
@@ -725,7 +722,6 @@ Retry_1:
             staff_sex = f_staff_buf(idx, 3)
             grupi = f_staff_buf(idx, 4)
             staff_flag = f_staff_buf(idx, 6)
-            sex_flag = f_staff_buf(idx, 7)
 
 
             ' Items are added in order to an empty list, so Items(idx) is the row just added.
@@ -841,11 +837,9 @@ Retry_1:
             Dim grup_code As String      'グループコード
             Dim grup_name As String      'グループ名
             Dim grup_flag As String      '表示状態
-            Dim grup_chk As String
             grup_code = DB_Grup_buf(idx, 1)
             grup_name = DB_Grup_buf(idx, 2)
             grup_flag = DB_Grup_buf(idx, 3)
-            grup_chk = DB_Grup_buf(idx, 4)
 
             ListView2.Items.Add(grup_code, idx)
             ListView2.Items(idx).SubItems.Add(grup_name)
