@@ -139,8 +139,8 @@ Public Class init_set_p1
         mnt_t = load_DB_buf(2)
 
         Dim s_mestr1 As String
-        Dim e_mestr1, s_mestr2 As String
-        Dim s_month, e_month As Integer
+        Dim e_mestr1 As String
+        Dim s_month As Integer
         s_mestr1 = load_DB_buf(6)
         e_mestr1 = load_DB_buf(7)
 
@@ -151,9 +151,7 @@ Public Class init_set_p1
 
         Dim str As String
         Dim j As Integer
-        Dim bstr As String
 
-        Dim sindx As Integer
         Dim cnt, indx As Integer
         Dim sl_bese_time As String
 
@@ -197,9 +195,8 @@ Public Class init_set_p1
 
         Dim slbuf As String
         Dim indx As Integer
-        Dim i, j As Integer
-        Dim minbuf As String
-        Dim smin, minute, emin, hyj_min As Integer
+        Dim i As Integer
+        Dim smin, minute, emin As Integer
         Dim s_mestr1, cntr1, cntr2, ftime As String
         Dim sl_mestr, s_mestr As String
         Dim i_cntr As String
@@ -373,7 +370,6 @@ Public Class init_set_p1
         Dim indx As Integer
 
         Dim s_monthi As Integer
-        Dim s_month, ftime As String
 
         Dim sl_mestr As String
 
