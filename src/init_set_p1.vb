@@ -131,18 +131,11 @@ Public Class init_set_p1
             cmb_BeseTime.Items.Add(bstime_buf(i))
         Next
 
-        Dim mmsg, passwd2 As String
         Dim mnt_t As String
 
-        mmsg = load_DB_buf(0)
-        passwd2 = load_DB_buf(1)
         mnt_t = load_DB_buf(2)
 
-        Dim s_mestr1 As String
-        Dim e_mestr1 As String
         Dim s_month As Integer
-        s_mestr1 = load_DB_buf(6)
-        e_mestr1 = load_DB_buf(7)
 
         Dim task_kind1, x_mestr1 As String
 
@@ -365,11 +358,9 @@ Public Class init_set_p1
 
     Private Sub cmb_time_set()
         Dim slbuf As String
-        Dim s_mestr, cntr As String
+        Dim s_mestr As String
 
         Dim indx As Integer
-
-        Dim s_monthi As Integer
 
         Dim sl_mestr As String
 
@@ -378,13 +369,11 @@ Public Class init_set_p1
         ' item text is stored, and loading reads it back with Val, which takes only the leading
         ' number.
         sl_mestr = Trim(cmb_BeseTime.SelectedItem)
-        cntr = cmb_BeseTime.SelectedIndex
 
         slbuf = sl_mestr
         indx = Len(slbuf) - 3
 
         s_mestr = Microsoft.VisualBasic.Left(slbuf, indx)
-        s_monthi = Val(s_mestr)
 
         init_buf(24) = sl_mestr
 
