@@ -175,7 +175,7 @@ Public Class f_task_sect
 
                 ' Slots 5 to 24 hold minor item codes, which are matched against tree_mago column
                 ' 3.
-                For tno_item = 5 To 24
+                For tno_item = DEF_KNO_S To DEF_KNO_E
                     tno_chk = def_tbl_m(tno_item)
                     tno_na = data_m(j, tno_chk)
                     tree_ko(j, tno_chk) = tno_na
@@ -260,7 +260,7 @@ Public Class f_task_sect
                                 ' looked up.
                                 If tree_ko_flag Then
                                     ' Stops at 24, the last column of tree_ko.
-                                    For z = 5 To DEF_KNO_E
+                                    For z = DEF_KNO_S To DEF_KNO_E
                                         tno_chk = def_tbl_m(z)
                                         tno_cd = tree_ko(j, tno_chk)
                                         If tno_cd <> "" Then
