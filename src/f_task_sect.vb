@@ -229,8 +229,6 @@ Public Class f_task_sect
 
         For i = 0 To tree_oya_cnt - 1
             Dim nod1 As New TreeNode
-            tree_oya_name = tree_oya(i, 1)
-            tree_oya_flag = tree_oya(i, 7)
             tree_oya_name = tree_oya(i, 1) & ":" & tree_oya(i, 2)
             nod1.Text = tree_oya_name
             Tree_task.Nodes.Add(nod1)
@@ -434,7 +432,6 @@ Public Class f_task_sect
             sect_task(j, SL_NAME) = w_name
         End If
         Dim lab_text As String
-        lab_text = ""
         lab_text = sect_task(0, SL_NAME)
         For i = 1 To 3
             w_str_pos = sect_task(i, SL_NAME)
