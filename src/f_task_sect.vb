@@ -222,7 +222,7 @@ Public Class f_task_sect
         Dim tree_mago_name As String
         Dim str_lcode As String
 
-        Dim w_code, w_ctgnm, w_lcode, w_mcode As String
+        Dim w_ctgnm, w_mcode As String
 
 
         Tree_task.Nodes.Clear()
@@ -250,8 +250,7 @@ Public Class f_task_sect
                                 Dim nod11 As New TreeNode
                                 ' The "code:name" form of the node text is what Label_task_get
                                 ' relies on when it parses the path.
-                                w_lcode = w_mcode & ":" & w_ctgnm
-                                nod11.Text = w_lcode
+                                nod11.Text = w_mcode & ":" & w_ctgnm
                                 nod1.Nodes.Add(nod11)
                                 tree_ko_flag = tree_ko(j, 4)
                                 ' Column 4 of the middle row decides whether minor items are
@@ -268,8 +267,7 @@ Public Class f_task_sect
                                                 If tno_cd = str_lcode Then
                                                     tree_mago_name = tree_mago(m, 4)
                                                     Dim nod111 As New TreeNode
-                                                    w_code = str_lcode & ":" & tree_mago_name
-                                                    nod111.Text = w_code
+                                                    nod111.Text = str_lcode & ":" & tree_mago_name
                                                     nod11.Nodes.Add(nod111)
                                                 End If
                                             Next
