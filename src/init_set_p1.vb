@@ -135,7 +135,7 @@ Public Class init_set_p1
 
         mnt_t = load_DB_buf(2)
 
-        Dim s_month As Integer
+        Dim s_hour As Integer
 
         Dim task_kind1, x_mestr1 As String
 
@@ -167,9 +167,9 @@ Public Class init_set_p1
             ' Each entry must be at least three characters long, or Left gets a negative length
             ' and throws. Val reads only the leading number of what is left.
             indx = Len(sl_bese_time) - 3
-            s_month = Val(Microsoft.VisualBasic.Left(sl_bese_time, indx))
+            s_hour = Val(Microsoft.VisualBasic.Left(sl_bese_time, indx))
 
-            If Val(x_mestr1) = s_month Then
+            If Val(x_mestr1) = s_hour Then
                 str = bstime_buf(j)
                 Exit For
             End If
@@ -189,7 +189,7 @@ Public Class init_set_p1
         Dim slbuf As String
         Dim indx As Integer
         Dim i As Integer
-        Dim smin, minute, emin As Integer
+        Dim s_hour, minute, e_hour As Integer
         Dim s_mestr1, cntr1, cntr2, ftime As String
         Dim sl_mestr, s_mestr As String
         Dim i_cntr As String
@@ -220,23 +220,23 @@ Public Class init_set_p1
         indx = Len(slbuf) - 3
 
         s_mestr = Microsoft.VisualBasic.Left(slbuf, indx)
-        smin = Val(s_mestr)
+        s_hour = Val(s_mestr)
 
         slbuf = ftime
         indx = Len(slbuf) - 3
 
         ftime = Microsoft.VisualBasic.Left(slbuf, indx)
-        emin = Val(ftime)
+        e_hour = Val(ftime)
 
-        s_mestr1 = smin
+        s_mestr1 = s_hour
         cntr2 = "0"
         i = 0
         ' Hours are padded with a space and minutes with a zero. A start of 9 with a 15-minute
         ' step gives " 9:00", " 9:15", " 9:30", " 9:45", "10:00".
         minute_buf(i) = s_mestr1.PadLeft(2, " ") + ":" + cntr2.PadLeft(2, "0")  'ﾊﾟｯｷﾝｸﾞ処理
-        ' Ends on the first slot whose hour equals emin, always at minute 0. If the start and end
+        ' Ends on the first slot whose hour equals e_hour, always at minute 0. If the start and end
         ' hours are equal, only one slot is written.
-        Do Until Val(s_mestr1) = emin
+        Do Until Val(s_mestr1) = e_hour
             ' cntr2 is a String; + with an Integer adds numerically, so "15" + 15 stores "30".
             cntr2 = cntr2 + minute
             ' The step must divide 60 exactly; otherwise cntr2 passes 60, the hour never advances
@@ -249,7 +249,7 @@ Public Class init_set_p1
                 ' list stops after at most 24 hours.
                 If Val(s_mestr1) > 23 Then
                     s_mestr1 = "0"
-                    emin = smin
+                    e_hour = s_hour
                 End If
 
             End If
