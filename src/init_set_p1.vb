@@ -274,14 +274,8 @@ Public Class init_set_p1
 
     End Function
     Private Sub pswd_set()
-        Dim s_year1, e_month1 As String
-
-
-        s_year1 = load_DB_buf(0)
-        e_month1 = load_DB_buf(1)
-
-        init_buf(0) = s_year1
-        init_buf(1) = e_month1
+        init_buf(0) = load_DB_buf(0)
+        init_buf(1) = load_DB_buf(1)
     End Sub
 
 
@@ -309,7 +303,6 @@ Public Class init_set_p1
         FileClose(fileNo)
 
         Dim i As Integer
-        Dim s_buf As String
 
         For i = 0 To 159
             sl_time_buf(i) = ""
@@ -318,8 +311,7 @@ Public Class init_set_p1
         ' Copying stops at the first "0" filler from minute_set; slots at hour 0 (" 0:00") are
         ' copied like any other.
         Do Until minute_buf(i) = "0"
-            s_buf = minute_buf(i)
-            sl_time_buf(i) = s_buf
+            sl_time_buf(i) = minute_buf(i)
             i = i + 1
         Loop
 
