@@ -202,7 +202,7 @@ Public Class init_set_p1
 
 
         For i = 0 To 159
-            minute_buf(i) = CStr(0)
+            minute_buf(i) = "0"
         Next i
 
         minute = 30
