@@ -1034,7 +1034,6 @@ Retry_1:
         Dim sex_man As String     '性別（男）
         Dim staff_sex_set As String
         Dim rec_now As Integer
-        Dim str_set As String
         chg_cnt = 0
         If new_staff_f = 0 Then    '通常チェック
             If N_now_no = 0 Then Exit Sub
@@ -1171,12 +1170,10 @@ Retry_1:
             f_staff.staff_code = Trim(TextBox1.Text)      'スタッフコード
             f_staff.staff_name = staff_nm_set
             f_staff.staff_sex = staff_sex_set
-            str_set = grup_set
-            f_staff.staff_grup = spc_chk(str_set)       '所属グループコード
+            f_staff.staff_grup = spc_chk(grup_set)       '所属グループコード
             ' pwd_set is always empty in this method, so the password field is written from an
             ' empty string.
-            str_set = pwd_set
-            f_staff.staff_pwd = spc_chk(str_set)        'パスワード
+            f_staff.staff_pwd = spc_chk(pwd_set)        'パスワード
             f_staff.staff_flag = staff_flag_set
 
             FilePut(fileNo, f_staff, rec_now) 'データ書込み
