@@ -339,18 +339,18 @@ Partial Public Class f_staff_set
         ' N_now_no is 1-based and the buffer index is 0-based.
         ary_no = N_now_no - 1
 
-        Dim grupi_texti As String     'グループ
+        Dim grup_name As String       'グループ
         Dim staff_flag As Integer     '表示状態
 
         TextBox1.Text = f_staff_buf(ary_no, 1)
         txtStaffName.Text = f_staff_buf(ary_no, 2)
 
-        Dim grupi As String
-        grupi = f_staff_buf(ary_no, 4)
-        grupi_texti = Gcode_Nsrch(grupi)
+        Dim grup_code As String
+        grup_code = f_staff_buf(ary_no, 4)
+        grup_name = Gcode_Nsrch(grup_code)
         ' Only the first five characters of this text are read back, so the separator does not
         ' need to match the list entries.
-        ComboBox1.Text = grupi & ":" & grupi_texti
+        ComboBox1.Text = grup_code & ":" & grup_name
 
         ' Flag 1 means hidden; any other value, including 2, shows as not hidden.
         staff_flag = Val(f_staff_buf(ary_no, 6))
@@ -698,7 +698,7 @@ Retry_1:
         ' refresh.
         ListView1.Clear()
 
-        Dim grupi_texti As String     'グループ
+        Dim grup_name As String       'グループ
         With ListView1
             .View = View.Details
             .Columns.Add("   ｺｰﾄﾞ", 60, HorizontalAlignment.Right)
@@ -714,13 +714,13 @@ Retry_1:
             Dim staff_code As String      'スタッフコード
             Dim staff_name As String      'スタッフ名
             Dim staff_sex As String       'スタッフ性別
-            Dim grupi As String           'グループ
+            Dim grup_code As String       'グループ
             Dim sex_flag As String        '性別
             Dim staff_flag As String      '表示状態
             staff_code = f_staff_buf(idx, 1)
             staff_name = f_staff_buf(idx, 2)
             staff_sex = f_staff_buf(idx, 3)
-            grupi = f_staff_buf(idx, 4)
+            grup_code = f_staff_buf(idx, 4)
             staff_flag = f_staff_buf(idx, 6)
 
 
@@ -728,8 +728,8 @@ Retry_1:
             ListView1.Items.Add(staff_code, idx)
             ListView1.Items(idx).SubItems.Add(staff_name)
 
-            grupi_texti = Gcode_Nsrch(grupi)
-            ListView1.Items(idx).SubItems.Add(grupi_texti)
+            grup_name = Gcode_Nsrch(grup_code)
+            ListView1.Items(idx).SubItems.Add(grup_name)
 
             ' Any sex value other than 1 is listed as female.
             If staff_sex = 1 Then
