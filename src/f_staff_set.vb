@@ -24,7 +24,7 @@ Partial Public Class f_staff_set
     '------------------------------------------------------
     '　フォームのロード
     '------------------------------------------------------
-    Private Sub frmstaff_update_p3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub f_staff_set_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = titl_set_staff 'タイトル設定
 
         ToolTip_proc()      'ツールチップ設定
@@ -184,10 +184,7 @@ Partial Public Class f_staff_set
         ' A blank first entry lets a staff member have no group; its first five characters are an
         ' empty string.
         ComboBox1.Items.Add("")
-        Dim i_no As Integer
-        Dim cbo_add_cnt As Integer
         Dim idx As Integer
-        cbo_add_cnt = 0
         For idx = 0 To DB_grup_cnt - 1
             Dim grup_code As String   '所属グループコード
             Dim grup_name As String   '所属グループ名
@@ -200,7 +197,6 @@ Partial Public Class f_staff_set
             If grup_flag = 2 Then
 
                 ComboBox1.Items.Add(grup_code & "：" & grup_name)
-                cbo_add_cnt = cbo_add_cnt + 1
             End If
         Next
 
@@ -343,18 +339,18 @@ Partial Public Class f_staff_set
         ' N_now_no is 1-based and the buffer index is 0-based.
         ary_no = N_now_no - 1
 
-        Dim grupi_texti As String     'グループ
+        Dim grup_name As String       'グループ
         Dim staff_flag As Integer     '表示状態
 
         TextBox1.Text = f_staff_buf(ary_no, 1)
         txtStaffName.Text = f_staff_buf(ary_no, 2)
 
-        Dim grupi As String
-        grupi = f_staff_buf(ary_no, 4)
-        grupi_texti = Gcode_Nsrch(grupi)
+        Dim grup_code As String
+        grup_code = f_staff_buf(ary_no, 4)
+        grup_name = Gcode_Nsrch(grup_code)
         ' Only the first five characters of this text are read back, so the separator does not
         ' need to match the list entries.
-        ComboBox1.Text = grupi & ":" & grupi_texti
+        ComboBox1.Text = grup_code & ":" & grup_name
 
         ' Flag 1 means hidden; any other value, including 2, shows as not hidden.
         staff_flag = Val(f_staff_buf(ary_no, 6))
@@ -597,7 +593,6 @@ Retry_1:
                             OpenAccess.Default, OpenShare.Default, Len(f_staff))
 
             Dim chg_cnt As Integer
-            Dim rec_no As Integer
             Dim REC_MAX As Integer
             ' This is the number of whole records already in the file. Example: 1200 bytes with a
             ' 60-byte record gives 20, so buffered entries go to records 21, 22 and on.
@@ -655,7 +650,6 @@ Retry_1:
                OpenAccess.Default, OpenShare.Default, Len(f_grup))
 
             Dim chg_cnt As Integer
-            Dim rec_no As Integer
             Dim REC_MAX As Integer
             ' Same append rule as the staff file: entries go after the last whole record.
             REC_MAX = LOF(fileNo) \ Len(f_grup)      'レコード数取得
@@ -704,7 +698,7 @@ Retry_1:
         ' refresh.
         ListView1.Clear()
 
-        Dim grupi_texti As String     'グループ
+        Dim grup_name As String       'グループ
         With ListView1
             .View = View.Details
             .Columns.Add("   ｺｰﾄﾞ", 60, HorizontalAlignment.Right)
@@ -720,23 +714,22 @@ Retry_1:
             Dim staff_code As String      'スタッフコード
             Dim staff_name As String      'スタッフ名
             Dim staff_sex As String       'スタッフ性別
-            Dim grupi As String           'グループ
+            Dim grup_code As String       'グループ
             Dim sex_flag As String        '性別
             Dim staff_flag As String      '表示状態
             staff_code = f_staff_buf(idx, 1)
             staff_name = f_staff_buf(idx, 2)
             staff_sex = f_staff_buf(idx, 3)
-            grupi = f_staff_buf(idx, 4)
+            grup_code = f_staff_buf(idx, 4)
             staff_flag = f_staff_buf(idx, 6)
-            sex_flag = f_staff_buf(idx, 7)
 
 
             ' Items are added in order to an empty list, so Items(idx) is the row just added.
             ListView1.Items.Add(staff_code, idx)
             ListView1.Items(idx).SubItems.Add(staff_name)
 
-            grupi_texti = Gcode_Nsrch(grupi)
-            ListView1.Items(idx).SubItems.Add(grupi_texti)
+            grup_name = Gcode_Nsrch(grup_code)
+            ListView1.Items(idx).SubItems.Add(grup_name)
 
             ' Any sex value other than 1 is listed as female.
             If staff_sex = 1 Then
@@ -769,9 +762,7 @@ Retry_1:
                   ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
 
         '選択されているインデックスを取得する
-        Dim new_pnt As Integer
         Dim control_no As Integer
-        Dim i As Integer = 0
 
         control_no = TabControl1.SelectedIndex
         ' tab_control_no is updated first, so the save calls below refresh the position label for
@@ -846,11 +837,9 @@ Retry_1:
             Dim grup_code As String      'グループコード
             Dim grup_name As String      'グループ名
             Dim grup_flag As String      '表示状態
-            Dim grup_chk As String
             grup_code = DB_Grup_buf(idx, 1)
             grup_name = DB_Grup_buf(idx, 2)
             grup_flag = DB_Grup_buf(idx, 3)
-            grup_chk = DB_Grup_buf(idx, 4)
 
             ListView2.Items.Add(grup_code, idx)
             ListView2.Items(idx).SubItems.Add(grup_name)
@@ -1045,7 +1034,6 @@ Retry_1:
         Dim sex_man As String     '性別（男）
         Dim staff_sex_set As String
         Dim rec_now As Integer
-        Dim str_set As String
         chg_cnt = 0
         If new_staff_f = 0 Then    '通常チェック
             If N_now_no = 0 Then Exit Sub
@@ -1182,12 +1170,10 @@ Retry_1:
             f_staff.staff_code = Trim(TextBox1.Text)      'スタッフコード
             f_staff.staff_name = staff_nm_set
             f_staff.staff_sex = staff_sex_set
-            str_set = grup_set
-            f_staff.staff_grup = spc_chk(str_set)       '所属グループコード
+            f_staff.staff_grup = spc_chk(grup_set)       '所属グループコード
             ' pwd_set is always empty in this method, so the password field is written from an
             ' empty string.
-            str_set = pwd_set
-            f_staff.staff_pwd = spc_chk(str_set)        'パスワード
+            f_staff.staff_pwd = spc_chk(pwd_set)        'パスワード
             f_staff.staff_flag = staff_flag_set
 
             FilePut(fileNo, f_staff, rec_now) 'データ書込み

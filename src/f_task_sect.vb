@@ -175,7 +175,7 @@ Public Class f_task_sect
 
                 ' Slots 5 to 24 hold minor item codes, which are matched against tree_mago column
                 ' 3.
-                For tno_item = 5 To 24
+                For tno_item = DEF_KNO_S To DEF_KNO_E
                     tno_chk = def_tbl_m(tno_item)
                     tno_na = data_m(j, tno_chk)
                     tree_ko(j, tno_chk) = tno_na
@@ -222,15 +222,13 @@ Public Class f_task_sect
         Dim tree_mago_name As String
         Dim str_lcode As String
 
-        Dim w_code, w_ctgnm, w_lcode, w_mcode As String
+        Dim w_ctgnm, w_mcode As String
 
 
         Tree_task.Nodes.Clear()
 
         For i = 0 To tree_oya_cnt - 1
             Dim nod1 As New TreeNode
-            tree_oya_name = tree_oya(i, 1)
-            tree_oya_flag = tree_oya(i, 7)
             tree_oya_name = tree_oya(i, 1) & ":" & tree_oya(i, 2)
             nod1.Text = tree_oya_name
             Tree_task.Nodes.Add(nod1)
@@ -250,17 +248,16 @@ Public Class f_task_sect
                             If tno_na = w_mcode Then
                                 w_ctgnm = tree_ko(j, 3)
                                 Dim nod11 As New TreeNode
-                                ' The "code:name" form of the node text is what Labe_task_get
+                                ' The "code:name" form of the node text is what Label_task_get
                                 ' relies on when it parses the path.
-                                w_lcode = w_mcode & ":" & w_ctgnm
-                                nod11.Text = w_lcode
+                                nod11.Text = w_mcode & ":" & w_ctgnm
                                 nod1.Nodes.Add(nod11)
                                 tree_ko_flag = tree_ko(j, 4)
                                 ' Column 4 of the middle row decides whether minor items are
                                 ' looked up.
                                 If tree_ko_flag Then
                                     ' Stops at 24, the last column of tree_ko.
-                                    For z = 5 To DEF_KNO_E
+                                    For z = DEF_KNO_S To DEF_KNO_E
                                         tno_chk = def_tbl_m(z)
                                         tno_cd = tree_ko(j, tno_chk)
                                         If tno_cd <> "" Then
@@ -270,8 +267,7 @@ Public Class f_task_sect
                                                 If tno_cd = str_lcode Then
                                                     tree_mago_name = tree_mago(m, 4)
                                                     Dim nod111 As New TreeNode
-                                                    w_code = str_lcode & ":" & tree_mago_name
-                                                    nod111.Text = w_code
+                                                    nod111.Text = str_lcode & ":" & tree_mago_name
                                                     nod11.Nodes.Add(nod111)
                                                 End If
                                             Next
@@ -342,7 +338,7 @@ Public Class f_task_sect
         If Tree_task.SelectedNode Is Nothing Then
             Exit Sub
         End If
-        ' Must be set before FullPath is read, because Labe_task_get splits on this same
+        ' Must be set before FullPath is read, because Label_task_get splits on this same
         ' separator.
         Tree_task.PathSeparator = "--->"
         tree_sect_text = ""
@@ -350,7 +346,7 @@ Public Class f_task_sect
         ' Receives the full path with codes kept; the label passed to m_form1 has the names only.
         tree_sect_text = Tree_task.SelectedNode.FullPath
         Dim sec_text As String
-        sec_text = Labe_task_get(tree_sect_s)
+        sec_text = Label_task_get(tree_sect_s)
         If m_form1 IsNot Nothing Then m_form1.LabelText = sec_text
         Me.Close()
     End Sub
@@ -383,7 +379,7 @@ Public Class f_task_sect
     ''' character, then the name, because the code is taken as the left 5 characters and the name as
     ''' the rest after 6.
     ''' </summary>
-    Private Function Labe_task_get(ByVal str_text As String) As String
+    Private Function Label_task_get(ByVal str_text As String) As String
         Dim w_code, w_name, w_str_pos As String
         Dim pos As Integer
         Dim i, j, k As Integer
@@ -434,7 +430,6 @@ Public Class f_task_sect
             sect_task(j, SL_NAME) = w_name
         End If
         Dim lab_text As String
-        lab_text = ""
         lab_text = sect_task(0, SL_NAME)
         For i = 1 To 3
             w_str_pos = sect_task(i, SL_NAME)
@@ -442,6 +437,6 @@ Public Class f_task_sect
                 lab_text = lab_text & "--->" & w_str_pos
             End If
         Next
-        Labe_task_get = lab_text
+        Label_task_get = lab_text
     End Function
 End Class

@@ -131,18 +131,11 @@ Public Class init_set_p1
             cmb_BeseTime.Items.Add(bstime_buf(i))
         Next
 
-        Dim mmsg, passwd2 As String
         Dim mnt_t As String
 
-        mmsg = load_DB_buf(0)
-        passwd2 = load_DB_buf(1)
         mnt_t = load_DB_buf(2)
 
-        Dim s_mestr1 As String
-        Dim e_mestr1, s_mestr2 As String
-        Dim s_month, e_month As Integer
-        s_mestr1 = load_DB_buf(6)
-        e_mestr1 = load_DB_buf(7)
+        Dim s_hour As Integer
 
         Dim task_kind1, x_mestr1 As String
 
@@ -151,9 +144,7 @@ Public Class init_set_p1
 
         Dim str As String
         Dim j As Integer
-        Dim bstr As String
 
-        Dim sindx As Integer
         Dim cnt, indx As Integer
         Dim sl_bese_time As String
 
@@ -176,9 +167,9 @@ Public Class init_set_p1
             ' Each entry must be at least three characters long, or Left gets a negative length
             ' and throws. Val reads only the leading number of what is left.
             indx = Len(sl_bese_time) - 3
-            s_month = Val(Microsoft.VisualBasic.Left(sl_bese_time, indx))
+            s_hour = Val(Microsoft.VisualBasic.Left(sl_bese_time, indx))
 
-            If Val(x_mestr1) = s_month Then
+            If Val(x_mestr1) = s_hour Then
                 str = bstime_buf(j)
                 Exit For
             End If
@@ -197,9 +188,8 @@ Public Class init_set_p1
 
         Dim slbuf As String
         Dim indx As Integer
-        Dim i, j As Integer
-        Dim minbuf As String
-        Dim smin, minute, emin, hyj_min As Integer
+        Dim i As Integer
+        Dim s_hour, minute, e_hour As Integer
         Dim s_mestr1, cntr1, cntr2, ftime As String
         Dim sl_mestr, s_mestr As String
         Dim i_cntr As String
@@ -212,7 +202,7 @@ Public Class init_set_p1
 
 
         For i = 0 To 159
-            minute_buf(i) = CStr(0)
+            minute_buf(i) = "0"
         Next i
 
         minute = 30
@@ -230,23 +220,23 @@ Public Class init_set_p1
         indx = Len(slbuf) - 3
 
         s_mestr = Microsoft.VisualBasic.Left(slbuf, indx)
-        smin = Val(s_mestr)
+        s_hour = Val(s_mestr)
 
         slbuf = ftime
         indx = Len(slbuf) - 3
 
         ftime = Microsoft.VisualBasic.Left(slbuf, indx)
-        emin = Val(ftime)
+        e_hour = Val(ftime)
 
-        s_mestr1 = smin
+        s_mestr1 = s_hour
         cntr2 = "0"
         i = 0
         ' Hours are padded with a space and minutes with a zero. A start of 9 with a 15-minute
         ' step gives " 9:00", " 9:15", " 9:30", " 9:45", "10:00".
         minute_buf(i) = s_mestr1.PadLeft(2, " ") + ":" + cntr2.PadLeft(2, "0")  'ﾊﾟｯｷﾝｸﾞ処理
-        ' Ends on the first slot whose hour equals emin, always at minute 0. If the start and end
+        ' Ends on the first slot whose hour equals e_hour, always at minute 0. If the start and end
         ' hours are equal, only one slot is written.
-        Do Until Val(s_mestr1) = emin
+        Do Until Val(s_mestr1) = e_hour
             ' cntr2 is a String; + with an Integer adds numerically, so "15" + 15 stores "30".
             cntr2 = cntr2 + minute
             ' The step must divide 60 exactly; otherwise cntr2 passes 60, the hour never advances
@@ -259,7 +249,7 @@ Public Class init_set_p1
                 ' list stops after at most 24 hours.
                 If Val(s_mestr1) > 23 Then
                     s_mestr1 = "0"
-                    emin = smin
+                    e_hour = s_hour
                 End If
 
             End If
@@ -284,14 +274,8 @@ Public Class init_set_p1
 
     End Function
     Private Sub pswd_set()
-        Dim s_year1, e_month1 As String
-
-
-        s_year1 = load_DB_buf(0)
-        e_month1 = load_DB_buf(1)
-
-        init_buf(0) = s_year1
-        init_buf(1) = e_month1
+        init_buf(0) = load_DB_buf(0)
+        init_buf(1) = load_DB_buf(1)
     End Sub
 
 
@@ -319,7 +303,6 @@ Public Class init_set_p1
         FileClose(fileNo)
 
         Dim i As Integer
-        Dim s_buf As String
 
         For i = 0 To 159
             sl_time_buf(i) = ""
@@ -328,8 +311,7 @@ Public Class init_set_p1
         ' Copying stops at the first "0" filler from minute_set; slots at hour 0 (" 0:00") are
         ' copied like any other.
         Do Until minute_buf(i) = "0"
-            s_buf = minute_buf(i)
-            sl_time_buf(i) = s_buf
+            sl_time_buf(i) = minute_buf(i)
             i = i + 1
         Loop
 
@@ -368,12 +350,9 @@ Public Class init_set_p1
 
     Private Sub cmb_time_set()
         Dim slbuf As String
-        Dim s_mestr, cntr As String
+        Dim s_mestr As String
 
         Dim indx As Integer
-
-        Dim s_monthi As Integer
-        Dim s_month, ftime As String
 
         Dim sl_mestr As String
 
@@ -382,13 +361,11 @@ Public Class init_set_p1
         ' item text is stored, and loading reads it back with Val, which takes only the leading
         ' number.
         sl_mestr = Trim(cmb_BeseTime.SelectedItem)
-        cntr = cmb_BeseTime.SelectedIndex
 
         slbuf = sl_mestr
         indx = Len(slbuf) - 3
 
         s_mestr = Microsoft.VisualBasic.Left(slbuf, indx)
-        s_monthi = Val(s_mestr)
 
         init_buf(24) = sl_mestr
 
