@@ -25,7 +25,6 @@ Module M_HolidayGet
         ' DayOfWeek counts from Sunday = 0, so 1 is Monday, 2 Tuesday and 3 Wednesday.
         Dim intWeekDay As Integer = CInt(datDate.DayOfWeek) '曜日
         Dim intEqDay As Integer
-        Dim bytJo As Byte
 
         HolidayGet = False  '初期化
         strHdName = ""

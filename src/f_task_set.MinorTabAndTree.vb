@@ -9,7 +9,6 @@ Partial Public Class f_task_set
     Private Sub ChkLB_ko_hyj()
         Dim i As Integer
         Dim j As Integer
-        Dim k As Integer
         Dim code As String
         Dim name As String
         Dim add_code As String
@@ -270,14 +269,12 @@ Partial Public Class f_task_set
     ''' after error_disp(4) when nothing qualifies, otherwise 0.
     ''' </summary>
     Private Function cmb_mago_ko() As Integer
-        Dim h As Integer
         Dim g As Integer = 0
         Dim errs As Integer
         Dim work As String
         Dim work1 As String
         Dim work2 As Integer
         Dim kmk_no As Integer
-        Dim j As Integer
         Dim lpx As Integer
         Dim lpy As Integer
 
@@ -652,7 +649,6 @@ Partial Public Class f_task_set
         Dim name As String
         Dim z1 As Boolean
         Dim z3 As Boolean
-        Dim z4 As Boolean
         Dim w3 As String
         Dim w4 As String
         Dim w5 As String
