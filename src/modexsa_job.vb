@@ -28,8 +28,6 @@ Dim msg_conect As String = ControlChars.Cr
 
     <STAThread()> _
     Sub Main()
-        Dim f_NIIPO_F_3 As New Nipou_F_p3
-
         'アプリケーションの二重起動をチェックするためにミューテックスをメモリに所有する
         Dim sing_app As System.Threading.Mutex = _
                 New System.Threading.Mutex(False, System.Windows.Forms.Application.ProductName)
