@@ -24,7 +24,6 @@ Module Module2
     End Function
     Public Function file_dir_make(file_name As String)
         Dim res As Integer
-        Dim mk_dir As System.IO.DirectoryInfo
         Dim sw As StreamWriter
         res = file_chk_proc(fileName)
         '0->　ファイルが存在する
@@ -34,7 +33,7 @@ Module Module2
             ' The folder is created only when it is missing. CreateDirectory also creates any
             ' missing parent folders.
             If System.IO.Directory.Exists(exfolder) = False Then
-                mk_dir = System.IO.Directory.CreateDirectory(exfolder)
+                System.IO.Directory.CreateDirectory(exfolder)
             End If
             ' Opening with append False creates the file when it is missing. Closing it right away
             ' leaves an empty record file that the loaders read as zero records.
@@ -116,7 +115,7 @@ Module Module2
 
 
     Public Sub job_file_load()
-        Dim i, len, in_cnt As Integer
+        Dim i, in_cnt As Integer
 
         fileName = exfolder & TBL_job
 
@@ -124,7 +123,6 @@ Module Module2
         ' fileNo is shared by all loaders. Each one opens and closes it within the same routine,
         ' so only one record file is open at a time.
         FileOpen(fileNo, fileName, OpenMode.Random, , , Microsoft.VisualBasic.Len(f_job))
-        len = Microsoft.VisualBasic.Len(f_job)
         ' The record count is the file length divided by the record length with integer division,
         ' so a partial record at the end is dropped. For example, 250 bytes with 100-byte records
         ' gives 2 records. An empty file gives 0, and the loop below then reads nothing.
@@ -187,13 +185,12 @@ Module Module2
     '    staff master
     '-----------------------
     Public Sub staff_file_load()
-        Dim i, len, in_cnt As Integer
+        Dim i, in_cnt As Integer
 
         fileName = exfolder & TBL_staff
 
 
         FileOpen(fileNo, fileName, OpenMode.Random, , , Microsoft.VisualBasic.Len(f_staff))
-        len = Microsoft.VisualBasic.Len(f_staff)
         in_cnt = LOF(fileNo) \ Microsoft.VisualBasic.Len(f_staff)
 
         If in_cnt >= 0 Then   'デ-タあり
@@ -227,14 +224,13 @@ Module Module2
     '       グループ
     '-----------------------
     Public Sub grup_file_load()
-        Dim i, len, in_cnt As Integer
+        Dim i, in_cnt As Integer
 
 
         fileName = exfolder & TBL_grup
 
 
         FileOpen(fileNo, fileName, OpenMode.Random, , , Microsoft.VisualBasic.Len(f_grup))
-        len = Microsoft.VisualBasic.Len(f_grup)
         in_cnt = LOF(fileNo) \ Microsoft.VisualBasic.Len(f_grup)
 
 
@@ -265,7 +261,7 @@ Module Module2
     '    task table
     '-----------------------
     Public Sub task_file_load()
-        Dim i, len, in_cnt As Integer
+        Dim i, in_cnt As Integer
 
         fileName = exfolder & TBL_task
         '            Https://support.microsoft.com/default.aspx?scid=kb;en-us;CHRsz    
@@ -275,7 +271,6 @@ Module Module2
         'B3:= 無し　(Windows 95/98/MilleniumEdition)     レコード長＝１２４
 
         FileOpen(fileNo, fileName, OpenMode.Random, , , Microsoft.VisualBasic.Len(f_task))
-        len = Microsoft.VisualBasic.Len(f_task)
         in_cnt = LOF(fileNo) \ Microsoft.VisualBasic.Len(f_task)
 
         If in_cnt >= 0 Then   'デ-タあり
@@ -372,7 +367,7 @@ Module Module2
     '       task middle
     '-----------------------
     Public Sub task_M_file_load()
-        Dim i, len, in_cnt As Integer
+        Dim i, in_cnt As Integer
 
         fileName = exfolder & TBL_task_m
         '            Https://support.microsoft.com/default.aspx?scid=kb;en-us;CHRsz    
@@ -382,7 +377,6 @@ Module Module2
         'B3:= 無し　(Windows 95/98/MilleniumEdition)     レコード長＝１２４
 
         FileOpen(fileNo, fileName, OpenMode.Random, , , Microsoft.VisualBasic.Len(f_task_M))
-        len = Microsoft.VisualBasic.Len(f_task_M)
         in_cnt = LOF(fileNo) \ Microsoft.VisualBasic.Len(f_task_M)
 
         If in_cnt >= 0 Then   'デ-タあり
@@ -438,7 +432,7 @@ Module Module2
     '       Task L
     '-----------------------
     Public Sub task_L_file_load()
-        Dim i, len, in_cnt As Integer
+        Dim i, in_cnt As Integer
 
         fileName = exfolder & TBL_task_l
         '            Https://support.microsoft.com/default.aspx?scid=kb;en-us;CHRsz    
@@ -448,7 +442,6 @@ Module Module2
         'B3:= 無し　(Windows 95/98/MilleniumEdition)     レコード長＝１２４
 
         FileOpen(fileNo, fileName, OpenMode.Random, , , Microsoft.VisualBasic.Len(f_task_L))
-        len = Microsoft.VisualBasic.Len(f_task_L)
         in_cnt = LOF(fileNo) \ Microsoft.VisualBasic.Len(f_task_L)
 
         If in_cnt >= 0 Then   'デ-タあり
@@ -481,7 +474,7 @@ Module Module2
     '      init file
     '-----------------------
     Public Sub init_file_load()
-        Dim i, len, in_cnt As Integer
+        Dim i, in_cnt As Integer
         Dim iS1_year As String
         Dim iS2_month As String
         Dim iE2_month As String
@@ -497,7 +490,6 @@ Module Module2
         'B3:= 無し　(Windows 95/98/MilleniumEdition)     レコード長＝１２４
 
         FileOpen(fileNo, fileName, OpenMode.Random, , , Microsoft.VisualBasic.Len(f_init))
-        len = Microsoft.VisualBasic.Len(f_init)
         in_cnt = LOF(fileNo) \ Microsoft.VisualBasic.Len(f_init)
 
         If in_cnt >= 0 Then   'デ-タあり

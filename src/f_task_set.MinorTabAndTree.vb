@@ -378,12 +378,10 @@ Partial Public Class f_task_set
     ''' add_data_m row 0.
     ''' </summary>
     Private Sub cmbmago_ko_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbmago_ko.SelectedIndexChanged
-        Dim strCCode As String
         Dim strCName As String
         Dim c_code As String
         Dim c_name As String
         strCName = Trim(cmbmago_ko.SelectedItem())
-        strCCode = CStr(cmbmago_ko.SelectedIndex)
         Dim c As Integer = strCName.Length
         c_code = Strings.Left(strCName, 5) : c_name = Strings.Right(strCName, c - 6)
         mago_ko_code = c_code : mago_ko_name = c_name
@@ -451,7 +449,6 @@ Partial Public Class f_task_set
         Dim n As Integer
         Dim sel_count As Integer
         sel_count = ChkLB_mago.CheckedItems.Count '選択した数
-        Dim wrks As String
         Dim sel_n1 As Integer
         Dim sel_n2 As Integer
         Dim wk_no As String
@@ -487,7 +484,6 @@ Partial Public Class f_task_set
             add_cnt = add_cnt + 1
         Next
 
-        wrks = add_data_m(0, 0)
         ' Answering No skips only the file write. add_data_m row 0 already holds the new
         ' selection.
         If MsgBox("内容を保存しますか？", MsgBoxStyle.YesNo, Msg_titl) = MsgBoxResult.No Then
@@ -657,7 +653,6 @@ Partial Public Class f_task_set
         Treev_v4.Nodes.Clear()
         For i = 0 To tree_oya_cnt - 1
             Dim oya_node As New TreeNode
-            w2 = tree_oya(i, 1)
             w1 = tree_oya(i, 1) & ":" & tree_oya(i, 2)
             oya_node.Text = w1
             Treev_v4.Nodes.Add(oya_node)
