@@ -16,12 +16,12 @@ Module M_HolidayGet
         'ReturnValue:  True  -> 祝日である
         '              False -> 営業日である
 
-        Dim intYear As Integer = CInt(datDate.Year) '年
-        Dim intMonth As Integer = CInt(datDate.Month)   '月
-        Dim intDay As Integer = CInt(datDate.Day)   '日
+        Dim intYear As Integer = datDate.Year '年
+        Dim intMonth As Integer = datDate.Month   '月
+        Dim intDay As Integer = datDate.Day   '日
         ' Days 1–7 give week 1, 8–14 week 2 and 15–21 week 3, so day 14 gives 2. With intWeekDay =
         ' 1 this picks "second Monday" and the like.
-        Dim intWeek As Integer = (CInt(datDate.Day) - 1) \ 7 + 1    'Which Week ? (week 3 etc..)
+        Dim intWeek As Integer = (datDate.Day - 1) \ 7 + 1    'Which Week ? (week 3 etc..)
         ' DayOfWeek counts from Sunday = 0, so 1 is Monday, 2 Tuesday and 3 Wednesday.
         Dim intWeekDay As Integer = CInt(datDate.DayOfWeek) '曜日
         Dim intEqDay As Integer
@@ -87,7 +87,7 @@ Module M_HolidayGet
 
                 ' For 2024: Fix(20.8431 + 0.242194 × 44) = 31, minus Int(44 / 4) = 11, gives the
                 ' 20th. For years before 1980 Int rounds the negative quarter down: 1979 gives 21.
-                Select Case CInt(datDate.Day)
+                Select Case datDate.Day
                     Case intEqDay '春分の日(判断)
                         strHdName = "春分の日"
 
@@ -111,7 +111,7 @@ Module M_HolidayGet
 
                 '5月
             Case 5
-                Select Case CInt(datDate.Day)
+                Select Case datDate.Day
                     Case 3  '憲法記念日
                         strHdName = "憲法記念日"
 
