@@ -264,7 +264,6 @@ Module M_HolidayGet
 
         '営業日/休業日 処理
         If strHdName <> "" Then
-            strHdName = strHdName
             HolidayGet = True   '休業日
         Else
             HolidayGet = False  '営業日
