@@ -65,7 +65,6 @@ Partial Public Class f_task_set
     ''' when there are none, otherwise 0.
     ''' </summary>
     Private Function cmb_mago_oya() As Integer
-        Dim g As Integer = 0
         cmbmago_oya.Items.Clear()
         Call task_file_load()
         Dt_now_no = Dt_task_cnt
@@ -88,8 +87,7 @@ Partial Public Class f_task_set
 
         If oya_cnt = 0 Then
             Call error_disp(4)
-            g = 1
-            cmb_mago_oya = g
+            cmb_mago_oya = 1
             Exit Function
         End If
     End Function
@@ -269,7 +267,6 @@ Partial Public Class f_task_set
     ''' after error_disp(4) when nothing qualifies, otherwise 0.
     ''' </summary>
     Private Function cmb_mago_ko() As Integer
-        Dim g As Integer = 0
         Dim errs As Integer
         Dim work As String
         Dim work1 As String
@@ -367,8 +364,7 @@ Partial Public Class f_task_set
 
         If a_cnt = 0 Then
             Call error_disp(4)
-            g = 1
-            cmb_mago_ko = g
+            cmb_mago_ko = 1
             Exit Function
         End If
     End Function
