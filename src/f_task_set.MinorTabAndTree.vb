@@ -32,7 +32,7 @@ Partial Public Class f_task_set
             code = data_m(ixx, 2)
             name = data_m(ixx, 3)
             ChkLB_ko.Items.Add(code & "：" & name)
-            For j = DEF_TNO_S To 30
+            For j = DEF_TNO_S To DEF_TNO_E
                 i = CInt(def_tbl_t(j))
                 add_code = add_data_t(0, i)
                 If StrComp(add_code, code) = 0 Then
@@ -221,7 +221,7 @@ Partial Public Class f_task_set
             code = data_l(i, 3)
             name = data_l(i, 4)
             ChkLB_mago.Items.Add(code & "：" & name)
-            For j = 5 To DEF_KNO_E
+            For j = DEF_KNO_S To DEF_KNO_E
                 tno = CInt(def_tbl_m(j))
                 add_code = add_data_m(0, tno)
                 If StrComp(add_code, code) = 0 Then
@@ -334,7 +334,7 @@ Partial Public Class f_task_set
 
         '大項目テーブルより該当データ抽出
         For lpx = 0 To sect - 1
-            For tbl_no = DEF_TNO_S To 30
+            For tbl_no = DEF_TNO_S To DEF_TNO_E
                 kmk_no = CInt(def_tbl_t(tbl_no))
                 add_kmk = chg_d(lpx, kmk_no)
                 ' An empty slot means no link, so it is skipped.
@@ -464,7 +464,7 @@ Partial Public Class f_task_set
         ' with items 1, 4 and 7 checked, the first three slots get the codes of data_l rows 1, 4
         ' and 7, and every later slot becomes empty. Checked items beyond the last slot are
         ' dropped.
-        For add_tbl = 5 To DEF_KNO_E
+        For add_tbl = DEF_KNO_S To DEF_KNO_E
             wk_no = def_tbl_m(add_tbl)
             If sel_count = 0 Then
                 add_data_m(0, CInt(wk_no)) = ""
@@ -567,7 +567,7 @@ Partial Public Class f_task_set
                 ' the tree.
                 tree_oya(i, 10) = tno
 
-                For tno1 = DEF_TNO_S To 30
+                For tno1 = DEF_TNO_S To DEF_TNO_E
                     tno = CInt(def_tbl_t(tno1))
                     edit = f_task_buf(i, tno)
                     tree_oya(i, tno) = edit
@@ -592,7 +592,7 @@ Partial Public Class f_task_set
                 ' Column 4 is the flag that decides whether this middle item's links are shown in
                 ' the tree.
                 tree_ko(i, 4) = tno
-                For tno1 = 5 To DEF_KNO_E
+                For tno1 = DEF_KNO_S To DEF_KNO_E
                     tno = CInt(def_tbl_m(tno1))
                     edit = data_m(i, tno)
                     tree_ko(i, tno) = edit
@@ -654,7 +654,7 @@ Partial Public Class f_task_set
             Treev_v4.Nodes.Add(oya_node)
             z1 = (tree_oya(i, 10) = "1")
             If z1 = True Then
-                For ii = DEF_TNO_S To 30
+                For ii = DEF_TNO_S To DEF_TNO_E
                     code = def_tbl_t(ii)
                     w3 = tree_oya(i, CInt(code))
                     If StrComp(w3, "") <> 0 Then
@@ -670,7 +670,7 @@ Partial Public Class f_task_set
                                 oya_node.Nodes.Add(ko_node)
                                 z3 = (tree_ko(j, 4) = "1")
                                 If z3 = True Then
-                                    For c = 5 To DEF_KNO_E
+                                    For c = DEF_KNO_S To DEF_KNO_E
                                         code = def_tbl_m(c)
                                         w5 = tree_ko(j, CInt(code))
                                         If StrComp(w5, "") <> 0 Then
