@@ -18,7 +18,7 @@ Partial Public Class f_task_set
         Listv_ko.Visible = False : Listv_ko.Enabled = False
         Label4.Text = "大項目と連結する中項目選択リスト"
 
-        Dim left_s As Integer = LT_VW_X : Dim top_s As Integer = 30
+        Dim left_s As Integer = LT_VW_X : Dim top_s As Integer = LT_VW_Y
         With ChkLB_ko
             .Enabled = True : .Visible = True
             .Width = LT_VW_W : .Height = LT_VW_H
@@ -115,7 +115,7 @@ Partial Public Class f_task_set
         ChkLB_mago.Visible = False : ChkLB_mago.Enabled = False
         Label5.Text = "小項目名設定確認リスト"
 
-        Dim left_s As Integer = LT_VW_X : Dim top_s As Integer = 30
+        Dim left_s As Integer = LT_VW_X : Dim top_s As Integer = LT_VW_Y
         Listv_mago.Clear()
         With Listv_mago
             .View = View.SmallIcon : .Enabled = True : .Visible = True
@@ -208,7 +208,7 @@ Partial Public Class f_task_set
         Listv_mago.Visible = False : Listv_mago.Enabled = False
         Label5.Text = "中項目と連結する小項目選択リスト"
 
-        Dim left_s As Integer = LT_VW_X : Dim top_s As Integer = 30
+        Dim left_s As Integer = LT_VW_X : Dim top_s As Integer = LT_VW_Y
         With ChkLB_mago
             .Enabled = True : .Visible = True
             .Width = LT_VW_W : .Height = LT_VW_H
