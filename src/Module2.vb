@@ -476,11 +476,11 @@ Module Module2
     Public Sub init_file_load()
         Dim i, in_cnt As Integer
         Dim iS1_year As String
-        Dim iS2_month As String
-        Dim iE2_month As String
+        Dim iS1_month As String
+        Dim iE1_month As String
         Dim iS1_year_2 As String
-        Dim iS2_month_2 As String
-        Dim iE2_month_2 As String
+        Dim iS1_month_2 As String
+        Dim iE1_month_2 As String
 
         fileName = exfolder & TBL_init
         '            Https://support.microsoft.com/default.aspx?scid=kb;en-us;CHRsz    
@@ -536,22 +536,22 @@ Module Module2
 
 
             iS1_year = Trim(f_init.s1_year)
-            iS2_month = Trim(f_init.s1_month)
-            iE2_month = Trim(f_init.e1_month)
+            iS1_month = Trim(f_init.s1_month)
+            iE1_month = Trim(f_init.e1_month)
 
 
             ' PadLeft only adds zeros up to two characters and never cuts. "4" becomes "04", ""
             ' becomes "00", and "2024" stays as it is. Only the first period is padded; periods 2
             ' to 4 stay as read.
             iS1_year_2 = iS1_year.PadLeft(2, "0"c)
-            iS2_month_2 = iS2_month.PadLeft(2, "0"c)
-            iE2_month_2 = iE2_month.PadLeft(2, "0"c)
+            iS1_month_2 = iS1_month.PadLeft(2, "0"c)
+            iE1_month_2 = iE1_month.PadLeft(2, "0"c)
 
 
             ' These overwrite the unpadded values stored in slots 5 to 7 above.
             load_DB_buf(5) = iS1_year_2
-            load_DB_buf(6) = iS2_month_2
-            load_DB_buf(7) = iE2_month_2
+            load_DB_buf(6) = iS1_month_2
+            load_DB_buf(7) = iE1_month_2
 
             i = i + 1
         Loop
