@@ -240,12 +240,12 @@ Partial Public Class f_task_set
     ''' 6 characters makes Strings.Right raise an error.
     ''' </summary>
     Private Sub cmbmago_oya_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbmago_oya.SelectedIndexChanged
-        Dim b_name As String
+        Dim mago_oya_idex_s As String
         Dim d_name As String
         Dim c_name As String
         Dim c_code As String
         d_name = Trim(cmbmago_oya.SelectedItem())
-        b_name = CStr(cmbmago_oya.SelectedIndex)
+        mago_oya_idex_s = CStr(cmbmago_oya.SelectedIndex)
         Dim c As Integer = d_name.Length
         c_code = Strings.Left(d_name, 5)
         c_name = Strings.Right(d_name, c - 6)
@@ -253,7 +253,7 @@ Partial Public Class f_task_set
 
         mago_oya_code = c_code : mago_oya_name = c_name
         ' This is the position in the combo, not a record number.
-        mago_oya_idex = Val(b_name)
+        mago_oya_idex = Val(mago_oya_idex_s)
         errs = cmb_mago_ko()
         If errs = 0 Then
             Call btn_mago_chk(2)
