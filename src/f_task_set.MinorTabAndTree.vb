@@ -329,7 +329,7 @@ Partial Public Class f_task_set
 
         Dim add_kmk As String
         Dim tbl_no As Integer
-        Dim idx_no As String
+        Dim ko_code As String
         a_cnt = 0
 
         '大項目テーブルより該当データ抽出
@@ -342,10 +342,10 @@ Partial Public Class f_task_set
                     errs = 0
                     '中項目テーブルより該当データ抽出
                     For lpy = 0 To data_m_cnt - 1
-                        idx_no = data_m(lpy, 2)
-                        ' Exit For keeps idx_no and work1 from the matching row, and those become
+                        ko_code = data_m(lpy, 2)
+                        ' Exit For keeps ko_code and work1 from the matching row, and those become
                         ' the combo entry text. A code that appears in two slots is listed twice.
-                        If StrComp(idx_no, add_kmk) = 0 Then
+                        If StrComp(ko_code, add_kmk) = 0 Then
                             work1 = data_m(lpy, 3)
                             work2 = Val(data_m(lpy, 4))
                             If work2 = 1 Then
@@ -355,7 +355,7 @@ Partial Public Class f_task_set
                         End If
                     Next
                     If errs = 1 Then
-                        cmbmago_ko.Items.Add(idx_no & "：" & work1)
+                        cmbmago_ko.Items.Add(ko_code & "：" & work1)
                         a_cnt = a_cnt + 1
                     End If
                 End If
