@@ -646,7 +646,7 @@ Module Module2
 
     Function total_time_pr(ByVal h_time As String, ByVal L_time As String) As String
         Dim cnt As Integer
-        Dim lenth As Integer
+        Dim length As Integer
         Dim w1_time As String
         Dim s_w_min As String
         Dim w3_time As String
@@ -663,15 +663,15 @@ Module Module2
 
         ' Minutes must be two digits, because the text is read as hours*100+minutes: "1:5" becomes
         ' 15, that is fifteen minutes.
-        lenth = Len(h_time)
-        For cnt = 1 To lenth
+        length = Len(h_time)
+        For cnt = 1 To length
             w1_time = Mid(h_time, cnt, 1)
             If w1_time <> ":" Then
                 h_resave = h_resave & w1_time
             End If
         Next cnt
-        lenth = Len(L_time)
-        For cnt = 1 To lenth
+        length = Len(L_time)
+        For cnt = 1 To length
             w1_time = Mid(L_time, cnt, 1)
             If w1_time <> ":" Then
                 L_resave = L_resave & w1_time
@@ -686,13 +686,13 @@ Module Module2
             h_tyc = h_tyc + 40
         End If
         h_tyc_s = CStr(h_tyc)
-        lenth = Len(h_tyc_s)
+        length = Len(h_tyc_s)
         ' With three or more digits, all but the last two are hours; otherwise hours are 0, so 35
         ' gives 0:35.
-        If lenth > 2 Then
+        If length > 2 Then
 
-            lenth = lenth - 2
-            w_hour = VB.Left(h_tyc_s, lenth)
+            length = length - 2
+            w_hour = VB.Left(h_tyc_s, length)
         Else
             w_hour = 0
         End If
