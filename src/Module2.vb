@@ -24,7 +24,6 @@ Module Module2
     End Function
     Public Function file_dir_make(file_name As String)
         Dim res As Integer
-        Dim mk_dir As System.IO.DirectoryInfo
         Dim sw As StreamWriter
         res = file_chk_proc(fileName)
         '0->　ファイルが存在する
@@ -34,7 +33,7 @@ Module Module2
             ' The folder is created only when it is missing. CreateDirectory also creates any
             ' missing parent folders.
             If System.IO.Directory.Exists(exfolder) = False Then
-                mk_dir = System.IO.Directory.CreateDirectory(exfolder)
+                System.IO.Directory.CreateDirectory(exfolder)
             End If
             ' Opening with append False creates the file when it is missing. Closing it right away
             ' leaves an empty record file that the loaders read as zero records.
@@ -116,7 +115,7 @@ Module Module2
 
 
     Public Sub job_file_load()
-        Dim i, len, in_cnt As Integer
+        Dim i, in_cnt As Integer
 
         fileName = exfolder & TBL_job
 
@@ -124,7 +123,6 @@ Module Module2
         ' fileNo is shared by all loaders. Each one opens and closes it within the same routine,
         ' so only one record file is open at a time.
         FileOpen(fileNo, fileName, OpenMode.Random, , , Microsoft.VisualBasic.Len(f_job))
-        len = Microsoft.VisualBasic.Len(f_job)
         ' The record count is the file length divided by the record length with integer division,
         ' so a partial record at the end is dropped. For example, 250 bytes with 100-byte records
         ' gives 2 records. An empty file gives 0, and the loop below then reads nothing.
@@ -187,13 +185,12 @@ Module Module2
     '    staff master
     '-----------------------
     Public Sub staff_file_load()
-        Dim i, len, in_cnt As Integer
+        Dim i, in_cnt As Integer
 
         fileName = exfolder & TBL_staff
 
 
         FileOpen(fileNo, fileName, OpenMode.Random, , , Microsoft.VisualBasic.Len(f_staff))
-        len = Microsoft.VisualBasic.Len(f_staff)
         in_cnt = LOF(fileNo) \ Microsoft.VisualBasic.Len(f_staff)
 
         If in_cnt >= 0 Then   'デ-タあり
@@ -227,14 +224,13 @@ Module Module2
     '       グループ
     '-----------------------
     Public Sub grup_file_load()
-        Dim i, len, in_cnt As Integer
+        Dim i, in_cnt As Integer
 
 
         fileName = exfolder & TBL_grup
 
 
         FileOpen(fileNo, fileName, OpenMode.Random, , , Microsoft.VisualBasic.Len(f_grup))
-        len = Microsoft.VisualBasic.Len(f_grup)
         in_cnt = LOF(fileNo) \ Microsoft.VisualBasic.Len(f_grup)
 
 
@@ -265,7 +261,7 @@ Module Module2
     '    task table
     '-----------------------
     Public Sub task_file_load()
-        Dim i, len, in_cnt As Integer
+        Dim i, in_cnt As Integer
 
         fileName = exfolder & TBL_task
         '            Https://support.microsoft.com/default.aspx?scid=kb;en-us;CHRsz    
@@ -275,7 +271,6 @@ Module Module2
         'B3:= 無し　(Windows 95/98/MilleniumEdition)     レコード長＝１２４
 
         FileOpen(fileNo, fileName, OpenMode.Random, , , Microsoft.VisualBasic.Len(f_task))
-        len = Microsoft.VisualBasic.Len(f_task)
         in_cnt = LOF(fileNo) \ Microsoft.VisualBasic.Len(f_task)
 
         If in_cnt >= 0 Then   'デ-タあり
@@ -372,7 +367,7 @@ Module Module2
     '       task middle
     '-----------------------
     Public Sub task_M_file_load()
-        Dim i, len, in_cnt As Integer
+        Dim i, in_cnt As Integer
 
         fileName = exfolder & TBL_task_m
         '            Https://support.microsoft.com/default.aspx?scid=kb;en-us;CHRsz    
@@ -382,7 +377,6 @@ Module Module2
         'B3:= 無し　(Windows 95/98/MilleniumEdition)     レコード長＝１２４
 
         FileOpen(fileNo, fileName, OpenMode.Random, , , Microsoft.VisualBasic.Len(f_task_M))
-        len = Microsoft.VisualBasic.Len(f_task_M)
         in_cnt = LOF(fileNo) \ Microsoft.VisualBasic.Len(f_task_M)
 
         If in_cnt >= 0 Then   'デ-タあり
@@ -438,7 +432,7 @@ Module Module2
     '       Task L
     '-----------------------
     Public Sub task_L_file_load()
-        Dim i, len, in_cnt As Integer
+        Dim i, in_cnt As Integer
 
         fileName = exfolder & TBL_task_l
         '            Https://support.microsoft.com/default.aspx?scid=kb;en-us;CHRsz    
@@ -448,7 +442,6 @@ Module Module2
         'B3:= 無し　(Windows 95/98/MilleniumEdition)     レコード長＝１２４
 
         FileOpen(fileNo, fileName, OpenMode.Random, , , Microsoft.VisualBasic.Len(f_task_L))
-        len = Microsoft.VisualBasic.Len(f_task_L)
         in_cnt = LOF(fileNo) \ Microsoft.VisualBasic.Len(f_task_L)
 
         If in_cnt >= 0 Then   'デ-タあり
@@ -481,13 +474,13 @@ Module Module2
     '      init file
     '-----------------------
     Public Sub init_file_load()
-        Dim i, len, in_cnt As Integer
+        Dim i, in_cnt As Integer
         Dim iS1_year As String
-        Dim iS2_month As String
-        Dim iE2_month As String
+        Dim iS1_month As String
+        Dim iE1_month As String
         Dim iS1_year_2 As String
-        Dim iS2_month_2 As String
-        Dim iE2_month_2 As String
+        Dim iS1_month_2 As String
+        Dim iE1_month_2 As String
 
         fileName = exfolder & TBL_init
         '            Https://support.microsoft.com/default.aspx?scid=kb;en-us;CHRsz    
@@ -497,7 +490,6 @@ Module Module2
         'B3:= 無し　(Windows 95/98/MilleniumEdition)     レコード長＝１２４
 
         FileOpen(fileNo, fileName, OpenMode.Random, , , Microsoft.VisualBasic.Len(f_init))
-        len = Microsoft.VisualBasic.Len(f_init)
         in_cnt = LOF(fileNo) \ Microsoft.VisualBasic.Len(f_init)
 
         If in_cnt >= 0 Then   'デ-タあり
@@ -544,22 +536,22 @@ Module Module2
 
 
             iS1_year = Trim(f_init.s1_year)
-            iS2_month = Trim(f_init.s1_month)
-            iE2_month = Trim(f_init.e1_month)
+            iS1_month = Trim(f_init.s1_month)
+            iE1_month = Trim(f_init.e1_month)
 
 
             ' PadLeft only adds zeros up to two characters and never cuts. "4" becomes "04", ""
             ' becomes "00", and "2024" stays as it is. Only the first period is padded; periods 2
             ' to 4 stay as read.
             iS1_year_2 = iS1_year.PadLeft(2, "0"c)
-            iS2_month_2 = iS2_month.PadLeft(2, "0"c)
-            iE2_month_2 = iE2_month.PadLeft(2, "0"c)
+            iS1_month_2 = iS1_month.PadLeft(2, "0"c)
+            iE1_month_2 = iE1_month.PadLeft(2, "0"c)
 
 
             ' These overwrite the unpadded values stored in slots 5 to 7 above.
             load_DB_buf(5) = iS1_year_2
-            load_DB_buf(6) = iS2_month_2
-            load_DB_buf(7) = iE2_month_2
+            load_DB_buf(6) = iS1_month_2
+            load_DB_buf(7) = iE1_month_2
 
             i = i + 1
         Loop
@@ -654,7 +646,7 @@ Module Module2
 
     Function total_time_pr(ByVal h_time As String, ByVal L_time As String) As String
         Dim cnt As Integer
-        Dim lenth As Integer
+        Dim length As Integer
         Dim w1_time As String
         Dim s_w_min As String
         Dim w3_time As String
@@ -671,15 +663,15 @@ Module Module2
 
         ' Minutes must be two digits, because the text is read as hours*100+minutes: "1:5" becomes
         ' 15, that is fifteen minutes.
-        lenth = Len(h_time)
-        For cnt = 1 To lenth
+        length = Len(h_time)
+        For cnt = 1 To length
             w1_time = Mid(h_time, cnt, 1)
             If w1_time <> ":" Then
                 h_resave = h_resave & w1_time
             End If
         Next cnt
-        lenth = Len(L_time)
-        For cnt = 1 To lenth
+        length = Len(L_time)
+        For cnt = 1 To length
             w1_time = Mid(L_time, cnt, 1)
             If w1_time <> ":" Then
                 L_resave = L_resave & w1_time
@@ -694,13 +686,13 @@ Module Module2
             h_tyc = h_tyc + 40
         End If
         h_tyc_s = CStr(h_tyc)
-        lenth = Len(h_tyc_s)
+        length = Len(h_tyc_s)
         ' With three or more digits, all but the last two are hours; otherwise hours are 0, so 35
         ' gives 0:35.
-        If lenth > 2 Then
+        If length > 2 Then
 
-            lenth = lenth - 2
-            w_hour = VB.Left(h_tyc_s, lenth)
+            length = length - 2
+            w_hour = VB.Left(h_tyc_s, length)
         Else
             w_hour = 0
         End If

@@ -9,7 +9,6 @@ Partial Public Class f_task_set
     Private Sub ChkLB_ko_hyj()
         Dim i As Integer
         Dim j As Integer
-        Dim k As Integer
         Dim code As String
         Dim name As String
         Dim add_code As String
@@ -19,7 +18,7 @@ Partial Public Class f_task_set
         Listv_ko.Visible = False : Listv_ko.Enabled = False
         Label4.Text = "大項目と連結する中項目選択リスト"
 
-        Dim left_s As Integer = LT_VW_X : Dim top_s As Integer = 30
+        Dim left_s As Integer = LT_VW_X : Dim top_s As Integer = LT_VW_Y
         With ChkLB_ko
             .Enabled = True : .Visible = True
             .Width = LT_VW_W : .Height = LT_VW_H
@@ -33,7 +32,7 @@ Partial Public Class f_task_set
             code = data_m(ixx, 2)
             name = data_m(ixx, 3)
             ChkLB_ko.Items.Add(code & "：" & name)
-            For j = DEF_TNO_S To 30
+            For j = DEF_TNO_S To DEF_TNO_E
                 i = CInt(def_tbl_t(j))
                 add_code = add_data_t(0, i)
                 If StrComp(add_code, code) = 0 Then
@@ -66,7 +65,6 @@ Partial Public Class f_task_set
     ''' when there are none, otherwise 0.
     ''' </summary>
     Private Function cmb_mago_oya() As Integer
-        Dim g As Integer = 0
         cmbmago_oya.Items.Clear()
         Call task_file_load()
         Dt_now_no = Dt_task_cnt
@@ -89,8 +87,7 @@ Partial Public Class f_task_set
 
         If oya_cnt = 0 Then
             Call error_disp(4)
-            g = 1
-            cmb_mago_oya = g
+            cmb_mago_oya = 1
             Exit Function
         End If
     End Function
@@ -118,7 +115,7 @@ Partial Public Class f_task_set
         ChkLB_mago.Visible = False : ChkLB_mago.Enabled = False
         Label5.Text = "小項目名設定確認リスト"
 
-        Dim left_s As Integer = LT_VW_X : Dim top_s As Integer = 30
+        Dim left_s As Integer = LT_VW_X : Dim top_s As Integer = LT_VW_Y
         Listv_mago.Clear()
         With Listv_mago
             .View = View.SmallIcon : .Enabled = True : .Visible = True
@@ -211,7 +208,7 @@ Partial Public Class f_task_set
         Listv_mago.Visible = False : Listv_mago.Enabled = False
         Label5.Text = "中項目と連結する小項目選択リスト"
 
-        Dim left_s As Integer = LT_VW_X : Dim top_s As Integer = 30
+        Dim left_s As Integer = LT_VW_X : Dim top_s As Integer = LT_VW_Y
         With ChkLB_mago
             .Enabled = True : .Visible = True
             .Width = LT_VW_W : .Height = LT_VW_H
@@ -224,7 +221,7 @@ Partial Public Class f_task_set
             code = data_l(i, 3)
             name = data_l(i, 4)
             ChkLB_mago.Items.Add(code & "：" & name)
-            For j = 5 To DEF_KNO_E
+            For j = DEF_KNO_S To DEF_KNO_E
                 tno = CInt(def_tbl_m(j))
                 add_code = add_data_m(0, tno)
                 If StrComp(add_code, code) = 0 Then
@@ -243,12 +240,12 @@ Partial Public Class f_task_set
     ''' 6 characters makes Strings.Right raise an error.
     ''' </summary>
     Private Sub cmbmago_oya_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbmago_oya.SelectedIndexChanged
-        Dim b_name As String
+        Dim mago_oya_idex_s As String
         Dim d_name As String
         Dim c_name As String
         Dim c_code As String
         d_name = Trim(cmbmago_oya.SelectedItem())
-        b_name = CStr(cmbmago_oya.SelectedIndex)
+        mago_oya_idex_s = CStr(cmbmago_oya.SelectedIndex)
         Dim c As Integer = d_name.Length
         c_code = Strings.Left(d_name, 5)
         c_name = Strings.Right(d_name, c - 6)
@@ -256,7 +253,7 @@ Partial Public Class f_task_set
 
         mago_oya_code = c_code : mago_oya_name = c_name
         ' This is the position in the combo, not a record number.
-        mago_oya_idex = Val(b_name)
+        mago_oya_idex = Val(mago_oya_idex_s)
         errs = cmb_mago_ko()
         If errs = 0 Then
             Call btn_mago_chk(2)
@@ -270,14 +267,11 @@ Partial Public Class f_task_set
     ''' after error_disp(4) when nothing qualifies, otherwise 0.
     ''' </summary>
     Private Function cmb_mago_ko() As Integer
-        Dim h As Integer
-        Dim g As Integer = 0
         Dim errs As Integer
         Dim work As String
         Dim work1 As String
         Dim work2 As Integer
         Dim kmk_no As Integer
-        Dim j As Integer
         Dim lpx As Integer
         Dim lpy As Integer
 
@@ -335,12 +329,12 @@ Partial Public Class f_task_set
 
         Dim add_kmk As String
         Dim tbl_no As Integer
-        Dim idx_no As String
+        Dim ko_code As String
         a_cnt = 0
 
         '大項目テーブルより該当データ抽出
         For lpx = 0 To sect - 1
-            For tbl_no = DEF_TNO_S To 30
+            For tbl_no = DEF_TNO_S To DEF_TNO_E
                 kmk_no = CInt(def_tbl_t(tbl_no))
                 add_kmk = chg_d(lpx, kmk_no)
                 ' An empty slot means no link, so it is skipped.
@@ -348,10 +342,10 @@ Partial Public Class f_task_set
                     errs = 0
                     '中項目テーブルより該当データ抽出
                     For lpy = 0 To data_m_cnt - 1
-                        idx_no = data_m(lpy, 2)
-                        ' Exit For keeps idx_no and work1 from the matching row, and those become
+                        ko_code = data_m(lpy, 2)
+                        ' Exit For keeps ko_code and work1 from the matching row, and those become
                         ' the combo entry text. A code that appears in two slots is listed twice.
-                        If StrComp(idx_no, add_kmk) = 0 Then
+                        If StrComp(ko_code, add_kmk) = 0 Then
                             work1 = data_m(lpy, 3)
                             work2 = Val(data_m(lpy, 4))
                             If work2 = 1 Then
@@ -361,7 +355,7 @@ Partial Public Class f_task_set
                         End If
                     Next
                     If errs = 1 Then
-                        cmbmago_ko.Items.Add(idx_no & "：" & work1)
+                        cmbmago_ko.Items.Add(ko_code & "：" & work1)
                         a_cnt = a_cnt + 1
                     End If
                 End If
@@ -370,8 +364,7 @@ Partial Public Class f_task_set
 
         If a_cnt = 0 Then
             Call error_disp(4)
-            g = 1
-            cmb_mago_ko = g
+            cmb_mago_ko = 1
             Exit Function
         End If
     End Function
@@ -381,12 +374,10 @@ Partial Public Class f_task_set
     ''' add_data_m row 0.
     ''' </summary>
     Private Sub cmbmago_ko_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbmago_ko.SelectedIndexChanged
-        Dim strCCode As String
         Dim strCName As String
         Dim c_code As String
         Dim c_name As String
         strCName = Trim(cmbmago_ko.SelectedItem())
-        strCCode = CStr(cmbmago_ko.SelectedIndex)
         Dim c As Integer = strCName.Length
         c_code = Strings.Left(strCName, 5) : c_name = Strings.Right(strCName, c - 6)
         mago_ko_code = c_code : mago_ko_name = c_name
@@ -454,7 +445,6 @@ Partial Public Class f_task_set
         Dim n As Integer
         Dim sel_count As Integer
         sel_count = ChkLB_mago.CheckedItems.Count '選択した数
-        Dim wrks As String
         Dim sel_n1 As Integer
         Dim sel_n2 As Integer
         Dim wk_no As String
@@ -474,7 +464,7 @@ Partial Public Class f_task_set
         ' with items 1, 4 and 7 checked, the first three slots get the codes of data_l rows 1, 4
         ' and 7, and every later slot becomes empty. Checked items beyond the last slot are
         ' dropped.
-        For add_tbl = 5 To DEF_KNO_E
+        For add_tbl = DEF_KNO_S To DEF_KNO_E
             wk_no = def_tbl_m(add_tbl)
             If sel_count = 0 Then
                 add_data_m(0, CInt(wk_no)) = ""
@@ -490,7 +480,6 @@ Partial Public Class f_task_set
             add_cnt = add_cnt + 1
         Next
 
-        wrks = add_data_m(0, 0)
         ' Answering No skips only the file write. add_data_m row 0 already holds the new
         ' selection.
         If MsgBox("内容を保存しますか？", MsgBoxStyle.YesNo, Msg_titl) = MsgBoxResult.No Then
@@ -578,7 +567,7 @@ Partial Public Class f_task_set
                 ' the tree.
                 tree_oya(i, 10) = tno
 
-                For tno1 = DEF_TNO_S To 30
+                For tno1 = DEF_TNO_S To DEF_TNO_E
                     tno = CInt(def_tbl_t(tno1))
                     edit = f_task_buf(i, tno)
                     tree_oya(i, tno) = edit
@@ -603,7 +592,7 @@ Partial Public Class f_task_set
                 ' Column 4 is the flag that decides whether this middle item's links are shown in
                 ' the tree.
                 tree_ko(i, 4) = tno
-                For tno1 = 5 To DEF_KNO_E
+                For tno1 = DEF_KNO_S To DEF_KNO_E
                     tno = CInt(def_tbl_m(tno1))
                     edit = data_m(i, tno)
                     tree_ko(i, tno) = edit
@@ -652,7 +641,6 @@ Partial Public Class f_task_set
         Dim name As String
         Dim z1 As Boolean
         Dim z3 As Boolean
-        Dim z4 As Boolean
         Dim w3 As String
         Dim w4 As String
         Dim w5 As String
@@ -661,13 +649,12 @@ Partial Public Class f_task_set
         Treev_v4.Nodes.Clear()
         For i = 0 To tree_oya_cnt - 1
             Dim oya_node As New TreeNode
-            w2 = tree_oya(i, 1)
             w1 = tree_oya(i, 1) & ":" & tree_oya(i, 2)
             oya_node.Text = w1
             Treev_v4.Nodes.Add(oya_node)
             z1 = (tree_oya(i, 10) = "1")
             If z1 = True Then
-                For ii = DEF_TNO_S To 30
+                For ii = DEF_TNO_S To DEF_TNO_E
                     code = def_tbl_t(ii)
                     w3 = tree_oya(i, CInt(code))
                     If StrComp(w3, "") <> 0 Then
@@ -683,7 +670,7 @@ Partial Public Class f_task_set
                                 oya_node.Nodes.Add(ko_node)
                                 z3 = (tree_ko(j, 4) = "1")
                                 If z3 = True Then
-                                    For c = 5 To DEF_KNO_E
+                                    For c = DEF_KNO_S To DEF_KNO_E
                                         code = def_tbl_m(c)
                                         w5 = tree_ko(j, CInt(code))
                                         If StrComp(w5, "") <> 0 Then
