@@ -171,7 +171,7 @@ Partial Public Class Nipou_F_p3
     ''' fills the slot lists before staff_cmb_set, and name_file_chk runs only after the staff combo
     ''' is filled, because restoring a saved name needs the combo items.
     ''' </summary>
-    Private Sub frmNipou_B_p4_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNipou_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim screen_w As Integer, screen_h As Integer
 
         Dim x_dt As Integer, y_dt As Integer
