@@ -64,8 +64,6 @@ Partial Public Class Nipou_F_p3
     End Sub
     Private Sub frmNipou_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left Then
-            Dim desktop As Rectangle = Screen.PrimaryScreen.Bounds
-
             ' Moves the form by the cursor's shift from the point saved in MouseDown. This lets
             ' the window be dragged by its body while the left button is held.
             Me.Left = Me.Left + e.X - Form_X
@@ -79,10 +77,6 @@ Partial Public Class Nipou_F_p3
     End Sub
     Private Sub statusBar_proc()
         Dim sbPanel1 As New StatusBarPanel
-        Dim year_s As String
-
-        year_s = Slct_day
-        year_s = Microsoft.VisualBasic.Left$(year_s, 4)
 
         sbPanel1.Text = "Copyright (Ｃ) 2008 allarex corp."
 
@@ -100,7 +94,6 @@ Partial Public Class Nipou_F_p3
         Dim oToolTip5 As New System.Windows.Forms.ToolTip
         Dim oToolTip6 As New System.Windows.Forms.ToolTip
         Dim oToolTip7 As New System.Windows.Forms.ToolTip
-        Dim oToolTip8 As New System.Windows.Forms.ToolTip
         With oToolTip1
             ' 最初のToolTipが表示されるまでの時間  
             .AutoPopDelay = 5000
@@ -175,7 +168,6 @@ Partial Public Class Nipou_F_p3
         Dim screen_w As Integer, screen_h As Integer
 
         Dim x_dt As Integer, y_dt As Integer
-        Dim cur_day As String
 
         screen_w = Screen.GetBounds(Me).Width \ 2
         screen_h = Screen.GetBounds(Me).Height \ 2
@@ -195,7 +187,6 @@ Partial Public Class Nipou_F_p3
         tree_sect_Frstf = 0
         week_day_set()
 
-        cur_day = " "
         Me.Text = titl_main
 
         ToolTip_proc()
@@ -364,7 +355,7 @@ Partial Public Class Nipou_F_p3
         Next
         init_file_load()
 
-        Dim btno As Integer, etno As Integer                                    '-----2009/04/03
+        Dim btno As Integer                                                     '-----2009/04/03
         Dim t_type As Integer
         ' With no init record, the defaults are slot type 0 and base value 9. Otherwise both come
         ' from load_DB_buf, with the base taken from index DEF_KNO_E (24).
@@ -376,18 +367,15 @@ Partial Public Class Nipou_F_p3
             btno = Val(load_DB_buf(DEF_KNO_E))                                      '-----2009/04/03
         End If
 
-        ' label_time_buf must be filled here, because type_minute_set reads its first and last
-        ' entries.
+        ' label_time_buf must be filled here, because type_minute_set reads its first entry.
         Btime_cmbset(btno, label_time_buf)                                          '-----2009/04/03
         BsTime_label_set()
 
         type_minute_set(t_type)
 
         Dim iii As Integer
-        Dim cnt As Integer
 
         iii = 0
-        cnt = 0
 
         For ii = 0 To sl_time_cnt - 1
             buf = minute_buf(ii, 0)
@@ -402,7 +390,6 @@ Partial Public Class Nipou_F_p3
                 End If
                 PrvtTim_buf(ii) = buf
                 iii = iii + 1
-                cnt = cnt + 1
             End If
         Next
         PrvtTim_buf_cnt = iii
@@ -431,8 +418,7 @@ Partial Public Class Nipou_F_p3
     ''' label_time_buf(23). The step is strData1(type) minutes.
     ''' </summary>
     Private Sub type_minute_set(ByVal type As Integer)
-        Dim end_hh As Double, end_mm As Double
-        Dim stt_hh As Integer, end_hh_s As Integer, end_hh_buf As Integer
+        Dim stt_hh As Integer, end_hh_buf As Integer
         Dim stt_hh1 As String
         Dim scnt As Integer
         Dim mi_buf As Integer
@@ -445,18 +431,14 @@ Partial Public Class Nipou_F_p3
         ' The hour changes only when the minutes reach exactly 60, so the step has to divide 60.
         mi_buf = strData1(type)
 
-        Dim buf_st As String, buf_end As String
+        Dim buf_st As String
         Dim cols As Integer
 
         buf_st = label_time_buf(0)
-        buf_end = label_time_buf(23)
 
         ' Dropping the last three characters leaves the hour. For example, "17:00" gives 17.
         cols = Len(buf_st) - 3
         end_hh_buf = Val(Microsoft.VisualBasic.Left(buf_st, cols))      '開始時間設定
-
-        cols = Len(buf_end) - 3
-        end_hh_s = Val(Microsoft.VisualBasic.Left(buf_end, cols))       '開始時間設定
 
         Dim stt_hh_s As String
         Dim stmm As String
@@ -482,7 +464,6 @@ Partial Public Class Nipou_F_p3
                 ' the loop stops when it reaches the start hour plus 24.
                 If Val(stt_hh_s) > 23 Then
                     stt_hh_s = 0
-                    end_hh_s = end_hh_buf
                 End If
 
             End If
@@ -502,7 +483,6 @@ Partial Public Class Nipou_F_p3
     ''' anything else. With no tasks, PrvtT_buf_cnt keeps its old value.
     ''' </summary>
     Private Sub Task_Name_set()
-        Dim code As String
         Dim kn As String
         Dim knb As String
         Dim tasuk_kind As Integer
@@ -571,7 +551,6 @@ Partial Public Class Nipou_F_p3
         Dim cmbstaff As String ' 選択職員氏名
         Dim cmbSid As String '選択職員ID
         Dim cmbGid As String '選択職員グループID
-        Dim cmbIdx As Integer
         Dim w_code As String
 
         If (ComboBox1.SelectedIndex <= 0) Then
@@ -609,7 +588,6 @@ Partial Public Class Nipou_F_p3
 
     Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
         Dim fname_w As String
-        Dim cbox1_chk As Integer
         Dim fs As System.IO.FileStream
 
         If ComboBox1.SelectedIndex <= 0 Then
@@ -619,7 +597,6 @@ Partial Public Class Nipou_F_p3
             Exit Sub
         End If
 
-        cbox1_chk = 0
         ' The remember file lives beside the program and holds one fixed-length record, record 1.
         ' It is created empty if missing.
         fname_w = Application.StartupPath & "\" & fname
@@ -651,15 +628,12 @@ Partial Public Class Nipou_F_p3
                 FilePut(fileNo, fname_s, 1)
                 FileClose(fileNo)
         End Select
-        cbox1_chk = 0
     End Sub
 
     Private Sub name_file_chk()
         Dim fname_w As String
-        Dim cbox1_chk As Integer
         Dim fs As System.IO.FileStream, id_w As String, namer As String, grid As String
 
-        cbox1_chk = 0
         fname_w = Application.StartupPath & "\" & fname
         If System.IO.File.Exists(fname_w) = False Then
             'ファイルを新規作成
@@ -708,7 +682,7 @@ Partial Public Class Nipou_F_p3
         Dim buf_code As String
         Dim iii As Integer
         Dim sect_cnt As Integer
-        Dim start_buf As Integer, end_buf As Integer, datum_buf As Integer
+        Dim start_buf As Integer, datum_buf As Integer
 
         sect_job_cnt = 0
         If ComboBox1.SelectedIndex = 0 Then
@@ -721,7 +695,6 @@ Partial Public Class Nipou_F_p3
 
         datum_buf = 0
         start_buf = 3
-        end_buf = DEF_KNO_E
         sect_cnt = file_sect_cnt_get(w_code, datum_buf, start_buf)
         ' The bounds are inclusive: sect_cnt + 1 rows and columns 0 to 23. The number of matching
         ' rows must not go past this size.
