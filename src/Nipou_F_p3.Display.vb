@@ -336,8 +336,6 @@ Partial Public Class Nipou_F_p3
         Dim s_idx As Integer
         Dim e_idx As Integer
         Dim pos(2) As Integer
-        Dim cnt As Integer
-        cnt = CInt(line_width)
         s_idx = CInt((Val(slct_s_buf(CInt(x_idx), 0)) - 1))
         e_idx = CInt((Val(slct_e_buf(CInt(x_idx), 0)) - 1))
         pos(0) = s_idx
@@ -374,14 +372,11 @@ Partial Public Class Nipou_F_p3
     End Sub
     Private Sub line_end_chk(ByVal se_pos() As Integer, ByVal t_idx As String)
         Dim axis_e As Integer
-        Dim dis_axies() As Integer
         Dim s_axis As Integer
         Dim tl_idx As Integer
         Dim w_rgb(2) As Integer
 
         Dim dis_line() As Integer
-
-        ReDim dis_axies(1)
 
         ReDim dis_line(1)
 
@@ -540,15 +535,10 @@ Partial Public Class Nipou_F_p3
     End Sub
 
     Private Sub Txt_Memo_Disp()
-        Dim pos_x As Integer
-        Dim pos_y As Integer
         With Me.Tree_NTask
             .Visible = False
             .Enabled = False
         End With
-
-        pos_x = 5
-        pos_y = 43
 
     End Sub
     Private Sub home_clr()
