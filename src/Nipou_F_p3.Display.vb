@@ -438,11 +438,11 @@ Partial Public Class Nipou_F_p3
         sngstartx = Decimal.Multiply(CDec(s_idx), w_width)
         sngstarty = Decimal.Multiply(CDec(e_idx), w_width)
 
-        sngStartX1(CInt(Val(x_idx))) = System.Convert.ToInt32(sngstartx)
+        sngStartX1(x_idx) = System.Convert.ToInt32(sngstartx)
         ' y is fixed at 8, so every bar lies on the same row.
-        sngStartY1(CInt(Val(x_idx))) = 8
-        sngX1(CInt(Val(x_idx))) = System.Convert.ToInt32(sngstarty)
-        sngY1(CInt(Val(x_idx))) = 8
+        sngStartY1(x_idx) = 8
+        sngX1(x_idx) = System.Convert.ToInt32(sngstarty)
+        sngY1(x_idx) = 8
         ' Refresh repaints at once, so each segment that is set triggers a repaint of all 20
         ' slots.
         PictureBox2.Refresh()
