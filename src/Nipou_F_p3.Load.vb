@@ -358,13 +358,13 @@ Partial Public Class Nipou_F_p3
         Dim btno As Integer                                                     '-----2009/04/03
         Dim t_type As Integer
         ' With no init record, the defaults are slot type 0 and base value 9. Otherwise both come
-        ' from load_DB_buf, with the base taken from index DEF_KNO_E (24).
+        ' from load_DB_buf, with the base taken from index D_INIT_B_TIME (24).
         If DB_init_cnt - 1 = -1 Then
             t_type = 0
             btno = 9
         Else
             t_type = Val(load_DB_buf(D_INIT_MIT))                          '-----2009/04/03
-            btno = Val(load_DB_buf(DEF_KNO_E))                                      '-----2009/04/03
+            btno = Val(load_DB_buf(D_INIT_B_TIME))                                   '-----2009/04/03
         End If
 
         ' label_time_buf must be filled here, because type_minute_set reads its first entry.
