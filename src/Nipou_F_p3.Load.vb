@@ -255,28 +255,28 @@ Partial Public Class Nipou_F_p3
         Dim syy As String, smm As String, sdd As String
         Dim smm_ve As String, sdd_ve As String
 
-        ' smm holds the day and sdd the month, so Slct_day comes out as year/month/day. For
+        ' Slct_day comes out as year/month/day. For
         ' example, month 3, day 5 gives ".../03/05".
         syy = Today.Year
-        smm = Today.Day
-        sdd = Today.Month
-        Lbl_year.Text = syy + "年" + sdd + "月" + smm + "日"
+        sdd = Today.Day
+        smm = Today.Month
+        Lbl_year.Text = syy + "年" + smm + "月" + sdd + "日"
 
-        smm_ve = smm.PadLeft(2, "0"c)
         sdd_ve = sdd.PadLeft(2, "0"c)
+        smm_ve = smm.PadLeft(2, "0"c)
 
         ' The zero padding matters because load_data compares Slct_day with the stored date as an
         ' exact string.
-        Slct_day = syy & "/" & sdd_ve & "/" & smm_ve
-        Lab_today.Text = syy + "年" + sdd + "月" + smm + "日"
+        Slct_day = syy & "/" & smm_ve & "/" & sdd_ve
+        Lab_today.Text = syy + "年" + smm + "月" + sdd + "日"
 
         date_hyj(0) = syy
-        date_hyj(1) = sdd_ve
-        date_hyj(2) = smm_ve
+        date_hyj(1) = smm_ve
+        date_hyj(2) = sdd_ve
 
         p_date_hyj(0) = syy
-        p_date_hyj(1) = sdd
-        p_date_hyj(2) = smm
+        p_date_hyj(1) = smm
+        p_date_hyj(2) = sdd
 
     End Sub
     Private Sub Calendar_day_chg()
@@ -315,23 +315,23 @@ Partial Public Class Nipou_F_p3
 
         Dim syy, smm, sdd As String
         syy = sect_year
-        ' As in week_day_set, sdd takes the month and smm the day.
-        sdd = sect_month
-        smm = sect_day
+        ' As in week_day_set, smm takes the month and sdd the day.
+        smm = sect_month
+        sdd = sect_day
 
-        smm_ve = smm.PadLeft(2, "0"c)
         sdd_ve = sdd.PadLeft(2, "0"c)
+        smm_ve = smm.PadLeft(2, "0"c)
 
-        Slct_day = syy & "/" & sdd_ve & "/" & smm_ve
-        Lab_today.Text = syy + "年" + sdd + "月" + smm + "日"
+        Slct_day = syy & "/" & smm_ve & "/" & sdd_ve
+        Lab_today.Text = syy + "年" + smm + "月" + sdd + "日"
 
         date_hyj(0) = syy
-        date_hyj(1) = sdd_ve
-        date_hyj(2) = smm_ve
+        date_hyj(1) = smm_ve
+        date_hyj(2) = sdd_ve
 
         p_date_hyj(0) = syy
-        p_date_hyj(1) = sdd
-        p_date_hyj(2) = smm
+        p_date_hyj(1) = smm
+        p_date_hyj(2) = sdd
 
         day_chg_load()
     End Sub
