@@ -758,17 +758,17 @@ Partial Public Class Nipou_F_p3
         Next
 
         Dim code As String
-        Dim idx_code As String
-        Dim date_c As String
+        Dim inp_day As String
+        Dim grup_code As String
         Dim staff1 As String
-        Dim grup_id As String
-        Dim staffname1 As String
-        Dim staffname2 As String
-        Dim st_time As String
-        Dim nd_time As String
-        Dim seccode As String
-        Dim secname As String
-        Dim p_idx As String
+        Dim staff_name As String
+        Dim task_name As String
+        Dim task_code As String
+        Dim inp_time As String
+        Dim task_m_code As String
+        Dim inp_etime As String
+        Dim task_l_code As String
+        Dim inp_stime As String
         Dim comment As String
         Dim dum1 As String
         Dim dum2 As String
@@ -781,22 +781,22 @@ Partial Public Class Nipou_F_p3
             For ii = 0 To buf_cnt - 1
 
                 code = sect_job_buf(ii, 0)
-                idx_code = sect_job_buf(ii, 8)
-                grup_id = sect_job_buf(ii, 6)
+                inp_day = sect_job_buf(ii, 8)
+                staff_name = sect_job_buf(ii, 6)
                 staff1 = sect_job_buf(ii, 3)
-                date_c = sect_job_buf(ii, 5)
-                staffname1 = sect_job_buf(ii, 7)
-                staffname2 = sect_job_buf(ii, 4)
+                grup_code = sect_job_buf(ii, 5)
+                task_name = sect_job_buf(ii, 7)
+                task_code = sect_job_buf(ii, 4)
 
-                p_idx = sect_job_buf(ii, 9)
-                seccode = sect_job_buf(ii, 10)
-                st_time = sect_job_buf(ii, DEF_TNO_S)
+                inp_stime = sect_job_buf(ii, 9)
+                inp_etime = sect_job_buf(ii, 10)
+                inp_time = sect_job_buf(ii, DEF_TNO_S)
 
                 dum1 = sect_job_buf(ii, 17)
                 dum2 = sect_job_buf(ii, 12)
-                nd_time = sect_job_buf(ii, 13)
+                task_m_code = sect_job_buf(ii, 13)
                 dum3 = sect_job_buf(ii, 14)
-                secname = sect_job_buf(ii, 15)
+                task_l_code = sect_job_buf(ii, 15)
                 comment = sect_job_buf(ii, 16)
 
                 ' Each numeric field gates the text after it: 17 gates 12, 13 gates 14, and 15
@@ -808,33 +808,33 @@ Partial Public Class Nipou_F_p3
                     dum2 = comp
                 End If
 
-                cmp = Val(nd_time)
+                cmp = Val(task_m_code)
                 If cmp = 0 Then
                     comp = ""
                     dum3 = comp
                 End If
-                cmp = Val(secname)
+                cmp = Val(task_l_code)
                 If cmp = 0 Then
                     comp = ""
                     comment = comp
                 End If
                 load_buf(ii, 2) = code
                 load_buf(ii, 3) = staff1
-                load_buf(ii, 4) = staffname2
-                load_buf(ii, 5) = date_c
-                load_buf(ii, 6) = grup_id
-                load_buf(ii, 7) = staffname1
-                load_buf(ii, 8) = idx_code
+                load_buf(ii, 4) = task_code
+                load_buf(ii, 5) = grup_code
+                load_buf(ii, 6) = staff_name
+                load_buf(ii, 7) = task_name
+                load_buf(ii, 8) = inp_day
 
-                load_buf(ii, 9) = p_idx
-                load_buf(ii, 10) = seccode
-                load_buf(ii, DEF_TNO_S) = st_time
+                load_buf(ii, 9) = inp_stime
+                load_buf(ii, 10) = inp_etime
+                load_buf(ii, DEF_TNO_S) = inp_time
 
                 load_buf(ii, 17) = dum1             ''-----2009/04/03      
                 load_buf(ii, 12) = dum2
-                load_buf(ii, 13) = nd_time
+                load_buf(ii, 13) = task_m_code
                 load_buf(ii, 14) = dum3
-                load_buf(ii, 15) = secname
+                load_buf(ii, 15) = task_l_code
 
                 load_buf(ii, 16) = comment
             Next
