@@ -16,7 +16,7 @@ Partial Public Class Nipou_F_p3
         Dim hiduke As String
         Dim j As Integer
         Dim cnt As Integer
-        Dim memo As String
+        Dim task_name As String
         Dim e_time As String
         Dim s_time As String
         Dim p_code As String
@@ -41,10 +41,10 @@ Partial Public Class Nipou_F_p3
                 textboxArray(cnt3 + 1).Text = load_buf(i, 10)
                 textboxArray(cnt3 + 5).Text = load_buf(i, DEF_TNO_S)
                 textboxArray(cnt3 + 6).Text = load_buf(i, 12)
-                memo = load_buf(i, 7)
+                task_name = load_buf(i, 7)
                 e_time = load_buf(i, 14)
                 s_time = load_buf(i, 16)
-                textboxArray(cnt3 + 2).Text = memo
+                textboxArray(cnt3 + 2).Text = task_name
                 textboxArray(cnt3 + 3).Text = e_time
                 textboxArray(cnt3 + 4).Text = s_time
                 ' set_posj holds a 1-based box range for the next empty line: with input_line_cnt
@@ -123,7 +123,7 @@ Partial Public Class Nipou_F_p3
                     End If
                 Next
                 slct_e_buf(d_line, 0) = j
-                memo = load_buf(i, 7)
+                task_name = load_buf(i, 7)
                 ' Only tasks whose column 7 is 0 are counted, so j is the 1-based rank among
                 ' those. An unmatched name gives their count plus 1.
                 j = 1
@@ -131,7 +131,7 @@ Partial Public Class Nipou_F_p3
                     hiduke = PrvtT_buf(cnt, 2)
                     e_time = PrvtT_buf(cnt, 7)
                     If Val(e_time) = 0 Then
-                        If hiduke = memo Then
+                        If hiduke = task_name Then
                             Exit For
                         Else
                             j = j + 1
