@@ -10,7 +10,7 @@ Partial Public Class Nipou_F_p3
 
     Private Sub load_data_hyj()
         Dim i As Integer, x_idx As String
-        Dim cnt2 As Integer, cnt3 As Integer
+        Dim cnt3 As Integer
         Dim color_cd As Color
         Dim tanto_code As String
         Dim hiduke As String
@@ -35,8 +35,7 @@ Partial Public Class Nipou_F_p3
             If Slct_day = hiduke Then
                 slct_arryf = 0 'slect start or end
                 textboxArray = GetControlArrayByName(Me, "TextBox")
-                cnt2 = d_line
-                cnt3 = cnt2 * 7
+                cnt3 = d_line * 7
                 textboxArray(cnt3).Text = load_buf(i, 9)
                 textboxArray(cnt3 + 1).Text = load_buf(i, 10)
                 textboxArray(cnt3 + 5).Text = load_buf(i, DEF_TNO_S)

@@ -775,7 +775,6 @@ Partial Public Class Nipou_F_p3
         Dim dum3 As String
 
 
-        Dim comp As String
         Dim cmp As Integer
         If buf_cnt > 0 Then
             For ii = 0 To buf_cnt - 1
@@ -804,19 +803,16 @@ Partial Public Class Nipou_F_p3
                 ' the paired text.
                 cmp = Val(dum1)
                 If cmp = 0 Then
-                    comp = ""
-                    dum2 = comp
+                    dum2 = ""
                 End If
 
                 cmp = Val(task_m_code)
                 If cmp = 0 Then
-                    comp = ""
-                    dum3 = comp
+                    dum3 = ""
                 End If
                 cmp = Val(task_l_code)
                 If cmp = 0 Then
-                    comp = ""
-                    comment = comp
+                    comment = ""
                 End If
                 load_buf(ii, 2) = code
                 load_buf(ii, 3) = staff1
