@@ -560,7 +560,7 @@ Partial Public Class Nipou_F_p3
         ' The match is on the trimmed name. The first row with that name wins, so staff with the
         ' same name all resolve to the first.
         cmbstaff = Trim(ComboBox1.SelectedItem)
-        For ii As Integer = 0 To CMB_1_XPOINT_T
+        For ii As Integer = 0 To C_STAFF_BMAX
             If (PrvtN_buf(ii, 2) = cmbstaff) Then
                 cmbSid = PrvtN_buf(ii, 1)
                 cmbGid = PrvtN_buf(ii, 4)
