@@ -170,7 +170,7 @@ Partial Public Class Nipou_F_p3
         rtn = ""
         ' Scans the fixed range 0 to 500, not PrvtT_buf_cnt, and the first matching name wins. On
         ' no match rgb is left as it was and "" is returned.
-        For cnt = 0 To 500
+        For cnt = 0 To C_TASK_BMAX
             code = PrvtT_buf(cnt, 2)
             If name = code Then
                 rtn = PrvtT_buf(cnt, 1)
@@ -195,7 +195,7 @@ Partial Public Class Nipou_F_p3
         rtn = ""
         ' Same fixed range. A hit returns "1" and fills rgb; a miss shows a message, returns ""
         ' and leaves rgb as it was.
-        For cnt = 0 To 500
+        For cnt = 0 To C_TASK_BMAX
             code = PrvtT_buf(cnt, 1)
             If p_code = code Then
 
