@@ -10,13 +10,13 @@ Partial Public Class Nipou_F_p3
 
     Private Sub load_data_hyj()
         Dim i As Integer, x_idx As String
-        Dim cnt2 As Integer, cnt3 As Integer
+        Dim cnt3 As Integer
         Dim color_cd As Color
         Dim tanto_code As String
         Dim hiduke As String
         Dim j As Integer
         Dim cnt As Integer
-        Dim memo As String
+        Dim task_name As String
         Dim e_time As String
         Dim s_time As String
         Dim p_code As String
@@ -35,16 +35,15 @@ Partial Public Class Nipou_F_p3
             If Slct_day = hiduke Then
                 slct_arryf = 0 'slect start or end
                 textboxArray = GetControlArrayByName(Me, "TextBox")
-                cnt2 = d_line
-                cnt3 = cnt2 * 7
+                cnt3 = d_line * 7
                 textboxArray(cnt3).Text = load_buf(i, 9)
                 textboxArray(cnt3 + 1).Text = load_buf(i, 10)
                 textboxArray(cnt3 + 5).Text = load_buf(i, DEF_TNO_S)
                 textboxArray(cnt3 + 6).Text = load_buf(i, 12)
-                memo = load_buf(i, 7)
+                task_name = load_buf(i, 7)
                 e_time = load_buf(i, 14)
                 s_time = load_buf(i, 16)
-                textboxArray(cnt3 + 2).Text = memo
+                textboxArray(cnt3 + 2).Text = task_name
                 textboxArray(cnt3 + 3).Text = e_time
                 textboxArray(cnt3 + 4).Text = s_time
                 ' set_posj holds a 1-based box range for the next empty line: with input_line_cnt
@@ -123,7 +122,7 @@ Partial Public Class Nipou_F_p3
                     End If
                 Next
                 slct_e_buf(d_line, 0) = j
-                memo = load_buf(i, 7)
+                task_name = load_buf(i, 7)
                 ' Only tasks whose column 7 is 0 are counted, so j is the 1-based rank among
                 ' those. An unmatched name gives their count plus 1.
                 j = 1
@@ -131,7 +130,7 @@ Partial Public Class Nipou_F_p3
                     hiduke = PrvtT_buf(cnt, 2)
                     e_time = PrvtT_buf(cnt, 7)
                     If Val(e_time) = 0 Then
-                        If hiduke = memo Then
+                        If hiduke = task_name Then
                             Exit For
                         Else
                             j = j + 1
@@ -171,7 +170,7 @@ Partial Public Class Nipou_F_p3
         rtn = ""
         ' Scans the fixed range 0 to 500, not PrvtT_buf_cnt, and the first matching name wins. On
         ' no match rgb is left as it was and "" is returned.
-        For cnt = 0 To 500
+        For cnt = 0 To C_TASK_BMAX
             code = PrvtT_buf(cnt, 2)
             If name = code Then
                 rtn = PrvtT_buf(cnt, 1)
@@ -196,7 +195,7 @@ Partial Public Class Nipou_F_p3
         rtn = ""
         ' Same fixed range. A hit returns "1" and fills rgb; a miss shows a message, returns ""
         ' and leaves rgb as it was.
-        For cnt = 0 To 500
+        For cnt = 0 To C_TASK_BMAX
             code = PrvtT_buf(cnt, 1)
             If p_code = code Then
 
@@ -336,8 +335,6 @@ Partial Public Class Nipou_F_p3
         Dim s_idx As Integer
         Dim e_idx As Integer
         Dim pos(2) As Integer
-        Dim cnt As Integer
-        cnt = CInt(line_width)
         s_idx = CInt((Val(slct_s_buf(CInt(x_idx), 0)) - 1))
         e_idx = CInt((Val(slct_e_buf(CInt(x_idx), 0)) - 1))
         pos(0) = s_idx
@@ -374,14 +371,11 @@ Partial Public Class Nipou_F_p3
     End Sub
     Private Sub line_end_chk(ByVal se_pos() As Integer, ByVal t_idx As String)
         Dim axis_e As Integer
-        Dim dis_axies() As Integer
         Dim s_axis As Integer
         Dim tl_idx As Integer
         Dim w_rgb(2) As Integer
 
         Dim dis_line() As Integer
-
-        ReDim dis_axies(1)
 
         ReDim dis_line(1)
 
@@ -443,11 +437,11 @@ Partial Public Class Nipou_F_p3
         sngstartx = Decimal.Multiply(CDec(s_idx), w_width)
         sngstarty = Decimal.Multiply(CDec(e_idx), w_width)
 
-        sngStartX1(CInt(Val(x_idx))) = System.Convert.ToInt32(sngstartx)
+        sngStartX1(x_idx) = System.Convert.ToInt32(sngstartx)
         ' y is fixed at 8, so every bar lies on the same row.
-        sngStartY1(CInt(Val(x_idx))) = 8
-        sngX1(CInt(Val(x_idx))) = System.Convert.ToInt32(sngstarty)
-        sngY1(CInt(Val(x_idx))) = 8
+        sngStartY1(x_idx) = 8
+        sngX1(x_idx) = System.Convert.ToInt32(sngstarty)
+        sngY1(x_idx) = 8
         ' Refresh repaints at once, so each segment that is set triggers a repaint of all 20
         ' slots.
         PictureBox2.Refresh()
@@ -540,15 +534,10 @@ Partial Public Class Nipou_F_p3
     End Sub
 
     Private Sub Txt_Memo_Disp()
-        Dim pos_x As Integer
-        Dim pos_y As Integer
         With Me.Tree_NTask
             .Visible = False
             .Enabled = False
         End With
-
-        pos_x = 5
-        pos_y = 43
 
     End Sub
     Private Sub home_clr()

@@ -64,8 +64,6 @@ Partial Public Class Nipou_F_p3
     End Sub
     Private Sub frmNipou_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left Then
-            Dim desktop As Rectangle = Screen.PrimaryScreen.Bounds
-
             ' Moves the form by the cursor's shift from the point saved in MouseDown. This lets
             ' the window be dragged by its body while the left button is held.
             Me.Left = Me.Left + e.X - Form_X
@@ -79,10 +77,6 @@ Partial Public Class Nipou_F_p3
     End Sub
     Private Sub statusBar_proc()
         Dim sbPanel1 As New StatusBarPanel
-        Dim year_s As String
-
-        year_s = Slct_day
-        year_s = Microsoft.VisualBasic.Left$(year_s, 4)
 
         sbPanel1.Text = "Copyright (Ｃ) 2008 allarex corp."
 
@@ -100,7 +94,6 @@ Partial Public Class Nipou_F_p3
         Dim oToolTip5 As New System.Windows.Forms.ToolTip
         Dim oToolTip6 As New System.Windows.Forms.ToolTip
         Dim oToolTip7 As New System.Windows.Forms.ToolTip
-        Dim oToolTip8 As New System.Windows.Forms.ToolTip
         With oToolTip1
             ' 最初のToolTipが表示されるまでの時間  
             .AutoPopDelay = 5000
@@ -171,11 +164,10 @@ Partial Public Class Nipou_F_p3
     ''' fills the slot lists before staff_cmb_set, and name_file_chk runs only after the staff combo
     ''' is filled, because restoring a saved name needs the combo items.
     ''' </summary>
-    Private Sub frmNipou_B_p4_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmNipou_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim screen_w As Integer, screen_h As Integer
 
         Dim x_dt As Integer, y_dt As Integer
-        Dim cur_day As String
 
         screen_w = Screen.GetBounds(Me).Width \ 2
         screen_h = Screen.GetBounds(Me).Height \ 2
@@ -195,7 +187,6 @@ Partial Public Class Nipou_F_p3
         tree_sect_Frstf = 0
         week_day_set()
 
-        cur_day = " "
         Me.Text = titl_main
 
         ToolTip_proc()
@@ -264,28 +255,28 @@ Partial Public Class Nipou_F_p3
         Dim syy As String, smm As String, sdd As String
         Dim smm_ve As String, sdd_ve As String
 
-        ' smm holds the day and sdd the month, so Slct_day comes out as year/month/day. For
+        ' Slct_day comes out as year/month/day. For
         ' example, month 3, day 5 gives ".../03/05".
         syy = Today.Year
-        smm = Today.Day
-        sdd = Today.Month
-        Lbl_year.Text = syy + "年" + sdd + "月" + smm + "日"
+        sdd = Today.Day
+        smm = Today.Month
+        Lbl_year.Text = syy + "年" + smm + "月" + sdd + "日"
 
-        smm_ve = smm.PadLeft(2, "0"c)
         sdd_ve = sdd.PadLeft(2, "0"c)
+        smm_ve = smm.PadLeft(2, "0"c)
 
         ' The zero padding matters because load_data compares Slct_day with the stored date as an
         ' exact string.
-        Slct_day = syy & "/" & sdd_ve & "/" & smm_ve
-        Lab_today.Text = syy + "年" + sdd + "月" + smm + "日"
+        Slct_day = syy & "/" & smm_ve & "/" & sdd_ve
+        Lab_today.Text = syy + "年" + smm + "月" + sdd + "日"
 
         date_hyj(0) = syy
-        date_hyj(1) = sdd_ve
-        date_hyj(2) = smm_ve
+        date_hyj(1) = smm_ve
+        date_hyj(2) = sdd_ve
 
         p_date_hyj(0) = syy
-        p_date_hyj(1) = sdd
-        p_date_hyj(2) = smm
+        p_date_hyj(1) = smm
+        p_date_hyj(2) = sdd
 
     End Sub
     Private Sub Calendar_day_chg()
@@ -324,23 +315,23 @@ Partial Public Class Nipou_F_p3
 
         Dim syy, smm, sdd As String
         syy = sect_year
-        ' As in week_day_set, sdd takes the month and smm the day.
-        sdd = sect_month
-        smm = sect_day
+        ' As in week_day_set, smm takes the month and sdd the day.
+        smm = sect_month
+        sdd = sect_day
 
-        smm_ve = smm.PadLeft(2, "0"c)
         sdd_ve = sdd.PadLeft(2, "0"c)
+        smm_ve = smm.PadLeft(2, "0"c)
 
-        Slct_day = syy & "/" & sdd_ve & "/" & smm_ve
-        Lab_today.Text = syy + "年" + sdd + "月" + smm + "日"
+        Slct_day = syy & "/" & smm_ve & "/" & sdd_ve
+        Lab_today.Text = syy + "年" + smm + "月" + sdd + "日"
 
         date_hyj(0) = syy
-        date_hyj(1) = sdd_ve
-        date_hyj(2) = smm_ve
+        date_hyj(1) = smm_ve
+        date_hyj(2) = sdd_ve
 
         p_date_hyj(0) = syy
-        p_date_hyj(1) = sdd
-        p_date_hyj(2) = smm
+        p_date_hyj(1) = smm
+        p_date_hyj(2) = sdd
 
         day_chg_load()
     End Sub
@@ -364,30 +355,27 @@ Partial Public Class Nipou_F_p3
         Next
         init_file_load()
 
-        Dim btno As Integer, etno As Integer                                    '-----2009/04/03
+        Dim btno As Integer                                                     '-----2009/04/03
         Dim t_type As Integer
         ' With no init record, the defaults are slot type 0 and base value 9. Otherwise both come
-        ' from load_DB_buf, with the base taken from index DEF_KNO_E (24).
+        ' from load_DB_buf, with the base taken from index D_INIT_B_TIME (24).
         If DB_init_cnt - 1 = -1 Then
             t_type = 0
             btno = 9
         Else
             t_type = Val(load_DB_buf(D_INIT_MIT))                          '-----2009/04/03
-            btno = Val(load_DB_buf(DEF_KNO_E))                                      '-----2009/04/03
+            btno = Val(load_DB_buf(D_INIT_B_TIME))                                   '-----2009/04/03
         End If
 
-        ' label_time_buf must be filled here, because type_minute_set reads its first and last
-        ' entries.
+        ' label_time_buf must be filled here, because type_minute_set reads its first entry.
         Btime_cmbset(btno, label_time_buf)                                          '-----2009/04/03
         BsTime_label_set()
 
         type_minute_set(t_type)
 
         Dim iii As Integer
-        Dim cnt As Integer
 
         iii = 0
-        cnt = 0
 
         For ii = 0 To sl_time_cnt - 1
             buf = minute_buf(ii, 0)
@@ -402,7 +390,6 @@ Partial Public Class Nipou_F_p3
                 End If
                 PrvtTim_buf(ii) = buf
                 iii = iii + 1
-                cnt = cnt + 1
             End If
         Next
         PrvtTim_buf_cnt = iii
@@ -431,8 +418,7 @@ Partial Public Class Nipou_F_p3
     ''' label_time_buf(23). The step is strData1(type) minutes.
     ''' </summary>
     Private Sub type_minute_set(ByVal type As Integer)
-        Dim end_hh As Double, end_mm As Double
-        Dim stt_hh As Integer, end_hh_s As Integer, end_hh_buf As Integer
+        Dim stt_hh As Integer, end_hh_buf As Integer
         Dim stt_hh1 As String
         Dim scnt As Integer
         Dim mi_buf As Integer
@@ -445,18 +431,14 @@ Partial Public Class Nipou_F_p3
         ' The hour changes only when the minutes reach exactly 60, so the step has to divide 60.
         mi_buf = strData1(type)
 
-        Dim buf_st As String, buf_end As String
+        Dim buf_st As String
         Dim cols As Integer
 
         buf_st = label_time_buf(0)
-        buf_end = label_time_buf(23)
 
         ' Dropping the last three characters leaves the hour. For example, "17:00" gives 17.
         cols = Len(buf_st) - 3
         end_hh_buf = Val(Microsoft.VisualBasic.Left(buf_st, cols))      '開始時間設定
-
-        cols = Len(buf_end) - 3
-        end_hh_s = Val(Microsoft.VisualBasic.Left(buf_end, cols))       '開始時間設定
 
         Dim stt_hh_s As String
         Dim stmm As String
@@ -482,7 +464,6 @@ Partial Public Class Nipou_F_p3
                 ' the loop stops when it reaches the start hour plus 24.
                 If Val(stt_hh_s) > 23 Then
                     stt_hh_s = 0
-                    end_hh_s = end_hh_buf
                 End If
 
             End If
@@ -502,7 +483,6 @@ Partial Public Class Nipou_F_p3
     ''' anything else. With no tasks, PrvtT_buf_cnt keeps its old value.
     ''' </summary>
     Private Sub Task_Name_set()
-        Dim code As String
         Dim kn As String
         Dim knb As String
         Dim tasuk_kind As Integer
@@ -571,7 +551,6 @@ Partial Public Class Nipou_F_p3
         Dim cmbstaff As String ' 選択職員氏名
         Dim cmbSid As String '選択職員ID
         Dim cmbGid As String '選択職員グループID
-        Dim cmbIdx As Integer
         Dim w_code As String
 
         If (ComboBox1.SelectedIndex <= 0) Then
@@ -581,7 +560,7 @@ Partial Public Class Nipou_F_p3
         ' The match is on the trimmed name. The first row with that name wins, so staff with the
         ' same name all resolve to the first.
         cmbstaff = Trim(ComboBox1.SelectedItem)
-        For ii As Integer = 0 To CMB_1_XPOINT_T
+        For ii As Integer = 0 To C_STAFF_BMAX
             If (PrvtN_buf(ii, 2) = cmbstaff) Then
                 cmbSid = PrvtN_buf(ii, 1)
                 cmbGid = PrvtN_buf(ii, 4)
@@ -609,7 +588,6 @@ Partial Public Class Nipou_F_p3
 
     Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
         Dim fname_w As String
-        Dim cbox1_chk As Integer
         Dim fs As System.IO.FileStream
 
         If ComboBox1.SelectedIndex <= 0 Then
@@ -619,7 +597,6 @@ Partial Public Class Nipou_F_p3
             Exit Sub
         End If
 
-        cbox1_chk = 0
         ' The remember file lives beside the program and holds one fixed-length record, record 1.
         ' It is created empty if missing.
         fname_w = Application.StartupPath & "\" & fname
@@ -651,15 +628,12 @@ Partial Public Class Nipou_F_p3
                 FilePut(fileNo, fname_s, 1)
                 FileClose(fileNo)
         End Select
-        cbox1_chk = 0
     End Sub
 
     Private Sub name_file_chk()
         Dim fname_w As String
-        Dim cbox1_chk As Integer
         Dim fs As System.IO.FileStream, id_w As String, namer As String, grid As String
 
-        cbox1_chk = 0
         fname_w = Application.StartupPath & "\" & fname
         If System.IO.File.Exists(fname_w) = False Then
             'ファイルを新規作成
@@ -708,7 +682,7 @@ Partial Public Class Nipou_F_p3
         Dim buf_code As String
         Dim iii As Integer
         Dim sect_cnt As Integer
-        Dim start_buf As Integer, end_buf As Integer, datum_buf As Integer
+        Dim start_buf As Integer, datum_buf As Integer
 
         sect_job_cnt = 0
         If ComboBox1.SelectedIndex = 0 Then
@@ -721,7 +695,6 @@ Partial Public Class Nipou_F_p3
 
         datum_buf = 0
         start_buf = 3
-        end_buf = DEF_KNO_E
         sect_cnt = file_sect_cnt_get(w_code, datum_buf, start_buf)
         ' The bounds are inclusive: sect_cnt + 1 rows and columns 0 to 23. The number of matching
         ' rows must not go past this size.
@@ -785,45 +758,44 @@ Partial Public Class Nipou_F_p3
         Next
 
         Dim code As String
-        Dim idx_code As String
-        Dim date_c As String
+        Dim inp_day As String
+        Dim grup_code As String
         Dim staff1 As String
-        Dim grup_id As String
-        Dim staffname1 As String
-        Dim staffname2 As String
-        Dim st_time As String
-        Dim nd_time As String
-        Dim seccode As String
-        Dim secname As String
-        Dim p_idx As String
+        Dim staff_name As String
+        Dim task_name As String
+        Dim task_code As String
+        Dim inp_time As String
+        Dim task_m_code As String
+        Dim inp_etime As String
+        Dim task_l_code As String
+        Dim inp_stime As String
         Dim comment As String
         Dim dum1 As String
         Dim dum2 As String
         Dim dum3 As String
 
 
-        Dim comp As String
         Dim cmp As Integer
         If buf_cnt > 0 Then
             For ii = 0 To buf_cnt - 1
 
                 code = sect_job_buf(ii, 0)
-                idx_code = sect_job_buf(ii, 8)
-                grup_id = sect_job_buf(ii, 6)
+                inp_day = sect_job_buf(ii, 8)
+                staff_name = sect_job_buf(ii, 6)
                 staff1 = sect_job_buf(ii, 3)
-                date_c = sect_job_buf(ii, 5)
-                staffname1 = sect_job_buf(ii, 7)
-                staffname2 = sect_job_buf(ii, 4)
+                grup_code = sect_job_buf(ii, 5)
+                task_name = sect_job_buf(ii, 7)
+                task_code = sect_job_buf(ii, 4)
 
-                p_idx = sect_job_buf(ii, 9)
-                seccode = sect_job_buf(ii, 10)
-                st_time = sect_job_buf(ii, DEF_TNO_S)
+                inp_stime = sect_job_buf(ii, 9)
+                inp_etime = sect_job_buf(ii, 10)
+                inp_time = sect_job_buf(ii, DEF_TNO_S)
 
                 dum1 = sect_job_buf(ii, 17)
                 dum2 = sect_job_buf(ii, 12)
-                nd_time = sect_job_buf(ii, 13)
+                task_m_code = sect_job_buf(ii, 13)
                 dum3 = sect_job_buf(ii, 14)
-                secname = sect_job_buf(ii, 15)
+                task_l_code = sect_job_buf(ii, 15)
                 comment = sect_job_buf(ii, 16)
 
                 ' Each numeric field gates the text after it: 17 gates 12, 13 gates 14, and 15
@@ -831,37 +803,34 @@ Partial Public Class Nipou_F_p3
                 ' the paired text.
                 cmp = Val(dum1)
                 If cmp = 0 Then
-                    comp = ""
-                    dum2 = comp
+                    dum2 = ""
                 End If
 
-                cmp = Val(nd_time)
+                cmp = Val(task_m_code)
                 If cmp = 0 Then
-                    comp = ""
-                    dum3 = comp
+                    dum3 = ""
                 End If
-                cmp = Val(secname)
+                cmp = Val(task_l_code)
                 If cmp = 0 Then
-                    comp = ""
-                    comment = comp
+                    comment = ""
                 End If
                 load_buf(ii, 2) = code
                 load_buf(ii, 3) = staff1
-                load_buf(ii, 4) = staffname2
-                load_buf(ii, 5) = date_c
-                load_buf(ii, 6) = grup_id
-                load_buf(ii, 7) = staffname1
-                load_buf(ii, 8) = idx_code
+                load_buf(ii, 4) = task_code
+                load_buf(ii, 5) = grup_code
+                load_buf(ii, 6) = staff_name
+                load_buf(ii, 7) = task_name
+                load_buf(ii, 8) = inp_day
 
-                load_buf(ii, 9) = p_idx
-                load_buf(ii, 10) = seccode
-                load_buf(ii, DEF_TNO_S) = st_time
+                load_buf(ii, 9) = inp_stime
+                load_buf(ii, 10) = inp_etime
+                load_buf(ii, DEF_TNO_S) = inp_time
 
                 load_buf(ii, 17) = dum1             ''-----2009/04/03      
                 load_buf(ii, 12) = dum2
-                load_buf(ii, 13) = nd_time
+                load_buf(ii, 13) = task_m_code
                 load_buf(ii, 14) = dum3
-                load_buf(ii, 15) = secname
+                load_buf(ii, 15) = task_l_code
 
                 load_buf(ii, 16) = comment
             Next
