@@ -466,7 +466,7 @@ Partial Public Class Nipou_F_p3
 	''' Cancel is never set, so the form always closes. Changes are saved first only when
 	''' ChgData_chk returns 1.
 	''' </summary>
-	Private Sub Nipou_F_p3_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+	Private Sub frmNipou_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 		Dim iii As Integer
 		iii = ChgData_chk()
 
