@@ -723,7 +723,7 @@ Partial Public Class Nipou_F_p3
                     sect_job_buf(iii, 8) = job_buf(ii, 8)
                     sect_job_buf(iii, 9) = job_buf(ii, 9) 'p-id
                     sect_job_buf(iii, 10) = job_buf(ii, 10) 'staff-code2
-                    sect_job_buf(iii, DEF_TNO_S) = job_buf(ii, DEF_TNO_S) 'staff-name2
+                    sect_job_buf(iii, 11) = job_buf(ii, 11) 'staff-name2
 
                     sect_job_buf(iii, 17) = job_buf(ii, 17) 'dum1
                     sect_job_buf(iii, 12) = job_buf(ii, 12) 'bunrui
@@ -789,7 +789,7 @@ Partial Public Class Nipou_F_p3
 
                 inp_stime = sect_job_buf(ii, 9)
                 inp_etime = sect_job_buf(ii, 10)
-                inp_time = sect_job_buf(ii, DEF_TNO_S)
+                inp_time = sect_job_buf(ii, 11)
 
                 dum1 = sect_job_buf(ii, 17)
                 dum2 = sect_job_buf(ii, 12)
@@ -824,7 +824,7 @@ Partial Public Class Nipou_F_p3
 
                 load_buf(ii, 9) = inp_stime
                 load_buf(ii, 10) = inp_etime
-                load_buf(ii, DEF_TNO_S) = inp_time
+                load_buf(ii, 11) = inp_time
 
                 load_buf(ii, 17) = dum1             ''-----2009/04/03      
                 load_buf(ii, 12) = dum2

@@ -48,7 +48,7 @@ Partial Public Class Nipou_F_p3
             slct_e_buf(slct_e_idx, 1) = com_item
             txtidx = txtno_tbl_set(3, slct_e_idx)
             textboxArray(txtidx).Text = ""
-            Idata_dmybuf(slct_indx, DEF_TNO_S) = 0
+            Idata_dmybuf(slct_indx, 11) = 0
             '[2010/03/30] 時間計が変だったので追加
             task_obi_clr(slct_e_idx)
             add_job_time()
@@ -80,7 +80,7 @@ Partial Public Class Nipou_F_p3
         If com_item = "" Then
             txtidx = txtno_tbl_set(3, slct_e_idx)
             textboxArray(txtidx).Text = ""
-            Idata_dmybuf(slct_e_idx, DEF_TNO_S) = 0
+            Idata_dmybuf(slct_e_idx, 11) = 0
             '[2010/03/11] 終了時刻がない場合、時間結果に反映
             Idata_dmybuf(slct_e_idx, 10) = 0
             '[2010/03/30] 時間計が変だったので追加
@@ -410,7 +410,7 @@ Partial Public Class Nipou_F_p3
 
         ans = txtno_tbl_set(3, sl_idx)
         textboxArray(ans).Text = totaltime
-        Idata_dmybuf(sl_idx, DEF_TNO_S) = totaltime
+        Idata_dmybuf(sl_idx, 11) = totaltime
         '時間計をまとめる
         add_job_time()
 
@@ -818,8 +818,7 @@ Partial Public Class Nipou_F_p3
 
         cmbTime.Visible = False
         slct_t_idx = 2
-        ' MAX_LINE is 16, which is also the task box index of row 2 (7 * 2 + 2).
-        sect_txt_task = MAX_LINE
+        sect_txt_task = 16
         Call task_slct_color(sect_txt_task)
 
     End Sub
@@ -898,8 +897,7 @@ Partial Public Class Nipou_F_p3
         select_textno = 28
         Call slct_index_set(0, 4)
         Call slct_stime_chk(slct_indx)
-        ' CMB_1_XPOINT_T is 200, which is the y position for row 4 (120 + 4 * 20).
-        Call cmb_time_hyj(10, CMB_1_XPOINT_T)
+        Call cmb_time_hyj(10, 200)
 
     End Sub
     Private Sub TextBox29_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles TextBox29.Enter
@@ -907,7 +905,7 @@ Partial Public Class Nipou_F_p3
         select_textno = 28
         Call slct_index_set(0, 4)
         Call slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, CMB_1_XPOINT_T)
+        Call cmb_time_hyj(10, 200)
 
     End Sub
 
@@ -924,7 +922,7 @@ Partial Public Class Nipou_F_p3
             Exit Sub
         End If
 
-        Call cmb_time_hyj(CMB_1_XPOINT_E, CMB_1_XPOINT_T)
+        Call cmb_time_hyj(CMB_1_XPOINT_E, 200)
 
     End Sub
     Private Sub TextBox30_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles TextBox30.Enter
@@ -939,7 +937,7 @@ Partial Public Class Nipou_F_p3
             Exit Sub
         End If
 
-        Call cmb_time_hyj(CMB_1_XPOINT_E, CMB_1_XPOINT_T)
+        Call cmb_time_hyj(CMB_1_XPOINT_E, 200)
 
     End Sub
 

@@ -471,7 +471,7 @@ Partial Public Class Nipou_F_p3
         textboxArray(select_textno + 1).Select()
 
 
-        ' Clearing the start also clears this line's task box, its DEF_TNO_S column and its task
+        ' Clearing the start also clears this line's task box, its column 11 and its task
         ' bar, then totals are recalculated.
         If com_item = "" Then
 
@@ -482,7 +482,7 @@ Partial Public Class Nipou_F_p3
                 txtno = txtno_tbl_set(3, slct_s_idx)
 
                 textboxArray(txtno).Text = ""
-                Idata_dmybuf(slct_indx, DEF_TNO_S) = CStr(0)
+                Idata_dmybuf(slct_indx, 11) = CStr(0)
 
                 task_obi_clr(slct_s_idx)
 
@@ -580,7 +580,7 @@ Partial Public Class Nipou_F_p3
             c_stxti = txtno_tbl_set(3, slct_s_idx)
 
             textboxArray(c_stxti).Text = ""
-            Idata_dmybuf(slct_s_idx, DEF_TNO_S) = CStr(0)
+            Idata_dmybuf(slct_s_idx, 11) = CStr(0)
             ' Column 10 is reset as well as the task column, so the totals no longer count this
             ' line.
             Idata_dmybuf(slct_s_idx, 10) = CStr(0)
@@ -606,7 +606,7 @@ Partial Public Class Nipou_F_p3
             textboxArray(c_stxti).Text = ""
             c_stxti = txtno_tbl_set(3, slct_s_idx)
             textboxArray(c_stxti).Text = ""
-            Idata_dmybuf(slct_s_idx, DEF_TNO_S) = CStr(0)
+            Idata_dmybuf(slct_s_idx, 11) = CStr(0)
             Idata_dmybuf(slct_s_idx, 10) = CStr(0)
 
             task_obi_clr(slct_s_idx)
@@ -738,7 +738,7 @@ Partial Public Class Nipou_F_p3
             If com_idex = 0 Then
                 txtno = txtno_tbl_set(3, slct_e_idx)
                 textboxArray(txtno).Text = ""
-                Idata_dmybuf(slct_indx, DEF_TNO_S) = CStr(0)
+                Idata_dmybuf(slct_indx, 11) = CStr(0)
                 slct_e_buf(slct_e_idx, 0) = com_idex
                 slct_e_buf(slct_e_idx, 1) = com_item
                 task_obi_clr(slct_e_idx)
@@ -757,7 +757,7 @@ Partial Public Class Nipou_F_p3
 
             txtno = txtno_tbl_set(3, slct_e_idx)
             textboxArray(txtno).Text = ""
-            Idata_dmybuf(slct_indx, DEF_TNO_S) = CStr(0)
+            Idata_dmybuf(slct_indx, 11) = CStr(0)
             task_obi_clr(slct_e_idx)
             add_job_time()
             stime_clr_chk()
