@@ -42,8 +42,8 @@ Partial Public Class Nipou_F_p3
         rtn = slct_stime_chk(slct_indx)
 
         ' The picker's y position is 20 × row + 120, e.g. row 5 gives 220 and row 15 gives 420.
-        ' Start boxes use x = 10 and end boxes use x = CMB_1_XPOINT_E (65).
-        Call cmb_time_hyj(10, 220)
+        ' Start boxes use x = CMB_1_XPOINT_S (10) and end boxes use x = CMB_1_XPOINT_E (65).
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 220)
 
     End Sub
 
@@ -54,7 +54,7 @@ Partial Public Class Nipou_F_p3
         Call slct_index_set(0, 5)
 
         rtn = slct_stime_chk(slct_indx)    'START 時刻使用状況チェック
-        Call cmb_time_hyj(10, 220)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 220)
 
     End Sub
 
@@ -102,7 +102,7 @@ Partial Public Class Nipou_F_p3
         Call slct_index_set(0, 6)
 
         rtn = slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 240)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 240)
     End Sub
 
     Private Sub TextBox43_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox43.Enter
@@ -111,7 +111,7 @@ Partial Public Class Nipou_F_p3
         Call slct_index_set(0, 6)
 
         rtn = slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 240)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 240)
     End Sub
 
     Private Sub TextBox44_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox44.Click
@@ -154,7 +154,7 @@ Partial Public Class Nipou_F_p3
         Call slct_index_set(0, 7)
 
         rtn = slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 260)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 260)
     End Sub
 
     Private Sub TextBox50_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox50.Enter
@@ -163,7 +163,7 @@ Partial Public Class Nipou_F_p3
         Call slct_index_set(0, 7)
 
         rtn = slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 260)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 260)
     End Sub
 
     Private Sub TextBox51_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox51.Click
@@ -206,7 +206,7 @@ Partial Public Class Nipou_F_p3
         Call slct_index_set(0, 8)
 
         rtn = slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 280)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 280)
     End Sub
 
     Private Sub TextBox57_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox57.Enter
@@ -215,7 +215,7 @@ Partial Public Class Nipou_F_p3
         Call slct_index_set(0, 8)
 
         rtn = slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 280)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 280)
     End Sub
 
     Private Sub TextBox58_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox58.Click
@@ -258,7 +258,7 @@ Partial Public Class Nipou_F_p3
         Call slct_index_set(0, 9)
 
         rtn = slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 300)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 300)
     End Sub
 
     Private Sub TextBox64_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox64.Enter
@@ -267,7 +267,7 @@ Partial Public Class Nipou_F_p3
         Call slct_index_set(0, 9)
 
         rtn = slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 300)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 300)
     End Sub
 
     Private Sub TextBox65_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox65.Click
@@ -310,7 +310,7 @@ Partial Public Class Nipou_F_p3
         Call slct_index_set(0, 10)
 
         rtn = slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 320)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 320)
     End Sub
 
     Private Sub TextBox71_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox71.Enter
@@ -319,7 +319,7 @@ Partial Public Class Nipou_F_p3
         Call slct_index_set(0, 10)
 
         rtn = slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 320)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 320)
     End Sub
 
     Private Sub TextBox72_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox72.Click
@@ -362,7 +362,7 @@ Partial Public Class Nipou_F_p3
         Call slct_index_set(0, 11)
 
         rtn = slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 340)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 340)
     End Sub
 
     Private Sub TextBox78_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox78.Enter
@@ -371,7 +371,7 @@ Partial Public Class Nipou_F_p3
         Call slct_index_set(0, 11)
 
         rtn = slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 340)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 340)
     End Sub
 
     Private Sub TextBox79_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox79.Click
@@ -414,7 +414,7 @@ Partial Public Class Nipou_F_p3
         Call slct_index_set(0, 12)
 
         rtn = slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 360)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 360)
     End Sub
 
     Private Sub TextBox85_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox85.Enter
@@ -423,7 +423,7 @@ Partial Public Class Nipou_F_p3
         Call slct_index_set(0, 12)
 
         rtn = slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 360)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 360)
     End Sub
 
     Private Sub TextBox86_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox86.Click
@@ -466,7 +466,7 @@ Partial Public Class Nipou_F_p3
         Call slct_index_set(0, 13)
 
         rtn = slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 380)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 380)
     End Sub
 
     Private Sub TextBox92_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox92.Enter
@@ -475,7 +475,7 @@ Partial Public Class Nipou_F_p3
         Call slct_index_set(0, 13)
 
         rtn = slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 380)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 380)
     End Sub
 
     Private Sub TextBox93_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox93.Click
@@ -518,7 +518,7 @@ Partial Public Class Nipou_F_p3
         Call slct_index_set(0, 14)
 
         rtn = slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 400)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 400)
     End Sub
 
     Private Sub TextBox99_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox99.Enter
@@ -527,7 +527,7 @@ Partial Public Class Nipou_F_p3
         Call slct_index_set(0, 14)
 
         rtn = slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 400)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 400)
     End Sub
 
     Private Sub TextBox100_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox100.Click
@@ -570,7 +570,7 @@ Partial Public Class Nipou_F_p3
         Call slct_index_set(0, 15)
 
         rtn = slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 420)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 420)
     End Sub
 
     Private Sub TextBox106_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox106.Enter
@@ -579,7 +579,7 @@ Partial Public Class Nipou_F_p3
         Call slct_index_set(0, 15)
 
         rtn = slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 420)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 420)
     End Sub
 
     Private Sub TextBox107_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox107.Click

@@ -644,7 +644,7 @@ Partial Public Class Nipou_F_p3
         Call slct_index_set(0, 0)
         Call slct_stime_chk(slct_indx)
         ' The picker's y position is 120 for row 0 and grows by 20 for each row.
-        Call cmb_time_hyj(10, CMB_1_YPOINT)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, CMB_1_YPOINT)
 
     End Sub
     Private Sub TextBox1_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles TextBox1.Enter
@@ -652,7 +652,7 @@ Partial Public Class Nipou_F_p3
         select_textno = 0
         Call slct_index_set(0, 0)
         Call slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, CMB_1_YPOINT)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, CMB_1_YPOINT)
 
     End Sub
     Private Sub TextBox2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TextBox2.Click
@@ -708,7 +708,7 @@ Partial Public Class Nipou_F_p3
         select_textno = 7
         Call slct_index_set(0, 1)
         Call slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 140)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 140)
 
     End Sub
     Private Sub TextBox8_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles TextBox8.Enter
@@ -716,7 +716,7 @@ Partial Public Class Nipou_F_p3
         select_textno = 7
         Call slct_index_set(0, 1)
         Call slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 140)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 140)
 
     End Sub
 
@@ -771,7 +771,7 @@ Partial Public Class Nipou_F_p3
         select_textno = 14
         Call slct_index_set(0, 2)
         Call slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 160)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 160)
 
     End Sub
     Private Sub TextBox15_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles TextBox15.Enter
@@ -779,7 +779,7 @@ Partial Public Class Nipou_F_p3
         select_textno = 14
         Call slct_index_set(0, 2)
         Call slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 160)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 160)
 
     End Sub
 
@@ -833,7 +833,7 @@ Partial Public Class Nipou_F_p3
         select_textno = 21
         Call slct_index_set(0, 3)
         Call slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 180)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 180)
 
     End Sub
     Private Sub TextBox22_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles TextBox22.Enter
@@ -841,7 +841,7 @@ Partial Public Class Nipou_F_p3
         select_textno = 21
         Call slct_index_set(0, 3)
         Call slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 180)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 180)
 
     End Sub
 
@@ -897,7 +897,7 @@ Partial Public Class Nipou_F_p3
         select_textno = 28
         Call slct_index_set(0, 4)
         Call slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 200)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 200)
 
     End Sub
     Private Sub TextBox29_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles TextBox29.Enter
@@ -905,7 +905,7 @@ Partial Public Class Nipou_F_p3
         select_textno = 28
         Call slct_index_set(0, 4)
         Call slct_stime_chk(slct_indx)
-        Call cmb_time_hyj(10, 200)
+        Call cmb_time_hyj(CMB_1_XPOINT_S, 200)
 
     End Sub
 
