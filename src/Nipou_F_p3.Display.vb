@@ -506,7 +506,7 @@ Partial Public Class Nipou_F_p3
         ' Sums the hour box of all 16 lines. Empty boxes are skipped, and with none filled the
         ' total shows 0:00.
         For cnt = 0 To 15
-            tno_index = txtno_tbl_set(3, cnt)
+            tno_index = txtno_tbl_set(TXT_JTIME, cnt)
             Dim w_jikan As String
             w_jikan = textboxArray(tno_index).Text
             If w_jikan <> "" Then

@@ -655,18 +655,18 @@ Partial Public Class Nipou_F_p3
         ' gets below.
         slct_s_buf(slct_t_idx, 0) = 0
         slct_s_buf(slct_t_idx, 1) = ""
-        txtno = txtno_tbl_set(0, slct_t_idx)
+        txtno = txtno_tbl_set(TXT_STIME, slct_t_idx)
         textboxArray(txtno).Text = ""    'START時刻　クリアー
 
         slct_e_buf(slct_t_idx, 0) = 0
         slct_e_buf(slct_t_idx, 1) = ""
-        txtno = txtno_tbl_set(1, slct_t_idx)
+        txtno = txtno_tbl_set(TXT_ETIME, slct_t_idx)
         textboxArray(txtno).Text = ""
 
-        txtno = txtno_tbl_set(3, slct_t_idx)
+        txtno = txtno_tbl_set(TXT_JTIME, slct_t_idx)
         textboxArray(txtno).Text = ""
 
-        txtno = txtno_tbl_set(4, slct_t_idx)
+        txtno = txtno_tbl_set(TXT_MEMO, slct_t_idx)
         textboxArray(txtno).Text = ""
 
         '時間クリアー
@@ -675,7 +675,7 @@ Partial Public Class Nipou_F_p3
             slct_t_buf(slct_t_idx, i) = ""
         Next i
 
-        txtno = txtno_tbl_set(2, slct_t_idx)
+        txtno = txtno_tbl_set(TXT_TASK, slct_t_idx)
         textboxArray(txtno).Text = ""   '配分率
 
         ' 内容 and 場所 are reached as the two slots after the 配分率 box, so these three boxes must stay

@@ -195,7 +195,7 @@ Partial Public Class Nipou_F_p3
     Public Sub memo_set(ByVal idx As Integer)
         Dim memo_buf As String
         textboxArray = GetControlArrayByName(Me, "TextBox")
-        Dim txt_idx As Integer = Me.txtno_tbl_set(4, idx)
+        Dim txt_idx As Integer = Me.txtno_tbl_set(TXT_MEMO, idx)
         '
         memo_buf = Trim(textboxArray(txt_idx).Text)
         If memo_buf = "" Then

@@ -28,10 +28,10 @@ Partial Public Class Nipou_F_p3
 
             slct_e_buf(slct_e_idx, 0) = com_idex
             slct_e_buf(slct_e_idx, 1) = com_item
-            txtidx = txtno_tbl_set(1, slct_e_idx)
+            txtidx = txtno_tbl_set(TXT_ETIME, slct_e_idx)
             textboxArray(txtidx).Text = ""
             stime_clr_chk()
-            txtidx = txtno_tbl_set(0, slct_e_idx)
+            txtidx = txtno_tbl_set(TXT_STIME, slct_e_idx)
             textboxArray(txtidx).Select()
             ret = 1
             Return ret
@@ -46,7 +46,7 @@ Partial Public Class Nipou_F_p3
 
             slct_e_buf(slct_e_idx, 0) = com_idex
             slct_e_buf(slct_e_idx, 1) = com_item
-            txtidx = txtno_tbl_set(3, slct_e_idx)
+            txtidx = txtno_tbl_set(TXT_JTIME, slct_e_idx)
             textboxArray(txtidx).Text = ""
             Idata_dmybuf(slct_indx, 11) = 0
             '[2010/03/30] 時間計が変だったので追加
@@ -61,7 +61,7 @@ Partial Public Class Nipou_F_p3
                 ' Val gives 0 when the next row has no end picked. Its start, which is only
                 ' carried over from this end, is then cleared too.
                 If next_etime = 0 Then
-                    txtidx = txtno_tbl_set(0, (slct_e_idx + 1))
+                    txtidx = txtno_tbl_set(TXT_STIME, (slct_e_idx + 1))
                     textboxArray(txtidx).Text = ""
                     slct_s_buf(slct_e_idx + 1, 0) = 0
                     slct_s_buf(slct_e_idx + 1, 1) = ""
@@ -78,7 +78,7 @@ Partial Public Class Nipou_F_p3
 
         ' Clearing the end clears both hours columns of the row, so the totals drop it.
         If com_item = "" Then
-            txtidx = txtno_tbl_set(3, slct_e_idx)
+            txtidx = txtno_tbl_set(TXT_JTIME, slct_e_idx)
             textboxArray(txtidx).Text = ""
             Idata_dmybuf(slct_e_idx, 11) = 0
             '[2010/03/11] 終了時刻がない場合、時間結果に反映
@@ -92,7 +92,7 @@ Partial Public Class Nipou_F_p3
             If slct_week_line <> 15 Then
                 next_etime = Val(slct_e_buf(slct_e_idx + 1, 0))
                 If next_etime = 0 Then
-                    txtidx = txtno_tbl_set(0, (slct_e_idx + 1))
+                    txtidx = txtno_tbl_set(TXT_STIME, (slct_e_idx + 1))
                     textboxArray(txtidx).Text = ""
                     slct_s_buf(slct_e_idx + 1, 0) = 0
                     slct_s_buf(slct_e_idx + 1, 1) = ""
@@ -117,7 +117,7 @@ Partial Public Class Nipou_F_p3
             ' Color.FromArgb throws if any of the three components is outside 0 to 255, so rgb
             ' must hold valid RGB values.
             tcolor = Color.FromArgb(Val(rgb(0)), Val(rgb(1)), Val(rgb(2)))
-            textboxArray(txtno_tbl_set(2, slct_e_idx)).BackColor = tcolor
+            textboxArray(txtno_tbl_set(TXT_TASK, slct_e_idx)).BackColor = tcolor
         End If
 
 
@@ -128,7 +128,7 @@ Partial Public Class Nipou_F_p3
             If next_stime <> com_item Then
 
 
-                txtidx = txtno_tbl_set(0, (slct_e_idx + 1))
+                txtidx = txtno_tbl_set(TXT_STIME, (slct_e_idx + 1))
                 textboxArray(txtidx).Text = com_item
                 slct_s_buf(slct_e_idx + 1, 0) = com_idex
                 slct_s_buf(slct_e_idx + 1, 1) = com_item
@@ -139,7 +139,7 @@ Partial Public Class Nipou_F_p3
                     ret = jit_time_set((slct_indx + 1))
                     If ret <> 0 Then
                         '時間経過取得Error時は表示してから戻る
-                        txtidx = txtno_tbl_set(1, (slct_e_idx + 1))
+                        txtidx = txtno_tbl_set(TXT_ETIME, (slct_e_idx + 1))
                         textboxArray(txtidx).Select()
                         Return ret
                     End If
@@ -150,7 +150,7 @@ Partial Public Class Nipou_F_p3
                         w = task_ID_get(w, rgb)
                         Call task_bar_hyj((slct_e_idx + 1), rgb)
                         tcolor = Color.FromArgb(Val(rgb(0)), Val(rgb(1)), Val(rgb(2)))
-                        textboxArray(txtno_tbl_set(2, slct_e_idx + 1)).BackColor = tcolor
+                        textboxArray(txtno_tbl_set(TXT_TASK, slct_e_idx + 1)).BackColor = tcolor
 
                     End If
                 End If
@@ -190,7 +190,7 @@ Partial Public Class Nipou_F_p3
             Dim ck As Integer
             ck = Val(slct_e_buf(slct_e_idx + 1, 0))
             If ck = 0 Then
-                txtidx = txtno_tbl_set(0, slct_e_idx + 1)
+                txtidx = txtno_tbl_set(TXT_STIME, slct_e_idx + 1)
                 textboxArray(txtidx).Text = ""
                 slct_s_buf(slct_e_idx + 1, 0) = 0
                 slct_s_buf(slct_e_idx + 1, 1) = ""
@@ -408,7 +408,7 @@ Partial Public Class Nipou_F_p3
             Return ans
         End If
 
-        ans = txtno_tbl_set(3, sl_idx)
+        ans = txtno_tbl_set(TXT_JTIME, sl_idx)
         textboxArray(ans).Text = totaltime
         Idata_dmybuf(sl_idx, 11) = totaltime
         '時間計をまとめる
@@ -619,15 +619,15 @@ Partial Public Class Nipou_F_p3
         Dim tno As Integer
 
         Select Case kind
-            Case 0  '開始時間
+            Case TXT_STIME  '開始時間
                 tno = txtno_stime_Tbl(idx)
-            Case 1  '終了時間
+            Case TXT_ETIME  '終了時間
                 tno = txtno_etime_Tbl(idx)
-            Case 2  'タスク
+            Case TXT_TASK  'タスク
                 tno = txtno_task_Tbl(idx)
-            Case 3  '時間
+            Case TXT_JTIME  '時間
                 tno = txtno_jitime_Tbl(idx)
-            Case 4  'メモ
+            Case TXT_MEMO  'メモ
                 tno = txtno_memo_Tbl(idx)
         End Select
         Return tno

@@ -41,7 +41,7 @@ Partial Public Class Nipou_F_p3
 
         dcolor = System.Drawing.Color.FromArgb(Val(rgb(0)), Val(rgb(1)), Val(rgb(2)))
 
-        txtno = txtno_tbl_set(2, slct_t_idx)
+        txtno = txtno_tbl_set(TXT_TASK, slct_t_idx)
 
         textboxArray(txtno).Text = task_nm
         textboxArray(txtno).BackColor = dcolor
@@ -438,7 +438,7 @@ Partial Public Class Nipou_F_p3
                 ' An end time shown only in the previous text box counts as entered. Both must be
                 ' empty for the line to be refused.
                 If b_etime = "" Then
-                    b_etextbox_tx = textboxArray(txtno_tbl_set(1, slct_indx - 1)).Text
+                    b_etextbox_tx = textboxArray(txtno_tbl_set(TXT_ETIME, slct_indx - 1)).Text
 
                     If b_etextbox_tx = "" Then
                         MsgBox("一ライン前の終了時間が選択されていません")
@@ -479,7 +479,7 @@ Partial Public Class Nipou_F_p3
 
             If c_etime <> "" Then
 
-                txtno = txtno_tbl_set(3, slct_s_idx)
+                txtno = txtno_tbl_set(TXT_JTIME, slct_s_idx)
 
                 textboxArray(txtno).Text = ""
                 Idata_dmybuf(slct_indx, 11) = CStr(0)
@@ -514,7 +514,7 @@ Partial Public Class Nipou_F_p3
                     task_bar_hyj(CStr(slct_s_idx), rgb)
 
                     dcolor = System.Drawing.Color.FromArgb(Val(rgb(0)), Val(rgb(1)), Val(rgb(2)))
-                    textboxArray(txtno_tbl_set(2, slct_s_idx)).BackColor = dcolor
+                    textboxArray(txtno_tbl_set(TXT_TASK, slct_s_idx)).BackColor = dcolor
                 End If
 
             End If
@@ -577,7 +577,7 @@ Partial Public Class Nipou_F_p3
             slct_s_buf(slct_s_idx, 0) = com_idex
             slct_s_buf(slct_s_idx, 1) = com_item
 
-            c_stxti = txtno_tbl_set(3, slct_s_idx)
+            c_stxti = txtno_tbl_set(TXT_JTIME, slct_s_idx)
 
             textboxArray(c_stxti).Text = ""
             Idata_dmybuf(slct_s_idx, 11) = CStr(0)
@@ -602,9 +602,9 @@ Partial Public Class Nipou_F_p3
 
         If com_item = "" Then
 
-            c_stxti = txtno_tbl_set(0, slct_s_idx)
+            c_stxti = txtno_tbl_set(TXT_STIME, slct_s_idx)
             textboxArray(c_stxti).Text = ""
-            c_stxti = txtno_tbl_set(3, slct_s_idx)
+            c_stxti = txtno_tbl_set(TXT_JTIME, slct_s_idx)
             textboxArray(c_stxti).Text = ""
             Idata_dmybuf(slct_s_idx, 11) = CStr(0)
             Idata_dmybuf(slct_s_idx, 10) = CStr(0)
@@ -612,7 +612,7 @@ Partial Public Class Nipou_F_p3
             task_obi_clr(slct_s_idx)
 
             add_job_time()
-            c_stxti = txtno_tbl_set(0, slct_s_idx)
+            c_stxti = txtno_tbl_set(TXT_STIME, slct_s_idx)
             textboxArray(c_stxti).Select()
 
         Else
@@ -633,7 +633,7 @@ Partial Public Class Nipou_F_p3
 
                 Dim dcolor As System.Drawing.Color
                 dcolor = System.Drawing.Color.FromArgb(Val(rgb(0)), Val(rgb(1)), Val(rgb(2)))
-                textboxArray(txtno_tbl_set(2, slct_s_idx)).BackColor = dcolor
+                textboxArray(txtno_tbl_set(TXT_TASK, slct_s_idx)).BackColor = dcolor
                 textboxArray(select_textno + 1).Focus()
 
             End If
@@ -736,7 +736,7 @@ Partial Public Class Nipou_F_p3
             ' com_idex is a String, and with Option Strict Off it is compared as a number. Index 0
             ' means the end was cleared, so the task and totals for the line are cleared as well.
             If com_idex = 0 Then
-                txtno = txtno_tbl_set(3, slct_e_idx)
+                txtno = txtno_tbl_set(TXT_JTIME, slct_e_idx)
                 textboxArray(txtno).Text = ""
                 Idata_dmybuf(slct_indx, 11) = CStr(0)
                 slct_e_buf(slct_e_idx, 0) = com_idex
@@ -755,7 +755,7 @@ Partial Public Class Nipou_F_p3
         slct_e_buf(slct_e_idx, 1) = com_item
         If com_idex = 0 Then
 
-            txtno = txtno_tbl_set(3, slct_e_idx)
+            txtno = txtno_tbl_set(TXT_JTIME, slct_e_idx)
             textboxArray(txtno).Text = ""
             Idata_dmybuf(slct_indx, 11) = CStr(0)
             task_obi_clr(slct_e_idx)
@@ -778,7 +778,7 @@ Partial Public Class Nipou_F_p3
                 ' line already has an end, its time is worked out again and its column 9 is
                 ' updated.
                 If s_time <> com_item Then
-                    txtno = txtno_tbl_set(0, slct_e_idx + 1)
+                    txtno = txtno_tbl_set(TXT_STIME, slct_e_idx + 1)
                     textboxArray(txtno).Text = com_item
                     slct_s_buf(slct_e_idx + 1, 0) = com_idex
                     slct_s_buf(slct_e_idx + 1, 1) = com_item
@@ -799,7 +799,7 @@ Partial Public Class Nipou_F_p3
                             Call task_ID_get(s_time, rgb)
                             task_bar_hyj(CStr(slct_e_idx + 1), rgb)    '' 表示色決定
                             dcolor = System.Drawing.Color.FromArgb(Val(rgb(0)), Val(rgb(1)), Val(rgb(2)))
-                            textboxArray(txtno_tbl_set(2, slct_e_idx + 1)).BackColor = dcolor
+                            textboxArray(txtno_tbl_set(TXT_TASK, slct_e_idx + 1)).BackColor = dcolor
                         End If
 
                     End If
@@ -823,7 +823,7 @@ Partial Public Class Nipou_F_p3
                         Call task_ID_get(s_time, rgb)
                         task_bar_hyj(CStr(slct_e_idx), rgb)
                         dcolor = System.Drawing.Color.FromArgb(Val(rgb(0)), Val(rgb(1)), Val(rgb(2)))
-                        textboxArray(txtno_tbl_set(2, slct_e_idx)).BackColor = dcolor
+                        textboxArray(txtno_tbl_set(TXT_TASK, slct_e_idx)).BackColor = dcolor
                     End If
                 End If
                 textboxArray(select_textno + 1).Focus()

@@ -633,12 +633,12 @@ Partial Public Class Nipou_F_p3
             textboxArray = GetControlArrayByName(Me, "TextBox")
             If slct_s_buf(slct_t_idx, 1) = "" Then
                 MsgBox("開始時間が選択されていません", vbOKOnly, Msg_titl)
-                UPDidx = txtno_tbl_set(2, slct_t_idx)
+                UPDidx = txtno_tbl_set(TXT_TASK, slct_t_idx)
                 textboxArray(UPDidx).Text = ""
                 Exit Sub
             ElseIf slct_e_buf(slct_t_idx, 1) = "" Then
                 MsgBox("終了時間が選択されていません", vbOKOnly, Msg_titl)
-                UPDidx = txtno_tbl_set(2, slct_t_idx)
+                UPDidx = txtno_tbl_set(TXT_TASK, slct_t_idx)
                 textboxArray(UPDidx).Text = ""
                 Exit Sub
             End If
@@ -664,7 +664,7 @@ Partial Public Class Nipou_F_p3
 
                 If slct_s_buf(slct_t_idx, 1) = "" Then
                     MsgBox("開始時間が選択されていません", vbOKOnly, Msg_titl)
-                    UPDidx = txtno_tbl_set(2, slct_t_idx)
+                    UPDidx = txtno_tbl_set(TXT_TASK, slct_t_idx)
                     textboxArray(UPDidx).Text = ""
                     ' On a missing time, the slot's selection row is reset: column 0 to 0 and
                     ' columns 1 to 5 to "". Focus then goes to the text box that txtno_tbl_set
@@ -673,18 +673,18 @@ Partial Public Class Nipou_F_p3
                     For jit_res = 1 To 5
                         slct_t_buf(slct_t_idx, jit_res) = ""
                     Next
-                    UPDidx = txtno_tbl_set(0, slct_t_idx)
+                    UPDidx = txtno_tbl_set(TXT_STIME, slct_t_idx)
                     textboxArray(UPDidx).Select()
                     Exit Sub
                 ElseIf slct_e_buf(slct_t_idx, 1) = "" Then
                     MsgBox("終了時間が選択されていません", vbOKOnly, Msg_titl)
-                    UPDidx = txtno_tbl_set(2, slct_t_idx)
+                    UPDidx = txtno_tbl_set(TXT_TASK, slct_t_idx)
                     textboxArray(UPDidx).Text = ""
                     slct_t_buf(slct_t_idx, 0) = 0
                     For jit_res = 1 To 5
                         slct_t_buf(slct_t_idx, jit_res) = ""
                     Next
-                    UPDidx = txtno_tbl_set(0, slct_t_idx)
+                    UPDidx = txtno_tbl_set(TXT_STIME, slct_t_idx)
                     textboxArray(UPDidx).Select()
                     Exit Sub
                 End If
@@ -705,7 +705,7 @@ Partial Public Class Nipou_F_p3
         Dim UPDidx As Integer
         If slct_s_buf(slct_t_idx, 1) = "" Then
             MsgBox("開始時間が選択されていません", vbOKOnly, Msg_titl)
-            UPDidx = txtno_tbl_set(2, slct_t_idx)
+            UPDidx = txtno_tbl_set(TXT_TASK, slct_t_idx)
             textboxArray(UPDidx).Text = ""
             ' Focus moves by offset from sect_txt_task: -2 for the start time and -1 for the end
             ' time. This relies on the start, end and task boxes sitting consecutively in
@@ -714,7 +714,7 @@ Partial Public Class Nipou_F_p3
             Exit Sub
         ElseIf slct_e_buf(slct_t_idx, 1) = "" Then
             MsgBox("終了時間が選択されていません", vbOKOnly, Msg_titl)
-            UPDidx = txtno_tbl_set(2, slct_t_idx)
+            UPDidx = txtno_tbl_set(TXT_TASK, slct_t_idx)
             textboxArray(UPDidx).Text = ""
             textboxArray(sect_txt_task - 1).Focus()
             Exit Sub
