@@ -225,104 +225,104 @@ Partial Public Class Nipou_F_p3
         Select Case tl_idx
             Case 0
                 With objPen1
-                    .Width = 15
+                    .Width = C_PEN_WID
                     .Color = Color.FromArgb(p_rgb(0), p_rgb(1), p_rgb(2))
                 End With
             Case 1
                 With objPen2
-                    .Width = 15
+                    .Width = C_PEN_WID
                     .Color = Color.FromArgb(p_rgb(0), p_rgb(1), p_rgb(2))
                 End With
             Case 2
                 With objPen3
-                    .Width = 15
+                    .Width = C_PEN_WID
                     .Color = Color.FromArgb(p_rgb(0), p_rgb(1), p_rgb(2))
                 End With
             Case 3
                 With objPen4
-                    .Width = 15
+                    .Width = C_PEN_WID
                     .Color = Color.FromArgb(p_rgb(0), p_rgb(1), p_rgb(2))
                 End With
             Case 4
                 With objPen5
-                    .Width = 15
+                    .Width = C_PEN_WID
                     .Color = Color.FromArgb(p_rgb(0), p_rgb(1), p_rgb(2))
                 End With
             Case 5
                 With objPen6
-                    .Width = 15
+                    .Width = C_PEN_WID
                     .Color = Color.FromArgb(p_rgb(0), p_rgb(1), p_rgb(2))
                 End With
 
             Case 6
                 With objPen7
-                    .Width = 15
+                    .Width = C_PEN_WID
                     .Color = Color.FromArgb(p_rgb(0), p_rgb(1), p_rgb(2))
                 End With
 
             Case 7
                 With objPen8
-                    .Width = 15
+                    .Width = C_PEN_WID
                     .Color = Color.FromArgb(p_rgb(0), p_rgb(1), p_rgb(2))
                 End With
             Case 8
                 With objPen9
-                    .Width = 15
+                    .Width = C_PEN_WID
                     .Color = Color.FromArgb(p_rgb(0), p_rgb(1), p_rgb(2))
                 End With
             Case 9
                 With objPen10
-                    .Width = 15
+                    .Width = C_PEN_WID
                     .Color = Color.FromArgb(p_rgb(0), p_rgb(1), p_rgb(2))
                 End With
             Case 10
                 With objPen11
-                    .Width = 15
+                    .Width = C_PEN_WID
                     .Color = Color.FromArgb(p_rgb(0), p_rgb(1), p_rgb(2))
                 End With
             Case 11
                 With objPen12
-                    .Width = 15
+                    .Width = C_PEN_WID
                     .Color = Color.FromArgb(p_rgb(0), p_rgb(1), p_rgb(2))
                 End With
             Case 12
                 With objPen13
-                    .Width = 15
+                    .Width = C_PEN_WID
                     .Color = Color.FromArgb(p_rgb(0), p_rgb(1), p_rgb(2))
                 End With
             Case 13
                 With objPen14
-                    .Width = 15
+                    .Width = C_PEN_WID
                     .Color = Color.FromArgb(p_rgb(0), p_rgb(1), p_rgb(2))
                 End With
             Case 14
                 With objPen15
-                    .Width = 15
+                    .Width = C_PEN_WID
                     .Color = Color.FromArgb(p_rgb(0), p_rgb(1), p_rgb(2))
                 End With
             Case 15
                 With objPen16
-                    .Width = 15
+                    .Width = C_PEN_WID
                     .Color = Color.FromArgb(p_rgb(0), p_rgb(1), p_rgb(2))
                 End With
             Case 16
                 With objPen17
-                    .Width = 15
+                    .Width = C_PEN_WID
                     .Color = Color.FromArgb(p_rgb(0), p_rgb(1), p_rgb(2))
                 End With
             Case 17
                 With objPen18
-                    .Width = 15
+                    .Width = C_PEN_WID
                     .Color = Color.FromArgb(p_rgb(0), p_rgb(1), p_rgb(2))
                 End With
             Case 18
                 With objPen19
-                    .Width = 15
+                    .Width = C_PEN_WID
                     .Color = Color.FromArgb(p_rgb(0), p_rgb(1), p_rgb(2))
                 End With
             Case 19
                 With objPen20
-                    .Width = 15
+                    .Width = C_PEN_WID
                     .Color = Color.FromArgb(p_rgb(0), p_rgb(1), p_rgb(2))
                 End With
         End Select
