@@ -505,7 +505,7 @@ Partial Public Class Nipou_F_p3
         w_total = ""
         ' Sums the hour box of all 16 lines. Empty boxes are skipped, and with none filled the
         ' total shows 0:00.
-        For cnt = 0 To 15
+        For cnt = 0 To MAX_LINE_S
             tno_index = txtno_tbl_set(TXT_JTIME, cnt)
             Dim w_jikan As String
             w_jikan = textboxArray(tno_index).Text
@@ -563,7 +563,7 @@ Partial Public Class Nipou_F_p3
             idx2 = idx2 + 1
 
         Next idx
-        For idx2 = 0 To 15
+        For idx2 = 0 To MAX_LINE_S
 
             slct_s_buf(idx2, 0) = 0
             slct_s_buf(idx2, 1) = ""
@@ -587,7 +587,7 @@ Partial Public Class Nipou_F_p3
 
             Next idx
         Next idx2
-        For idx2 = 0 To 15
+        For idx2 = 0 To MAX_LINE_S
             For idx = 0 To 2
                 task_color(idx2, idx) = 0
             Next idx

@@ -155,7 +155,7 @@ Partial Public Class Nipou_F_p3
 		w_cnt = 0
 		x2poit = 36
 		w_rng = 37
-		For y = 0 To 15
+		For y = 0 To MAX_LINE_S
 
 			For i = 1 To 2
 

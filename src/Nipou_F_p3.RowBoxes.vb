@@ -736,7 +736,7 @@ Partial Public Class Nipou_F_p3
         ' Rows 0 to 15 are scanned, so update_buf needs at least 16 rows. A row counts as changed
         ' when column 1 is non-empty. An unset element compares equal to "" in Visual Basic, so it
         ' counts as unchanged. Example: changes in rows 4 and 9 give rtn 1 and Chg_data_cnt 2.
-        For i = 0 To 15
+        For i = 0 To MAX_LINE_S
             upd_cnd = update_buf(i, 1)
 
             If upd_cnd <> "" Then
