@@ -96,65 +96,65 @@ Partial Public Class Nipou_F_p3
         Dim oToolTip7 As New System.Windows.Forms.ToolTip
         With oToolTip1
             ' 最初のToolTipが表示されるまでの時間  
-            .AutoPopDelay = 5000
+            .AutoPopDelay = TOOL_AUTO_D
             ' ToolTipが表示されるまでの時間  
-            .InitialDelay = 100
+            .InitialDelay = TOOL_INIT_D
             ' ToolTipが再表示されるまでの時間  
-            .ReshowDelay = 10
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Me.btnDel, "選択された大項目の行を削除します")
         End With
         With oToolTip2
             ' 最初のToolTipが表示されるまでの時間  
-            .AutoPopDelay = 5000
+            .AutoPopDelay = TOOL_AUTO_D
             ' ToolTipが表示されるまでの時間  
-            .InitialDelay = 100
+            .InitialDelay = TOOL_INIT_D
             ' ToolTipが再表示されるまでの時間  
-            .ReshowDelay = 10
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Me.btnsave, "入力されたデータの登録を行います")
         End With
         With oToolTip3
             ' 最初のToolTipが表示されるまでの時間  
-            .AutoPopDelay = 5000
+            .AutoPopDelay = TOOL_AUTO_D
             ' ToolTipが表示されるまでの時間  
-            .InitialDelay = 100
+            .InitialDelay = TOOL_INIT_D
             ' ToolTipが再表示されるまでの時間  
-            .ReshowDelay = 10
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Me.Label7, "作業開始時間の表示を行います")
         End With
         With oToolTip4
             ' 最初のToolTipが表示されるまでの時間  
-            .AutoPopDelay = 5000
+            .AutoPopDelay = TOOL_AUTO_D
             ' ToolTipが表示されるまでの時間  
-            .InitialDelay = 100
+            .InitialDelay = TOOL_INIT_D
             ' ToolTipが再表示されるまでの時間  
-            .ReshowDelay = 10
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Me.Label8, "作業終了時間の表示を行います")
         End With
         With oToolTip5
             ' 最初のToolTipが表示されるまでの時間  
-            .AutoPopDelay = 5000
+            .AutoPopDelay = TOOL_AUTO_D
             ' ToolTipが表示されるまでの時間  
-            .InitialDelay = 100
+            .InitialDelay = TOOL_INIT_D
             ' ToolTipが再表示されるまでの時間  
-            .ReshowDelay = 10
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Me.Label9, "作業項目の表示を行います" + Chr(13) + Chr(10) + "ツリーリストより選択して下さい")
         End With
         With oToolTip6
             ' 最初のToolTipが表示されるまでの時間  
-            .AutoPopDelay = 5000
+            .AutoPopDelay = TOOL_AUTO_D
             ' ToolTipが表示されるまでの時間  
-            .InitialDelay = 100
+            .InitialDelay = TOOL_INIT_D
             ' ToolTipが再表示されるまでの時間  
-            .ReshowDelay = 10
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Me.Label12, "作業を行った合計時間の表示を行います")
         End With
         With oToolTip7
             ' 最初のToolTipが表示されるまでの時間  
-            .AutoPopDelay = 5000
+            .AutoPopDelay = TOOL_AUTO_D
             ' ToolTipが表示されるまでの時間  
-            .InitialDelay = 100
+            .InitialDelay = TOOL_INIT_D
             ' ToolTipが再表示されるまでの時間  
-            .ReshowDelay = 10
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Me.Label13, "作業に対する補足的なメモを記入して下さい")
         End With
     End Sub

@@ -54,90 +54,90 @@ Partial Public Class f_staff_set
             .Active = True
             ' Each control gets its own ToolTip with the same timings: 100 ms before showing and 5
             ' s on screen.
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Me.btnNew, "スタッフの新規登録を行います")
         End With
 
         Dim ToolTip2 As New ToolTip()
         With ToolTip2
             .Active = True
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Me.btnUpdate, "新規追加／修正データの登録を行います")
         End With
 
         Dim ToolTip3 As New ToolTip()
         With ToolTip3
             .Active = True
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Me.btnFirst, "登録データの最初のデータを表示します")
         End With
 
         Dim ToolTip4 As New ToolTip()
         With ToolTip4
             .Active = True
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Me.btnPrev, "一つ前の登録データを表示します")
         End With
 
         Dim ToolTip5 As New ToolTip()
         With ToolTip5
             .Active = True
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Me.btnNext, "一つ後ろの登録データを表示します")
         End With
 
         Dim ToolTip6 As New ToolTip()
         With ToolTip6
             .Active = True
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Me.btnLast, "登録データの最後のデータを表示します")
         End With
 
         Dim ToolTip7 As New ToolTip()
         With ToolTip7
             .Active = True
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Me.GroupBox2, "チェックするとメニュー画面の氏名選択リストから外されます")
         End With
 
         Dim ToolTip8 As New ToolTip()
         With ToolTip8
             .Active = True
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Me.GroupBox3, "チェックするとグループ選択リストから外されます")
         End With
 
         Dim ToolTip11 As New ToolTip()
         With ToolTip11
             .Active = True
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Me.Label1, "コードの入力は「新規追加」で行います")
         End With
 
         Dim ToolTip12 As New ToolTip()
         With ToolTip12
             .Active = True
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Me.Label2, "スタッフ名の入力を行います。" & vbCrLf & _
             "入力文字数は１５文字まで")
         End With
@@ -145,27 +145,27 @@ Partial Public Class f_staff_set
         Dim ToolTip13 As New ToolTip()
         With ToolTip13
             .Active = True
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Me.Label4, "所属するグループの選択を行います。")
         End With
 
         Dim ToolTip14 As New ToolTip()
         With ToolTip14
             .Active = True
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Me.Label3, "コードの入力は「新規追加」で行います")
         End With
 
         Dim ToolTip15 As New ToolTip()
         With ToolTip15
             .Active = True
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Me.Label6, "グループ名の入力を行います。" & vbCrLf & _
             "入力文字数は２０文字まで")
         End With

@@ -88,9 +88,9 @@ Partial Public Class f_task_set
         ' Delays are in milliseconds: shown 100 ms after hover, hidden after 5 s. Each control
         ' gets its own ToolTip component.
         With ToolTip1
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(btnNew, "新規登録を行います")
         End With
 
@@ -98,54 +98,54 @@ Partial Public Class f_task_set
         '更新
         Dim ToolTip2 As New ToolTip
         With ToolTip2
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(btnUpdate, "新規追加／修正データの登録を行います")
         End With
 
         '先頭
         Dim ToolTip3 As New ToolTip
         With ToolTip3
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(btnFirst, "登録データの最初のデータを表示します")
         End With
 
         '前へ
         Dim ToolTip4 As New ToolTip
         With ToolTip4
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(btnPrev, "一つ前の登録データを表示します")
         End With
 
         '後へ
         Dim ToolTip5 As New ToolTip
         With ToolTip5
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(btnNext, "一つ後ろの登録データを表示します")
         End With
 
         '最後
         Dim ToolTip6 As New ToolTip
         With ToolTip6
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(btnLast, "登録データの最後のデータを表示します")
         End With
 
         '[下位項目追加]ボタン
         Dim ToolTip7 As New ToolTip
         With ToolTip7
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(btn_add, "指定された階層の下に項目を追加します")
         End With
 
@@ -164,18 +164,18 @@ Partial Public Class f_task_set
         '新規用表示
         Dim ToolTip1 As New ToolTip
         With ToolTip1
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Label1, "コードの入力は「新規追加」で行います")
         End With
 
         '名前入力
         Dim ToolTip2 As New ToolTip
         With ToolTip2
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Label2, "大項目名の入力を行います。" & vbCrLf & _
             "入力文字数は１５文字まで")
         End With
@@ -183,36 +183,36 @@ Partial Public Class f_task_set
         '削除部分のtooltip
         Dim ToolTip3 As New ToolTip
         With ToolTip3
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(GroupBox4, "チェックすると大項目リストから外されます")
         End With
 
         '小項目追加部分のtooltip
         Dim ToolTip4 As New ToolTip
         With ToolTip4
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(GroupBox5, "指定した大項目の階層下に中項目を作成するかの設定を行う")
         End With
 
         '日付部分のtooltip
         Dim ToolTip5 As New ToolTip
         With ToolTip5
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(GroupBox6, "大項目を設定した日付の設定を行う")
         End With
 
         '色部分のtooltip
         Dim ToolTip6 As New ToolTip
         With ToolTip6
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(GroupBox7, "指定した大項目の色を設定します")
         End With
 
@@ -230,18 +230,18 @@ Partial Public Class f_task_set
         '新規用表示
         Dim ToolTip1 As New ToolTip
         With ToolTip1
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Label12, "コードの入力は「新規追加」で行います")
         End With
 
         '名前入力
         Dim ToolTip2 As New ToolTip
         With ToolTip2
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Label13, "中項目名の入力を行います。" & vbCrLf & _
             "入力文字数は１５文字まで")
         End With
@@ -250,9 +250,9 @@ Partial Public Class f_task_set
         '小項目追加部分のtooltip
         Dim ToolTip4 As New ToolTip
         With ToolTip4
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(GroupBox9, "指定した中項目の階層下に小項目を作成するかの設定を行う")
         End With
 
@@ -270,18 +270,18 @@ Partial Public Class f_task_set
         '新規用表示
         Dim ToolTip1 As New ToolTip
         With ToolTip1
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Label19, "コードの入力は「新規追加」で行います")
         End With
 
         '名前入力
         Dim ToolTip2 As New ToolTip
         With ToolTip2
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
             .SetToolTip(Label18, "小項目名の入力を行います。" & vbCrLf & _
             "入力文字数は１５文字まで")
         End With

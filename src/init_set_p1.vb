@@ -58,24 +58,24 @@ Public Class init_set_p1
         Dim FormToolTip3 As New ToolTip()
 
         With FormToolTip1
-            .AutoPopDelay = 5000
-            .InitialDelay = 100
-            .ReshowDelay = 10
+            .AutoPopDelay = TOOL_AUTO_D
+            .InitialDelay = TOOL_INIT_D
+            .ReshowDelay = TOOL_RESH_D
         End With
         FormToolTip1.SetToolTip(Me.GroupBox1, "就業開始時間を指定します")
 
         With FormToolTip2
-            .AutoPopDelay = 5000 '表示持続時間 
-            .InitialDelay = 100  '最初に表示されるまでの待ち時間 
-            .ReshowDelay = 10 '連続表示時の待ち時間 
+            .AutoPopDelay = TOOL_AUTO_D '表示持続時間 
+            .InitialDelay = TOOL_INIT_D  '最初に表示されるまでの待ち時間 
+            .ReshowDelay = TOOL_RESH_D '連続表示時の待ち時間 
         End With
         FormToolTip2.SetToolTip(Me.GroupBox2, "分単位を指定します。" + vbCrLf + _
                                               "設定変更には十分注意して下さい。")
 
         With FormToolTip3
-            .AutoPopDelay = 5000 '表示持続時間 
-            .InitialDelay = 100  '最初に表示されるまでの待ち時間 
-            .ReshowDelay = 10 '連続表示時の待ち時間 
+            .AutoPopDelay = TOOL_AUTO_D '表示持続時間 
+            .InitialDelay = TOOL_INIT_D  '最初に表示されるまでの待ち時間 
+            .ReshowDelay = TOOL_RESH_D '連続表示時の待ち時間 
         End With
 
         FormToolTip3.SetToolTip(Me.btn_save, "修正内容の登録を行います")
