@@ -25,9 +25,9 @@ Partial Public Class f_task_set
                 t_add_buf(t_buf_cnt - 1, 7) = IIf(CheckBox1.Checked = True, "1", "2")
                 t_add_buf(t_buf_cnt - 1, 10) = IIf(CheckBox3.Checked = True, "1", "2")
                 ' Colour goes to columns 4 to 6 as red, green and blue strings.
-                t_add_buf(t_buf_cnt - 1, 4) = input_rgb(0)
-                t_add_buf(t_buf_cnt - 1, 5) = input_rgb(1)
-                t_add_buf(t_buf_cnt - 1, 6) = input_rgb(2)
+                t_add_buf(t_buf_cnt - 1, 4) = input_rgb(DEF_RED)
+                t_add_buf(t_buf_cnt - 1, 5) = input_rgb(DEF_GREEN)
+                t_add_buf(t_buf_cnt - 1, 6) = input_rgb(DEF_BULE)
 
             Case 1
                 tm_add_buf(tm_buf_cnt - 1, 2) = txt_KoCode.Text
@@ -106,7 +106,7 @@ Partial Public Class f_task_set
                 txtTaskName.Text = "" : txtsday.Text = ""
                 CheckBox1.Checked = False : CheckBox3.Checked = False
                 ' White (255, 255, 255) is the default colour, and Label7 shows it as the swatch.
-                input_rgb(0) = "255" : input_rgb(1) = "255" : input_rgb(2) = "255"
+                input_rgb(DEF_RED) = "255" : input_rgb(DEF_GREEN) = "255" : input_rgb(DEF_BULE) = "255"
                 Label7.BackColor = Color.FromArgb(255, 255, 255)
             Case 1
                 txt_Koname.Text = ""

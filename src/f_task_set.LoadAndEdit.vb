@@ -543,9 +543,9 @@ Partial Public Class f_task_set
                 rgb0 = data_t(intIdx, 6)
                 ' The stored strings are kept unchanged so tb1_chg_update compares text with text;
                 ' Val is used only for drawing.
-                input_rgb(0) = rgb2
-                input_rgb(1) = rgb1
-                input_rgb(2) = rgb0
+                input_rgb(DEF_RED) = rgb2
+                input_rgb(DEF_GREEN) = rgb1
+                input_rgb(DEF_BULE) = rgb0
                 ' Color.FromArgb throws ArgumentException when a component is outside 0-255; blank
                 ' components give 0, so an unset colour shows black.
                 Label7.BackColor = Color.FromArgb(Val(rgb2), Val(rgb1), Val(rgb0))
@@ -911,19 +911,19 @@ label_1:
             End If
 
 
-            Hrgb2 = input_rgb(0)
+            Hrgb2 = input_rgb(DEF_RED)
             colr_kb = data_t(intIdx, 4)
             If Hrgb2 <> colr_kb Then
                 cnt = cnt + 5
             End If
 
-            Hrgb1 = input_rgb(1)
+            Hrgb1 = input_rgb(DEF_GREEN)
             colr_kb = data_t(intIdx, 5)
             If Hrgb1 <> colr_kb Then
                 cnt = cnt + 6
             End If
 
-            Hrgb0 = input_rgb(2)
+            Hrgb0 = input_rgb(DEF_BULE)
             colr_kb = data_t(intIdx, 6)
             If Hrgb0 <> colr_kb Then
                 cnt = cnt + 7
@@ -951,9 +951,9 @@ label_1:
                     Hs_M_flg = 1
                 End If
 
-                Hrgb2 = input_rgb(0)
-                Hrgb1 = input_rgb(1)
-                Hrgb0 = input_rgb(2)
+                Hrgb2 = input_rgb(DEF_RED)
+                Hrgb1 = input_rgb(DEF_GREEN)
+                Hrgb0 = input_rgb(DEF_BULE)
             Else
                 ' In new mode with a record shown, the entry is compared with that record; its new
                 ' code always differs, so the entry is written.
@@ -992,19 +992,19 @@ label_1:
                 End If
 
 
-                Hrgb2 = input_rgb(0)
+                Hrgb2 = input_rgb(DEF_RED)
                 colr_kb = data_t(intIdx, 4)
                 If Hrgb2 <> colr_kb Then
                     cnt = cnt + 5
                 End If
 
-                Hrgb1 = input_rgb(1)
+                Hrgb1 = input_rgb(DEF_GREEN)
                 colr_kb = data_t(intIdx, 5)
                 If Hrgb1 <> colr_kb Then
                     cnt = cnt + 6
                 End If
 
-                Hrgb0 = input_rgb(2)
+                Hrgb0 = input_rgb(DEF_BULE)
                 colr_kb = data_t(intIdx, 6)
                 If Hrgb0 <> colr_kb Then
                     cnt = cnt + 7

@@ -710,9 +710,9 @@ Partial Public Class f_task_set
         If ColorDialog1.ShowDialog() = DialogResult.OK Then
             Label7.BackColor = ColorDialog1.Color
             ' Stores the red, green and blue bytes, each 0 to 255.
-            input_rgb(0) = ColorDialog1.Color.R
-            input_rgb(1) = ColorDialog1.Color.G
-            input_rgb(2) = ColorDialog1.Color.B
+            input_rgb(DEF_RED) = ColorDialog1.Color.R
+            input_rgb(DEF_GREEN) = ColorDialog1.Color.G
+            input_rgb(DEF_BULE) = ColorDialog1.Color.B
             new_clik = 0
         End If
     End Sub
