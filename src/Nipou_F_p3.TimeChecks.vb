@@ -431,14 +431,14 @@ Partial Public Class Nipou_F_p3
 
         Dim maxl As Integer
         Dim w As String
-        Dim x, a As Integer
-        Dim ca, ca_x, cax As String
-        Dim ip, k As String
+        Dim s_val, e_val As Integer
+        Dim e_mm, e_hh, s_mm As String
+        Dim e_num, s_num As String
         Dim op As Integer
-        Dim kmn As Integer
-        Dim kap2, sol_m2, tap2 As String
+        Dim hh_len As Integer
+        Dim mm_work, mm_diff, hh_diff As String
         Dim k_ret As String
-        Dim tu As Integer
+        Dim s_len As Integer
 
 
         If end_item = "" Then
@@ -456,7 +456,7 @@ Partial Public Class Nipou_F_p3
         For op = 1 To maxl
             w = Mid(end_item, op, 1)
             If w <> ":" Then
-                ip = ip & w
+                e_num = e_num & w
             End If
         Next
 
@@ -464,56 +464,56 @@ Partial Public Class Nipou_F_p3
         For op = 1 To maxl
             w = Mid(s_time, op, 1)
             If w <> ":" Then
-                k = k & w
+                s_num = s_num & w
             End If
         Next
 
-        x = Val(k)
-        a = Val(ip)
+        s_val = Val(s_num)
+        e_val = Val(e_num)
 
-        If a = x Then
+        If e_val = s_val Then
             k_ret = "FF"
             Return k_ret
         End If
 
-        If a < x Then
+        If e_val < s_val Then
             k_ret = "FE"
             Return k_ret
         End If
 
         ' Each side needs at least two digits once the colons are dropped, otherwise Strings.Left
         ' gets a negative length and throws.
-        maxl = Len(ip)
-        ca = Strings.Right(ip, 2)
-        kmn = maxl - 2
-        ca_x = Strings.Left(ip, kmn)
+        maxl = Len(e_num)
+        e_mm = Strings.Right(e_num, 2)
+        hh_len = maxl - 2
+        e_hh = Strings.Left(e_num, hh_len)
 
-        tu = Len(k)
-        cax = Strings.Right(k, 2)
-        kmn = tu - 2
-        k = Strings.Left(k, kmn)
+        s_len = Len(s_num)
+        s_mm = Strings.Right(s_num, 2)
+        hh_len = s_len - 2
+        s_num = Strings.Left(s_num, hh_len)
 
         ' Both values are two-character digit strings, so this text comparison orders them the
         ' same as numbers. The arithmetic below converts them implicitly.
-        If ca >= cax Then
-            kap2 = ca - cax
-            ca = kap2.PadLeft(2, "0"c)
+        If e_mm >= s_mm Then
+            mm_work = e_mm - s_mm
+            e_mm = mm_work.PadLeft(2, "0"c)
         Else
-            kap2 = ca + 60
-            ca_x = ca_x - 1
-            sol_m2 = kap2 - cax
-            ca = sol_m2.PadLeft(2, "0"c)
+            mm_work = e_mm + 60
+            e_hh = e_hh - 1
+            mm_diff = mm_work - s_mm
+            e_mm = mm_diff.PadLeft(2, "0"c)
         End If
 
         ' A zero end hour after the borrow can only pair with a zero start hour, since the end is
         ' later, so the hours are 0.
-        If ca_x <> 0 Then
-            tap2 = ca_x - k
+        If e_hh <> 0 Then
+            hh_diff = e_hh - s_num
         Else
-            tap2 = 0
+            hh_diff = 0
         End If
 
-        k_ret = tap2 & ":" & ca
+        k_ret = hh_diff & ":" & e_mm
         Return k_ret
 
 
